@@ -1,0 +1,50 @@
+Partial Class History_Option_Watcher_Form
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents History_Option_Message_Start_CheckBox As CheckBox
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents History_Option_Folder_Update_CheckBox As CheckBox
+    Friend WithEvents History_Option_Folder_Delete_CheckBox As CheckBox
+    Friend WithEvents GroupBox4 As GroupBox
+    Friend WithEvents History_Option_Folder_ReName_CheckBox As CheckBox
+    Friend WithEvents History_Option_Message_Ended_CheckBox As CheckBox
+    Friend WithEvents GroupBox5 As GroupBox
+    Friend WithEvents GroupBox6 As GroupBox
+    Friend WithEvents History_Option_File_All_RadioButton As RadioButton
+    Friend WithEvents History_Option_File_Select_RadioButton As RadioButton
+    Friend WithEvents History_Option_File_Make_CheckBox As CheckBox
+    Friend WithEvents History_Option_File_ReName_CheckBox As CheckBox
+    Friend WithEvents History_Option_File_Update_CheckBox As CheckBox
+    Friend WithEvents History_Option_File_Delete_CheckBox As CheckBox
+    Friend WithEvents History_Option_Folder_Make_CheckBox As CheckBox
+    Friend WithEvents History_Menu_Term_Button As Button
+    Friend WithEvents Label1 As Label
+    Friend WithEvents History_Option_Lwft_Menu_NumericUpDown As NumericUpDown
+    Friend WithEvents Label2 As Label
+    Friend WithEvents History_Option_TabControl As TabControl
+    Friend WithEvents History_Option_TabPage1 As TabPage
+    Friend WithEvents GroupBox7 As GroupBox
+    Friend WithEvents History_Option_TabPage2 As TabPage
+    Friend WithEvents History_Option_TabPage4 As TabPage
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents History_Option_Watcher_Timer_NumericUpDown As NumericUpDown
+    Friend WithEvents History_Option_Short_Message_NumericUpDown As NumericUpDown
+    Friend WithEvents GroupBox9 As GroupBox
+    Friend WithEvents History_Option_Index_Font_100_RadioButton As RadioButton
+    Friend WithEvents History_Option_Index_Font_90_RadioButton As RadioButton
+    Friend WithEvents GroupBox8 As GroupBox
+    Friend WithEvents History_Option_Index_Hight_Mdl_RadioButton As RadioButton
+    Friend WithEvents History_Option_Index_Hight_Mini_RadioButton As RadioButton
+    Friend WithEvents History_Option_Index_Font_95_RadioButton As RadioButton
+    Friend WithEvents GroupBox10 As GroupBox
+    Friend WithEvents History_Option_Menu_Left_RadioButton As RadioButton
+    Friend WithEvents History_Option_Menu_Right_RadioButton As RadioButton
+    Friend WithEvents History_Option_Message_Watcher_CheckBox As CheckBox
+    Friend WithEvents GroupBox11 As GroupBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents History_Option_History_Day_NumericUpDown As NumericUpDown
+    Friend WithEvents GroupBox3 As GroupBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,140 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class History_Index_003_Form
+    Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディターを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(History_Index_003_Form))
+        Me.History_Index_Panel = New System.Windows.Forms.Panel()
+        Me.History_File_Button = New System.Windows.Forms.Button()
+        Me.History_Status_Button = New System.Windows.Forms.Button()
+        Me.History_History_Button = New System.Windows.Forms.Button()
+        Me.History_Date_Button = New System.Windows.Forms.Button()
+        Me.History_Index_Image_Button = New System.Windows.Forms.Button()
+        Me.History_Index_Panel.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'History_Index_Panel
+        '
+        Me.History_Index_Panel.Controls.Add(Me.History_File_Button)
+        Me.History_Index_Panel.Controls.Add(Me.History_Status_Button)
+        Me.History_Index_Panel.Controls.Add(Me.History_History_Button)
+        Me.History_Index_Panel.Controls.Add(Me.History_Date_Button)
+        Me.History_Index_Panel.Controls.Add(Me.History_Index_Image_Button)
+        Me.History_Index_Panel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.History_Index_Panel.Location = New System.Drawing.Point(0, 0)
+        Me.History_Index_Panel.Name = "History_Index_Panel"
+        Me.History_Index_Panel.Size = New System.Drawing.Size(497, 38)
+        Me.History_Index_Panel.TabIndex = 1
+        '
+        'History_File_Button
+        '
+        Me.History_File_Button.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.History_File_Button.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.History_File_Button.Font = New System.Drawing.Font("ＭＳ ゴシック", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.History_File_Button.ForeColor = System.Drawing.Color.White
+        Me.History_File_Button.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.History_File_Button.Location = New System.Drawing.Point(269, 0)
+        Me.History_File_Button.Name = "History_File_Button"
+        Me.History_File_Button.Size = New System.Drawing.Size(228, 38)
+        Me.History_File_Button.TabIndex = 4
+        Me.History_File_Button.Text = "yyyy/mm/dd" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "hh:mm:ss" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.History_File_Button.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.History_File_Button.UseVisualStyleBackColor = True
+        '
+        'History_Status_Button
+        '
+        Me.History_Status_Button.Dock = System.Windows.Forms.DockStyle.Left
+        Me.History_Status_Button.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.History_Status_Button.Font = New System.Drawing.Font("ＭＳ ゴシック", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.History_Status_Button.ForeColor = System.Drawing.Color.White
+        Me.History_Status_Button.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.History_Status_Button.Location = New System.Drawing.Point(206, 0)
+        Me.History_Status_Button.Name = "History_Status_Button"
+        Me.History_Status_Button.Size = New System.Drawing.Size(63, 38)
+        Me.History_Status_Button.TabIndex = 3
+        Me.History_Status_Button.Text = "Active"
+        Me.History_Status_Button.UseVisualStyleBackColor = True
+        '
+        'History_History_Button
+        '
+        Me.History_History_Button.Dock = System.Windows.Forms.DockStyle.Left
+        Me.History_History_Button.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.History_History_Button.Font = New System.Drawing.Font("ＭＳ ゴシック", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.History_History_Button.ForeColor = System.Drawing.Color.White
+        Me.History_History_Button.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.History_History_Button.Location = New System.Drawing.Point(119, 0)
+        Me.History_History_Button.Name = "History_History_Button"
+        Me.History_History_Button.Size = New System.Drawing.Size(87, 38)
+        Me.History_History_Button.TabIndex = 2
+        Me.History_History_Button.Text = "<Changeg>"
+        Me.History_History_Button.UseVisualStyleBackColor = True
+        '
+        'History_Date_Button
+        '
+        Me.History_Date_Button.Dock = System.Windows.Forms.DockStyle.Left
+        Me.History_Date_Button.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.History_Date_Button.Font = New System.Drawing.Font("ＭＳ ゴシック", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.History_Date_Button.ForeColor = System.Drawing.Color.White
+        Me.History_Date_Button.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.History_Date_Button.Location = New System.Drawing.Point(24, 0)
+        Me.History_Date_Button.Name = "History_Date_Button"
+        Me.History_Date_Button.Size = New System.Drawing.Size(95, 38)
+        Me.History_Date_Button.TabIndex = 1
+        Me.History_Date_Button.Text = "yyyy/mm/dd" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "hh:mm:dd"
+        Me.History_Date_Button.UseVisualStyleBackColor = True
+        '
+        'History_Index_Image_Button
+        '
+        Me.History_Index_Image_Button.BackColor = System.Drawing.Color.Black
+        Me.History_Index_Image_Button.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.History_Index_Image_Button.Dock = System.Windows.Forms.DockStyle.Left
+        Me.History_Index_Image_Button.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.History_Index_Image_Button.Location = New System.Drawing.Point(0, 0)
+        Me.History_Index_Image_Button.Name = "History_Index_Image_Button"
+        Me.History_Index_Image_Button.Size = New System.Drawing.Size(24, 38)
+        Me.History_Index_Image_Button.TabIndex = 0
+        Me.History_Index_Image_Button.UseVisualStyleBackColor = False
+        '
+        'History_Index_003_Form
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.Gray
+        Me.ClientSize = New System.Drawing.Size(497, 38)
+        Me.Controls.Add(Me.History_Index_Panel)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "History_Index_003_Form"
+        Me.ShowInTaskbar = False
+        Me.Text = "Friend_Filer_Index_003_Form"
+        Me.History_Index_Panel.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents History_Index_Panel As Panel
+    Friend WithEvents History_File_Button As Button
+    Friend WithEvents History_Status_Button As Button
+    Friend WithEvents History_History_Button As Button
+    Friend WithEvents History_Date_Button As Button
+    Friend WithEvents History_Index_Image_Button As Button
+End Class
