@@ -315,6 +315,18 @@ Module History_Module_Table
     Public dtOption_File_Date As String = ""
     Public dtOption_Proc_Count As Integer = 0
     Public dtOption_Proc_Date As String = ""
+    Public dtOption_Proc_Time As String = ""
+    Public dtOption_Merge_Date As String = ""
+    Public dtOption_Merge_Proc_Count As Integer = 0
+    Public dtOption_Aggregate_Date As String = ""
+    Public dtOption_Aggregate_File_No As Integer = 0
+    Public dtOption_Sum_Master_Path As String = ""
+    Public dtOption_Sum_Master_Date As String = ""
+    Public dtOption_Sum_Master_Date_No As Integer = 0
+    Public dtOption_Sum_Master_File_No As Integer = 0
+    Public dtOption_Sum_Master_Use_Entry As Integer = 0
+    Public dtOption_Old_Master_Date As String = ""
+    Public dtOption_Old_Master_File_No As Integer = 0
 
 #End Region
 
@@ -349,6 +361,7 @@ Module History_Module_Table
     ''' Nothing.
     ''' </summary>
     Public dcProgram_Count As Dummy_Watcher_Data
+    Public dcProgram_Count_Sum As Dummy_Watcher_Data
 
     Public dcWindows_Size_Mode As Integer
     Public dcWindows_Maximized_Height As Integer  '最大化(127)した時の高さ（メニュー実行時)
@@ -908,10 +921,15 @@ Module History_Module_Table
         ' A capital MM means month; lowercase mm would give minutes. The result is always 8 digits
         ' with zero padding, year first, so these values sort correctly as text.
         dtOption_Proc_Date = Format(Now(), "yyyyMMdd")
+        ' The count section is saved on install before any count has been read: it starts today.
+        dcProgram_Count.Watcher_Data = dtOption_Proc_Date
+
+        '色関係の初期化処理
+        Call History_Module_Table_Color_First_Initilaize()
         ' Year, Month and Day are joined as plain numbers with no zero padding. Month 3, day 5
         ' gives 3月5日, not 03月05日, so the length of this text varies. Do not cut it at fixed
         ' positions.
-        dcProgram_YyyyMmDd = (Year(dcProgram_YyyyMmDd_Work)) & "年" & Month(dcProgram_YyyyMmDd_Work) & "月" & (Day(dcProgram_YyyyMmDd_Work)) & "日"
+        dcProgram_YyyyMmDd = (Year(dcProgram_YyyyMmDd_Work)) & "年" & Month(dcProgram_YyyyMmDd_Work) & "月" & (DateAndTime.Day(dcProgram_YyyyMmDd_Work)) & "日"
 
         ' DayOfWeek counts Sunday as 0 through Saturday as 6, and it converts to Integer here. The
         ' Select below covers all seven values, so a weekday suffix is always added.
