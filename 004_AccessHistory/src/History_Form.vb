@@ -704,10 +704,10 @@ Reg_Set_End:
 
         ' An option value past the last image, 34 in the control list or 7 in the folder list,
         ' makes this indexing throw.
-        dtControl_Icon_Check = History_Form.History_Control_ImageList.Images(dtOption_Select_61)
-        dtControl_Icon_Delete = History_Form.History_Control_ImageList.Images(dtOption_Select_62)
-        dtControl_Icon_Hold = History_Form.History_Control_ImageList.Images(dtOption_Select_63)
-        dtControl_Icon_Folder = History_Form.History_Folder_ImageList.Images(dtOption_Select_64)
+        dtControl_Icon_Check = Me.History_Control_ImageList.Images(dtOption_Select_61)
+        dtControl_Icon_Delete = Me.History_Control_ImageList.Images(dtOption_Select_62)
+        dtControl_Icon_Hold = Me.History_Control_ImageList.Images(dtOption_Select_63)
+        dtControl_Icon_Folder = Me.History_Folder_ImageList.Images(dtOption_Select_64)
     End Sub
 
     ''' <summary>

@@ -338,7 +338,7 @@ Module History_Module_Table
         dcProgram_Time_Start = System.DateTime.Now
 
         '実行時間の取得
-        dcProgram_YyyyMmDd = Year(wcTime_Now) & "年" & Month(wcTime_Now) & "月" & Day(wcTime_Now) & "日"
+        dcProgram_YyyyMmDd = Year(wcTime_Now) & "年" & Month(wcTime_Now) & "月" & DateAndTime.Day(wcTime_Now) & "日"
         ' The date text above comes from wcTime_Now with no zero padding, so month 3 day 7 reads
         ' "3月7日" and the text length varies. This Select then adds the weekday in full-width
         ' parentheses. CInt turns the day into an Integer that matches the DayOfWeek cases. All

@@ -686,7 +686,7 @@ Public Class History_Watcher_Form
             Select Case dtOption_Select_53
                 Case 0
                     ' ***** Check Option 53 
-                    pcChk_Str = Left(dtWatcher_List_Add.Path, dcProgram_Home_Dir_Len + 1)
+                    pcChk_Str = Strings.Left(dtWatcher_List_Add.Path, dcProgram_Home_Dir_Len + 1)
                     If dcProgram_Home_Dir & "\" = pcChk_Str Then
                         Exit Sub
                     End If
@@ -825,7 +825,7 @@ Public Class History_Watcher_Form
             Select Case dtOption_Select_53
                 Case 0
                     ' ***** Check Option 53 
-                    pcChk_Str = Left(dtWatcher_List_Add.Path, dcProgram_Home_Dir_Len + 1)
+                    pcChk_Str = Strings.Left(dtWatcher_List_Add.Path, dcProgram_Home_Dir_Len + 1)
                     If dcProgram_Home_Dir & "\" = pcChk_Str Then
                         Exit Sub
                     End If
@@ -929,7 +929,7 @@ Public Class History_Watcher_Form
             Select Case dtOption_Select_53
                 Case 0
                     ' ***** Check Option 53 
-                    pcChk_Str = Left(dtWatcher_List_Add.Path, dcProgram_Home_Dir_Len + 1)
+                    pcChk_Str = Strings.Left(dtWatcher_List_Add.Path, dcProgram_Home_Dir_Len + 1)
                     If dcProgram_Home_Dir & "\" = pcChk_Str Then
                         Exit Sub
                     End If
@@ -1043,7 +1043,7 @@ Public Class History_Watcher_Form
             Select Case dtOption_Select_53
                 Case 0
                     ' ***** Check Option 53 
-                    pcChk_Str = Left(dtWatcher_List_Add.Path, dcProgram_Home_Dir_Len + 1)
+                    pcChk_Str = Strings.Left(dtWatcher_List_Add.Path, dcProgram_Home_Dir_Len + 1)
                     If dcProgram_Home_Dir & "\" = pcChk_Str Then
                         Exit Sub
                     End If

@@ -1,0 +1,156 @@
+Imports System.IO
+Imports System.Reflection
+Imports Microsoft.Win32
+Imports Access_History
+Imports Access_History.History_Module_Table
+Imports Access_History.History_Module_Registry_Process
+
+''' <summary>
+''' Starts Access_History (004) once, as its own default instance, behind the registered state
+''' written into the scratch registry; its home folder is the stored one (option 129).
+''' </summary>
+Public Class Access_History_Started
+    Implements IDisposable
+
+    Public ReadOnly Home As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "access_history_home")
+    Public ReadOnly Watched As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "watched")
+    Public ReadOnly Start_Message_Seen As Boolean
+    Public ReadOnly Form As History_Form
+
+    Public Sub New()
+        Application.DoEvents()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
+        For Each wkDir In {Home, Watched}
+            If Directory.Exists(wkDir) Then Directory.Delete(wkDir, True)
+            Directory.CreateDirectory(wkDir)
+        Next
+        ' The registered state and the home folder, through the program's own save routines.
+        History_Module_Table_Sub_First_Initilaize()
+        History_Module_Registry_Initilaize()
+        dcProgram_Reg_Version = dcProgram_Version
+        dcProgram_Reg_Revision = dcProgram_Revision
+        dcProgram_Reg_Key_Version = dcProgram_key_Version
+        dcProgram_Reg_Key_Number = dcProgram_key_Number
+        dtOption_Select_00 = 1 : dtOption_Select_18 = 1 : dtOption_Select_19 = 1
+        dtOption_Select_129 = 1
+        dtOption_Home_Dir = Home
+        History_Module_Registry_Sub_Version_Save()
+        History_Module_Registry_Sub_Registry_Save()
+        History_Module_Registry_Sub_Registry_Color_Save()
+        Directory.CreateDirectory(Path.Combine(Home, "Watcher"))
+        File.WriteAllText(Path.Combine(Home, "Watcher", "History_Watcher_Master.watch"),
+            "dtWatcher_Make_Date ," & Format(Now, "yyyyMMdd") & vbCrLf &
+            "dtWatcher_Status    ,A" & vbCrLf & "dtWatcher_Sub_Folder,S" & vbCrLf & "dtWatcher_File_Mode ,A" & vbCrLf &
+            "dtWatcher_Buffrt    ,8192" & vbCrLf & "dtWatcher_Path      ," & Watched & vbCrLf & "dtWatcher_Data_Ended,1" & vbCrLf)
+
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Message_Time_Form)(Sub(f) f.Close())
+            Form = Global.Access_History.My.MyProject.Forms.History_Form
+            Form.Show()
+            Start_Message_Seen = answers.Pending = 0
+        End Using
+    End Sub
+
+    ''' <summary>Sends a key to the bar's own key handler.</summary>
+    Public Sub Key(wkKeys As Keys)
+        GetType(History_Form).GetMethod("History_Form_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {Form, New KeyEventArgs(wkKeys)})
+    End Sub
+
+    Public Shared Sub Pump(wkUntil As Func(Of Boolean), Optional wkSeconds As Integer = 10)
+        Dim wkEnd = Now.AddSeconds(wkSeconds)
+        While Not wkUntil() AndAlso Now < wkEnd
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Global.Access_History.My.MyProject.Forms.History_Watcher_Form.History_Watcher_Stop()
+        Form.Hide()
+    End Sub
+End Class
+
+Public Class Access_History_Tests
+    Implements IClassFixture(Of Access_History_Started)
+
+    Private ReadOnly wkApp As Access_History_Started
+
+    Public Sub New(wkStarted As Access_History_Started)
+        wkApp = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub Start_Passes_The_Gate_Creates_The_Folders_And_Shows_The_Bar()
+        Assert.Equal("SETUP END", dcProgram_key_Status)
+        Assert.True(wkApp.Start_Message_Seen)
+        For Each wkName In {"Proc", "Temp", "Watcher", "History"}
+            Assert.True(Directory.Exists(Path.Combine(wkApp.Home, wkName)), wkName)
+        Next
+        Assert.Equal(New Size(180, 30), wkApp.Form.Size)
+        Assert.True(wkApp.Form.History_NotifyIcon.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub A_File_Created_In_A_Watched_Folder_Ends_As_A_History_Row()
+        Dim wkFile = Path.Combine(wkApp.Watched, "note.txt")
+        File.WriteAllText(wkFile, "x")
+        Access_History_Started.Pump(Function() dtWatcher_List_Use_Entry > 0)
+        Global.Access_History.My.MyProject.Forms.History_Watcher_Form.History_Watcher_Buffer_Check()
+        Dim wkHistory = Directory.GetFiles(Path.Combine(wkApp.Home, "History"), "History_Master_*.history")
+        Dim wkLines = wkHistory.SelectMany(Function(f) File.ReadAllLines(f)).ToArray()
+        Assert.Contains(wkLines, Function(l) l.EndsWith(",F,A,<Created>," & wkFile) OrElse l.EndsWith(",F,A,<Created+Changed>," & wkFile))
+        Assert.Contains(wkLines, Function(l) l.StartsWith("dtHistory_Ended : "))
+    End Sub
+
+    <Fact>
+    Public Sub Alt_Q_Pauses_And_Resumes_Watching()
+        wkApp.Key(Keys.Alt Or Keys.Q)
+        Assert.Equal("Ended", dtWatcher_Proc_Request)
+        File.WriteAllText(Path.Combine(wkApp.Watched, "paused.txt"), "x")
+        Access_History_Started.Pump(Function() False, 2)
+        Assert.Equal(0, dtWatcher_List_Use_Entry)
+        wkApp.Key(Keys.Alt Or Keys.Q)
+        Assert.Equal("Start", dtWatcher_Proc_Request)
+    End Sub
+
+    <Fact>
+    Public Sub V_Writes_The_Log_Into_Temp()
+        wkApp.Key(Keys.V)
+        Assert.True(File.Exists(Path.Combine(wkApp.Home, "Temp", "Access_History_Log_" & Format(Now, "yyyyMMdd") & ".txt")))
+    End Sub
+
+    <Fact>
+    Public Sub Tray_Click_Shows_The_Hidden_Bar()
+        wkApp.Form.Hide()
+        GetType(History_Form).GetMethod("History_NotifyIcon_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkApp.Form, {wkApp.Form, EventArgs.Empty})
+        Assert.True(wkApp.Form.Visible)
+    End Sub
+
+    ''' <summary>Mono may name a program it starts after itself: the command line tells it.</summary>
+    Private Shared Function Command_Line(wkProcess As Process) As String
+        Try
+            Return File.ReadAllText("/proc/" & wkProcess.Id & "/cmdline")
+        Catch ex As IOException
+            Return ""
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub Help_Menu_Starts_The_Key_Help_Program()
+        Dim wkExe = Path.Combine(wkApp.Home, "Access_History_Key_Help.exe")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Access_History_Key_Help.exe"), wkExe, True)
+        Dim wkBefore = Process.GetProcesses().Select(Function(p) p.Id).ToList()
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Left_Menu_Form)(Sub(f) f.History_Menu_Button_004.PerformClick())
+            wkApp.Key(Keys.Shift Or Keys.H)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Dim wkStarted As Process = Nothing
+        Access_History_Started.Pump(Function()
+                                        wkStarted = Process.GetProcesses().FirstOrDefault(Function(p) Not wkBefore.Contains(p.Id) AndAlso Command_Line(p).Contains("Access_History_Key_Help.exe"))
+                                        Return wkStarted IsNot Nothing
+                                    End Function)
+        Assert.NotNull(wkStarted)
+        wkStarted.Kill()
+    End Sub
+End Class
