@@ -1248,7 +1248,7 @@ Reg_Set_End:
 
     Private Sub History_Process_Kill_Proc()
         Dim bb1 As Process() = Process.GetProcessesByName("Access_History_View")
-        Dim bb2 As Process() = Process.GetProcessesByName("Access_History_Menu")
+        Dim bb2 As Process() = Process.GetProcessesByName("Access_History_Filer")
 
         Dim p1 As Process
         For Each p1 In bb1
@@ -1324,7 +1324,7 @@ Reg_Set_End:
     ''' </summary>
     Private Sub History_Form_Index_Process_Check()
         Dim router1 As Process() = Process.GetProcessesByName("Access_History_View")
-        Dim router2 As Process() = Process.GetProcessesByName("Access_History_Menu")
+        Dim router2 As Process() = Process.GetProcessesByName("Access_History_Filer")
         Dim ii As Int16 = 0
         Dim jj As Int16 = 0
 
@@ -1356,7 +1356,7 @@ Reg_Set_End:
         History_Form_Index_Process_Check()
 
         ' Only one viewer or menu process may run. A running Access_History_View or
-        ' Access_History_Menu blocks the start and shows a warning.
+        ' Access_History_Filer blocks the start and shows a warning.
         If dcProgram_Histry_Index_Check = "Index" Then
             dtShort_Msg_Width = 350
             Select Case Me.Visible

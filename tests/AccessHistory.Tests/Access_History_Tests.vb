@@ -127,7 +127,7 @@ Public Class Access_History_Tests
     End Sub
 
     ''' <summary>Mono may name a program it starts after itself: the command line tells it.</summary>
-    Private Shared Function Command_Line(wkProcess As Process) As String
+    Friend Shared Function Command_Line(wkProcess As Process) As String
         Try
             Return File.ReadAllText("/proc/" & wkProcess.Id & "/cmdline")
         Catch ex As IOException
@@ -152,5 +152,113 @@ Public Class Access_History_Tests
                                     End Function)
         Assert.NotNull(wkStarted)
         wkStarted.Kill()
+    End Sub
+
+    ''' <summary>Puts a program in the home folder under the given name, runs the key, and returns the command line it started.</summary>
+    Private Function Started_By(wkKeys As Keys, wkExe As String) As String
+        Return Started_By(Sub() wkApp.Key(wkKeys), wkExe)
+    End Function
+
+    Private Function Started_By(wkAction As Action, wkExe As String) As String
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Access_History_Key_Help.exe"), Path.Combine(wkApp.Home, wkExe), True)
+        Dim wkBefore = Process.GetProcesses().Select(Function(p) p.Id).ToList()
+        wkAction()
+        Dim wkLine As String = Nothing
+        Access_History_Started.Pump(Function()
+                                        For Each p In Process.GetProcesses().Where(Function(q) Not wkBefore.Contains(q.Id))
+                                            Dim wkCmd = Access_History_Tests.Command_Line(p)
+                                            If wkCmd.Contains(wkExe) Then wkLine = wkCmd : p.Kill() : Return True
+                                        Next
+                                        Return False
+                                    End Function)
+        Return wkLine
+    End Function
+
+    <Fact>
+    Public Sub Alt_3_Shows_The_History_In_The_Filer_Or_The_Viewer_As_Option_27_Says()
+        dtOption_Select_27 = 0
+        Assert.Contains("Master", Started_By(Keys.Alt Or Keys.D3, "Access_History_Filer.exe"))
+        dtOption_Select_27 = 1
+        Assert.Contains("Sum_Master", Started_By(Keys.Alt Or Keys.D4, "Access_History_View.exe"))
+    End Sub
+
+    <Fact>
+    Public Sub Alt_M_Starts_The_Merge()
+        Assert.Contains("Merge", Started_By(Keys.Alt Or Keys.M, "Access_History_Merge.exe"))
+    End Sub
+
+    <Fact>
+    Public Sub Process_Timer_Starts_The_Merge_Once_Option_12_History_Files_Wait()
+        Dim wkHistory = Path.Combine(wkApp.Home, "History")
+        Dim wkTick = GetType(History_Form).GetMethod("History_Proc_Timer_Tick", BindingFlags.Instance Or BindingFlags.NonPublic)
+        For wkNo = 1 To dtOption_Select_12
+            File.WriteAllText(Path.Combine(wkHistory, "History_Master_20260101_000000_01_" & wkNo.ToString("000") & ".history"), "")
+        Next
+        dtHistory_Form_Proc_Mode = "File"
+        Assert.Contains("Merge", Started_By(Sub() wkTick.Invoke(wkApp.Form, {wkApp.Form, EventArgs.Empty}), "Access_History_Merge.exe"))
+        For Each wkFile In Directory.GetFiles(wkHistory, "History_Master_20260101_*")
+            File.Delete(wkFile)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Alt_Z_Shows_The_Resource_Status()
+        Dim wkText As String = Nothing
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Message_Time_Form)(Sub(f)
+                                                             wkText = f.History_Msg_Label.Text
+                                                             f.Close()
+                                                         End Sub)
+            wkApp.Key(Keys.Alt Or Keys.Z)
+        End Using
+        Assert.Contains("物理メモリ使用量", wkText)
+    End Sub
+
+    <Fact>
+    Public Sub Option_111_Adds_The_Debug_Panel_To_The_Right_Menu()
+        dtOption_Select_111 = 1
+        Try
+            Right_Menu_Entry_Opens(Of History_Debug_Form)("History_Menu_Button_007")
+        Finally
+            dtOption_Select_111 = 0
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Option_125_Shows_Each_Key_In_The_Key_Display()
+        dtOption_Select_125 = 1
+        Try
+            wkApp.Key(Keys.V)
+            Dim wkShown = Application.OpenForms.OfType(Of History_Key_Form).Single()
+            Assert.Equal("V", wkShown.History_Key_001_Button.Text)
+        Finally
+            dtOption_Select_125 = 0
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub F1_Hides_And_Shows_The_Bar()
+        Dim wkShown = wkApp.Form.Visible
+        wkApp.Key(Keys.F1)
+        Assert.NotEqual(wkShown, wkApp.Form.Visible)
+        wkApp.Key(Keys.F1)
+        Assert.Equal(wkShown, wkApp.Form.Visible)
+    End Sub
+
+    Private Sub Right_Menu_Entry_Opens(Of T As Form)(wkButton As String)
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Left_Menu_Form)(Sub(f) DirectCast(f.Controls.Find(wkButton, True)(0), Button).PerformClick()) _
+                   .Answer(Of T)(Sub(f) f.Close())
+            wkApp.Key(Keys.Alt Or Keys.D2)
+            Assert.Equal(0, answers.Pending)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Right_Menu_Opens_Each_Option_Screen()
+        Right_Menu_Entry_Opens(Of History_Option_Watcher_Form)("History_Menu_Button_001")
+        Right_Menu_Entry_Opens(Of History_Watcher_Folder_Form)("History_Menu_Button_002")
+        Right_Menu_Entry_Opens(Of History_Option_Extension_Form)("History_Menu_Button_003")
+        Right_Menu_Entry_Opens(Of History_Option_Deterrence_Form)("History_Menu_Button_004")
     End Sub
 End Class
