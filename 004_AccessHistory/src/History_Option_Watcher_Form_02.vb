@@ -117,7 +117,7 @@ Partial Public Class History_Option_Watcher_Form
     '----------------------------------------------------------------------------
     'Back_RadioButton_7_Black
     '----------------------------------------------------------------------------
-    Private Sub History_Option_Back_RadioButton_7_Black_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Back_RadioButton_7_Black_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles History_Option_Back_RadioButton_7_Black.CheckedChanged
 
         ' Only the newly checked button applies its color, so clearing the previous button leaves
         ' the new choice in place.
@@ -146,7 +146,7 @@ Partial Public Class History_Option_Watcher_Form
     '----------------------------------------------------------------------------
     'Back_RadioButton_40_DimGray
     '----------------------------------------------------------------------------
-    Private Sub History_Option_Back_RadioButton_40_DimGray_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Back_RadioButton_40_DimGray_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles History_Option_Back_RadioButton_40_DimGray.CheckedChanged
 
         If History_Option_Back_RadioButton_40_DimGray.Checked = True Then
 
@@ -166,7 +166,7 @@ Partial Public Class History_Option_Watcher_Form
     '----------------------------------------------------------------------------
     'Back_RadioButton_49_Indigo
     '----------------------------------------------------------------------------
-    Private Sub History_Option_Back_RadioButton_49_Indigo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Back_RadioButton_49_Indigo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles History_Option_Back_RadioButton_49_Indigo.CheckedChanged
 
         If History_Option_Back_RadioButton_49_Indigo.Checked = True Then
 
@@ -186,7 +186,7 @@ Partial Public Class History_Option_Watcher_Form
     '----------------------------------------------------------------------------
     'Back_RadioButton_88_Navy
     '----------------------------------------------------------------------------
-    Private Sub History_Option_Back_RadioButton_88_Navy_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Back_RadioButton_88_Navy_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles History_Option_Back_RadioButton_88_Navy.CheckedChanged
 
         If History_Option_Back_RadioButton_88_Navy.Checked = True Then
 
@@ -206,7 +206,7 @@ Partial Public Class History_Option_Watcher_Form
     '----------------------------------------------------------------------------
     'Back_RadioButton_101_Peru
     '----------------------------------------------------------------------------
-    Private Sub History_Option_Back_RadioButton_101_Peru_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Back_RadioButton_101_Peru_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles History_Option_Back_RadioButton_101_Peru.CheckedChanged
 
         If History_Option_Back_RadioButton_101_Peru.Checked = True Then
 
@@ -226,7 +226,7 @@ Partial Public Class History_Option_Watcher_Form
     '----------------------------------------------------------------------------
     'Back_RadioButton_118_SlateGray
     '----------------------------------------------------------------------------
-    Private Sub History_Option_Back_RadioButton_118_SlateGray_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Back_RadioButton_118_SlateGray_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles History_Option_Back_RadioButton_118_SlateGray.CheckedChanged
 
         If History_Option_Back_RadioButton_118_SlateGray.Checked = True Then
 
@@ -250,7 +250,7 @@ Partial Public Class History_Option_Watcher_Form
     '----------------------------------------------------------------------------
     'Folder_Icon   History_Option_Folder_Icon_Button
     '----------------------------------------------------------------------------
-    Private Sub History_Option_Folder_Icon_01_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Folder_Icon_01_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Folder_Icon_01_Button.Click
 
         ' Folder icons come from History_Folder_ImageList, positions 0 to 4, one per button. That
         ' list must hold at least five images, or the indexer throws ArgumentOutOfRangeException
@@ -265,7 +265,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Folder_Icon_02_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Folder_Icon_02_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Folder_Icon_02_Button.Click
 
         dtOption_Select_64 = 1
 
@@ -275,7 +275,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Folder_Icon_03_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Folder_Icon_03_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Folder_Icon_03_Button.Click
 
         dtOption_Select_64 = 2
 
@@ -285,7 +285,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Folder_Icon_04_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Folder_Icon_04_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Folder_Icon_04_Button.Click
 
         dtOption_Select_64 = 3
 
@@ -295,7 +295,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Folder_Icon_05_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Folder_Icon_05_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Folder_Icon_05_Button.Click
 
         dtOption_Select_64 = 4
 
@@ -308,7 +308,7 @@ Partial Public Class History_Option_Watcher_Form
     '----------------------------------------------------------------------------
     'Folder_Select    History_Option_Folder_Select_Button
     '----------------------------------------------------------------------------
-    Private Sub History_Option_Folder_Select_01_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Folder_Select_01_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Folder_Select_01_Button.Click
 
         ' The select, caution and delete icons share History_Control_ImageList in separate blocks:
         ' select uses 5 to 9, caution 15 to 19 and delete 25 to 29. The stored value is the list
@@ -323,7 +323,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Folder_Select_02_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Folder_Select_02_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Folder_Select_02_Button.Click
 
         dtOption_Select_61 = 6
 
@@ -333,7 +333,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Folder_Select_03_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Folder_Select_03_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Folder_Select_03_Button.Click
 
         dtOption_Select_61 = 7
 
@@ -343,7 +343,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Folder_Select_04_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Folder_Select_04_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Folder_Select_04_Button.Click
 
         dtOption_Select_61 = 8
 
@@ -353,7 +353,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Folder_Select_05_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Folder_Select_05_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Folder_Select_05_Button.Click
 
         dtOption_Select_61 = 9
 
@@ -366,7 +366,7 @@ Partial Public Class History_Option_Watcher_Form
     '----------------------------------------------------------------------------
     'Folder_Caution    History_Option_Caution_Button
     '----------------------------------------------------------------------------
-    Private Sub History_Option_Caution_01_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Caution_01_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Caution_01_Button.Click
 
         ' Caution choices use positions 15 to 19 of the control list. The chosen image goes to
         ' dtControl_Icon_Hold, while the index stays in dtOption_Select_63.
@@ -378,7 +378,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Caution_02_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Caution_02_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Caution_02_Button.Click
 
         dtOption_Select_63 = 16
 
@@ -388,7 +388,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Caution_03_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Caution_03_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Caution_03_Button.Click
 
         dtOption_Select_63 = 17
 
@@ -398,7 +398,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Caution_04_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Caution_04_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Caution_04_Button.Click
 
         dtOption_Select_63 = 18
 
@@ -408,7 +408,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Caution_05_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Caution_05_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Caution_05_Button.Click
 
         dtOption_Select_63 = 19
 
@@ -421,7 +421,7 @@ Partial Public Class History_Option_Watcher_Form
     '----------------------------------------------------------------------------
     'Folder_Delete    History_Option_Delete_Button
     '----------------------------------------------------------------------------
-    Private Sub History_Option_Delete_01_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Delete_01_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Delete_01_Button.Click
 
         ' Delete choices use positions 25 to 29, the highest these handlers reach, so the control
         ' list needs at least 30 images for every delete button to work.
@@ -433,7 +433,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Delete_02_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Delete_02_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Delete_02_Button.Click
 
         dtOption_Select_62 = 26
 
@@ -443,7 +443,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Delete_03_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Delete_03_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Delete_03_Button.Click
 
         dtOption_Select_62 = 27
 
@@ -453,7 +453,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Delete_04_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Delete_04_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Delete_04_Button.Click
 
         dtOption_Select_62 = 28
 
@@ -463,7 +463,7 @@ Partial Public Class History_Option_Watcher_Form
 
     End Sub
 
-    Private Sub History_Option_Delete_05_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub History_Option_Delete_05_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Option_Delete_05_Button.Click
 
         dtOption_Select_62 = 29
 

@@ -237,6 +237,80 @@ Public Class Access_History_Tests
     End Sub
 
     <Fact>
+    Public Sub Watched_Folders_Are_Added_Moved_Saved_Watched_And_Deleted()
+        Dim wkNew = Path.Combine(wkApp.Home, "more")
+        Directory.CreateDirectory(wkNew)
+        Dim wkWatch = Path.Combine(wkApp.Home, "Watcher", "History_Watcher_Master.watch")
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Left_Menu_Form)(Sub(f) f.History_Menu_Button_002.PerformClick()) _
+                   .Answer(Of History_Watcher_Folder_Form)(Sub(f) f.History_Watcher_Folder_Add_Button.PerformClick()) _
+                   .Answer(Of History_Watcher_Add_Folder_Form)(Sub(f)
+                                                                   f.History_Watcher_Folder_Add_Sub_CheckBox.Checked = True
+                                                                   f.History_Watcher_Folder_Add_DirListBox.Path = wkApp.Home
+                                                                   f.History_Watcher_Folder_Add_DirListBox.SelectedIndex = f.History_Watcher_Folder_Add_DirListBox.Items.IndexOf("  more")
+                                                                   f.History_Watcher_Folder_Add_Button.PerformClick()
+                                                                   f.History_Watcher_Folder_Add_Close_Button.PerformClick()
+                                                               End Sub) _
+                   .Answer(Of History_Watcher_Folder_Form)(Sub(f)
+                                                               Dim wkLast = f.History_Watcher_Folder_ListView.Items.Count - 1
+                                                               f.History_Watcher_Folder_ListView.Items(wkLast).Selected = True
+                                                               f.History_Watcher_Buff_32768_RadioButton.Checked = True
+                                                               f.History_Watcher_Folder_ListView.Items(wkLast).Selected = True
+                                                               f.History_Watcher_Folder_Up_Button.PerformClick()
+                                                               f.History_Watcher_Folder_Term_Button.PerformClick()
+                                                           End Sub)
+            wkApp.Key(Keys.Alt Or Keys.D2)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Dim wkSaved = File.ReadAllText(wkWatch)
+        Assert.Contains("dtWatcher_Sub_Folder,S" & vbCrLf & "dtWatcher_File_Mode ,A", wkSaved)
+        Assert.Contains("dtWatcher_Buffrt    ,32768" & vbCrLf & "dtWatcher_Path      ," & wkNew, wkSaved)
+        Assert.True(wkSaved.IndexOf(wkNew) < wkSaved.IndexOf(wkApp.Watched), "moved up")
+
+        File.WriteAllText(Path.Combine(wkNew, "seen.txt"), "x")
+        Access_History_Started.Pump(Function() dtWatcher_List_Use_Entry > 0)
+        Assert.Contains(Enumerable.Range(0, dtWatcher_List_Use_Entry).Select(Function(i) dtWatcher_List(i).Path), Function(p) p.EndsWith("seen.txt"))
+
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Left_Menu_Form)(Sub(f) f.History_Menu_Button_002.PerformClick()) _
+                   .Answer(Of History_Watcher_Folder_Form)(Sub(f)
+                                                               f.History_Watcher_Folder_ListView.Items(0).Selected = True
+                                                               f.History_Watcher_Folder_Delete_Button.PerformClick()
+                                                               f.History_Watcher_Folder_Term_Button.PerformClick()
+                                                           End Sub)
+            wkApp.Key(Keys.Alt Or Keys.D2)
+        End Using
+        Assert.DoesNotContain(wkNew, File.ReadAllText(wkWatch))
+    End Sub
+
+    <Fact>
+    Public Sub Options_Are_Saved_To_The_Registry_And_Used()
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick()) _
+                   .Answer(Of History_Option_Watcher_Form)(Sub(f)
+                                                               f.History_Option_Back_RadioButton_88_Navy.Checked = True
+                                                               ' A button is clicked only while its tab page is shown.
+                                                               Dim wkPage = f.History_Option_Folder_Icon_03_Button.Parent
+                                                               While Not TypeOf wkPage Is TabPage
+                                                                   wkPage = wkPage.Parent
+                                                               End While
+                                                               f.History_Option_TabControl.SelectedTab = DirectCast(wkPage, TabPage)
+                                                               f.History_Option_Folder_Icon_03_Button.PerformClick()
+                                                               f.History_Option_Caution_02_Button.PerformClick()
+                                                               f.History_Option_History_View_RadioButton.Checked = True
+                                                               f.History_Option_History_Day_NumericUpDown.Value = 20
+                                                               f.History_Menu_Term_Button.PerformClick()
+                                                           End Sub)
+            wkApp.Key(Keys.Alt Or Keys.D2)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Using wkKey = Registry.CurrentUser.OpenSubKey("Software\Access_History\Access_History_0200\Option_Section")
+            Assert.Equal({3, 2, 16, 1, 20}, {"60", "64", "63", "27", "09"}.Select(Function(n) CInt(wkKey.GetValue("dtOption_Select_" & n))).ToArray())
+        End Using
+        Assert.Equal(Color.Navy, wkApp.Form.BackColor)
+    End Sub
+
+    <Fact>
     Public Sub F1_Hides_And_Shows_The_Bar()
         Dim wkShown = wkApp.Form.Visible
         wkApp.Key(Keys.F1)
