@@ -1800,15 +1800,15 @@ Reg_Set_End:
     Private Sub History_Menu_Folder_Add_And_Delete()
         dtHistory_Form_Menu_Mode = "Folder"
 
-        ' Watching keeps running while the folder dialog is open. It is stopped and restarted
-        ' after the dialog closes.
+        ' Watching stops before the folder dialog can reorder or delete entries, since each
+        ' watcher is found by its entry's position; it restarts after the dialog closes.
+        History_Watcher_Stop()
         History_Watcher_Folder_Form.ShowDialog()
 
         History_Watcher_Folder_Form.Dispose()
 
         '----- 監視抑止時間帯のチェック
 
-        History_Watcher_Stop()
 
         History_Module_Timer_Process.History_Module_Watcher_Skip_Time_Date_Check()
         History_Module_Timer_Process.History_Module_Watcher_Skip_Time_Check()

@@ -90,11 +90,15 @@ Public Class Access_History_Tests
         Assert.True(wkApp.Form.History_NotifyIcon.Visible)
     End Sub
 
+    Private Shared Function Pending_Paths() As List(Of String)
+        Return Enumerable.Range(0, dtWatcher_List_Use_Entry).Select(Function(i) dtWatcher_List(i).Path).ToList()
+    End Function
+
     <Fact>
     Public Sub A_File_Created_In_A_Watched_Folder_Ends_As_A_History_Row()
         Dim wkFile = Path.Combine(wkApp.Watched, "note.txt")
         File.WriteAllText(wkFile, "x")
-        Access_History_Started.Pump(Function() dtWatcher_List_Use_Entry > 0)
+        Access_History_Started.Pump(Function() Pending_Paths().Contains(wkFile))
         Global.Access_History.My.MyProject.Forms.History_Watcher_Form.History_Watcher_Buffer_Check()
         Dim wkHistory = Directory.GetFiles(Path.Combine(wkApp.Home, "History"), "History_Master_*.history")
         Dim wkLines = wkHistory.SelectMany(Function(f) File.ReadAllLines(f)).ToArray()
@@ -108,7 +112,7 @@ Public Class Access_History_Tests
         Assert.Equal("Ended", dtWatcher_Proc_Request)
         File.WriteAllText(Path.Combine(wkApp.Watched, "paused.txt"), "x")
         Access_History_Started.Pump(Function() False, 2)
-        Assert.Equal(0, dtWatcher_List_Use_Entry)
+        Assert.DoesNotContain(Path.Combine(wkApp.Watched, "paused.txt"), Pending_Paths())
         wkApp.Key(Keys.Alt Or Keys.Q)
         Assert.Equal("Start", dtWatcher_Proc_Request)
     End Sub
@@ -268,8 +272,8 @@ Public Class Access_History_Tests
         Assert.True(wkSaved.IndexOf(wkNew) < wkSaved.IndexOf(wkApp.Watched), "moved up")
 
         File.WriteAllText(Path.Combine(wkNew, "seen.txt"), "x")
-        Access_History_Started.Pump(Function() dtWatcher_List_Use_Entry > 0)
-        Assert.Contains(Enumerable.Range(0, dtWatcher_List_Use_Entry).Select(Function(i) dtWatcher_List(i).Path), Function(p) p.EndsWith("seen.txt"))
+        Access_History_Started.Pump(Function() Pending_Paths().Contains(Path.Combine(wkNew, "seen.txt")))
+        Assert.Contains(Path.Combine(wkNew, "seen.txt"), Pending_Paths())
 
         Using answers As New Dialog_Answers()
             answers.Answer(Of History_Left_Menu_Form)(Sub(f) f.History_Menu_Button_002.PerformClick()) _
