@@ -315,6 +315,64 @@ Public Class Access_History_Tests
     End Sub
 
     <Fact>
+    Public Sub Extension_Table_Pairs_An_Extension_With_Its_Program()
+        Dim wkApps = Path.Combine(wkApp.Home, "apps")
+        Directory.CreateDirectory(wkApps)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Access_History_Key_Help.exe"), Path.Combine(wkApps, "viewer.exe"), True)
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Left_Menu_Form)(Sub(f) f.History_Menu_Button_003.PerformClick()) _
+                   .Answer(Of History_Option_Extension_Form)(Sub(f)
+                                                                 f.History_Ext_Add_Kaku_TextBox.Text = "*.zzq"
+                                                                 f.History_Ext_Add_Comment_TextBox.Text = "test"
+                                                                 f.History_Ext_Add_Kaku_Button.PerformClick()
+                                                                 f.History_Ext_ListBox.SelectedIndex = dtExtension_Data_Use_Entry - 1
+                                                                 f.History_Ext_App_Add_Button.PerformClick()
+                                                                 f.History_Search_DirListBox.Path = wkApp.Home
+                                                                 f.History_Search_DirListBox.SelectedIndex = f.History_Search_DirListBox.Items.IndexOf("  apps")
+                                                                 f.History_Menu_Exe_FileListBox.SelectedIndex = f.History_Menu_Exe_FileListBox.Items.IndexOf("viewer.exe")
+                                                                 f.History_Exe_Update_Button.PerformClick()
+                                                                 f.History_Menu_Exe_Term_Button.PerformClick()
+                                                             End Sub)
+            wkApp.Key(Keys.Alt Or Keys.D2)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Dim wkSaved = File.ReadAllText(Path.Combine(wkApp.Home, "Proc", "Extension_Data.txt"))
+        Assert.Contains("dtExtension_Kaku    ,*.zzq" & vbCrLf & "dtExtension_Program ,viewer.exe" & vbCrLf & "dtExtension_Path    ," & wkApps & "\viewer.exe", wkSaved)
+    End Sub
+
+    <Fact>
+    Public Sub Quiet_Hours_Are_Saved_And_Pause_Watching_While_They_Last()
+        Dim wkSkip = Path.Combine(wkApp.Home, "Watcher", "History_Watcher_Master.skip")
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Left_Menu_Form)(Sub(f) f.History_Menu_Button_004.PerformClick()) _
+                   .Answer(Of History_Option_Deterrence_Form)(Sub(f)
+                                                                  f.History_Deterrence_Day_RadioButton.Checked = True
+                                                                  f.History_Deterrence_Form_DateTimePicker.Value = Now.AddMinutes(-30)
+                                                                  f.History_Deterrence_To_DateTimePicker.Value = Now.AddMinutes(30)
+                                                                  f.History_Deterrence_Add_Button.PerformClick()
+                                                                  f.History_Menu_Term_Button.PerformClick()
+                                                              End Sub)
+            wkApp.Key(Keys.Alt Or Keys.D2)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Assert.Contains("dtWatcher_S_Type    ,0", File.ReadAllText(wkSkip))
+        Assert.Equal("Skip", dtWatcher_Time_Check)
+        Assert.Equal("Ended", dtWatcher_Proc_Request)
+
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Left_Menu_Form)(Sub(f) f.History_Menu_Button_004.PerformClick()) _
+                   .Answer(Of History_Option_Deterrence_Form)(Sub(f)
+                                                                  f.History_Deterrence_ListView.Items(0).Selected = True
+                                                                  f.History_Deterrence_Delete_Button.PerformClick()
+                                                                  f.History_Menu_Term_Button.PerformClick()
+                                                              End Sub)
+            wkApp.Key(Keys.Alt Or Keys.D2)
+        End Using
+        Assert.False(File.Exists(wkSkip))
+        Assert.Equal("Start", dtWatcher_Proc_Request)
+    End Sub
+
+    <Fact>
     Public Sub F1_Hides_And_Shows_The_Bar()
         Dim wkShown = wkApp.Form.Visible
         wkApp.Key(Keys.F1)
