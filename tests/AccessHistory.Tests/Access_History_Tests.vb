@@ -373,6 +373,23 @@ Public Class Access_History_Tests
     End Sub
 
     <Fact>
+    Public Sub Aggregate_Menu_Writes_The_Param_File_And_Starts_The_Aggregate_Viewer()
+        Dim wkMaster = Path.Combine(wkApp.Home, "History", "History_Aggregate_Master_202612.Master_Aggregate")
+        File.WriteAllText(wkMaster, "")
+        Dim wkLine As String
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Menu_Form)(Sub(f)
+                                                               f.dtHistory_Aggregate_ComboBox.SelectedIndex = 1
+                                                               f.dtHistory_Aggregate_Proc_Button.PerformClick()
+                                                           End Sub)
+            wkLine = Started_By(Keys.Alt Or Keys.X, "Access_History_Aggregate_View.exe")
+        End Using
+        Assert.NotNull(wkLine)
+        Assert.Matches("dtAggregate_Path    ,.*History_Aggregate_Master_202612\.Master_Aggregate", File.ReadAllText(Path.Combine(wkApp.Home, "Proc", "Access_History_Aggregate_Proc.Param")))
+        File.Delete(wkMaster)
+    End Sub
+
+    <Fact>
     Public Sub F1_Hides_And_Shows_The_Bar()
         Dim wkShown = wkApp.Form.Visible
         wkApp.Key(Keys.F1)
