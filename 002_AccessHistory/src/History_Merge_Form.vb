@@ -293,7 +293,7 @@ Partial Public Class History_Merge_Form
                 dcLog_Save_Log = "Home_Path ： " & dcProgram_Home_Dir
                 History_Module_Log_Data_Save()
                 '   アクセス履歴ファイルの確認
-                History_Module_History_Folder_Select()
+                History_Module_History_Folder_Old_New_Select()
                 ' At this point the files are only counted to decide the next state. The merge
                 ' itself happens on the next ticks.
                 If dtHistory_Folder_Use_Entry > 0 Then
@@ -335,7 +335,7 @@ Partial Public Class History_Merge_Form
             Case "History"  '   アクセス履歴のマージの処理
 
                 '   アクセス履歴のファイルのフォルダー選択
-                History_Module_History_Folder_Select()
+                History_Module_History_Folder_Old_New_Select()
                 ' The folder is listed again on every tick and only the first entry is read. The
                 ' "History" state ends only when the listing comes back empty.
                 If dtHistory_Folder_Use_Entry > 0 Then
@@ -435,7 +435,7 @@ Partial Public Class History_Merge_Form
 
         Dim proc As New System.Diagnostics.Process
 
-        History_Module_History_Aggregate_Folder_Select()
+        History_Module_History_Folder_Aggregate_Select()
 
         '   Access_History_Aggregate の起動
         If dtHistory_Folder_Use_Entry > 0 Then

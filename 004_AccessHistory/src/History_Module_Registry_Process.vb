@@ -262,9 +262,8 @@ Module History_Module_Registry_Process
             dtOption_Select_98 = CInt(drSubKey.GetValue("dtOption_Select_98", 0))
             dtOption_Select_99 = CInt(drSubKey.GetValue("dtOption_Select_99", 0))
 
-            ' Registry_Save writes back only Proc_Date, Proc_Time, Proc_Count and File_Date. The
-            ' Merge, Aggregate, Sum_Master and Old_Master values read below are not written by any
-            ' save routine in this module.
+            ' Registry_Save writes back Proc_Date, Proc_Time, Proc_Count and File_Date; the Merge,
+            ' Aggregate, Sum_Master and Old_Master values read below are written by Count_Registry_Save.
             dtOption_Proc_Date = CStr(drSubKey.GetValue("dtOption_Proc_Date", ""))
             dtOption_Proc_Time = CStr(drSubKey.GetValue("dtOption_Proc_Time", ""))
             dtOption_Proc_Count = CInt(drSubKey.GetValue("dtOption_Proc_Count", 0))
@@ -809,6 +808,35 @@ Module History_Module_Registry_Process
         drSubKey.SetValue(("dtOption_Color_Index_Select_Font_G"), dtOption_Color_Index_Select_Font_G)
         drSubKey.SetValue(("dtOption_Color_Index_Select_Font_B"), dtOption_Color_Index_Select_Font_B)
         drSubKey.SetValue(("dtOption_Color_Index_Select_Font_A"), dtOption_Color_Index_Select_Font_A)
+
+        drSubKey.Close()
+
+    End Sub
+    ' レジストリ書込処理 マージ・集計件数
+    Sub History_Module_Registry_Sub_Count_Registry_Save()
+
+        ' Writes the merge, aggregate and master counters into the option section, under the names
+        ' Registry_Input reads back.
+        Dim drSubKey As Microsoft.Win32.RegistryKey
+        drSubKey = My.Computer.Registry.CurrentUser.OpenSubKey(drProgram_Option_OpenSubKey, True)
+        If drSubKey Is Nothing Then
+            drSubKey = My.Computer.Registry.CurrentUser.CreateSubKey(drProgram_Option_OpenSubKey)
+        End If
+
+        drSubKey.SetValue("dtOption_Merge_Date", CStr(dtOption_Merge_Date))
+        drSubKey.SetValue("dtOption_Merge_Proc_Count", CInt(dtOption_Merge_Proc_Count))
+
+        drSubKey.SetValue("dtOption_Aggregate_Date", CStr(dtOption_Aggregate_Date))
+        drSubKey.SetValue("dtOption_Aggregate_File_No", CInt(dtOption_Aggregate_File_No))
+
+        drSubKey.SetValue("dtOption_Sum_Master_Path", CStr(dtOption_Sum_Master_Path))
+        drSubKey.SetValue("dtOption_Sum_Master_Date", CStr(dtOption_Sum_Master_Date))
+        drSubKey.SetValue("dtOption_Sum_Master_Date_No", CInt(dtOption_Sum_Master_Date_No))
+        drSubKey.SetValue("dtOption_Sum_Master_File_No", CInt(dtOption_Sum_Master_File_No))
+        drSubKey.SetValue("dtOption_Sum_Master_Use_Entry", CInt(dtOption_Sum_Master_Use_Entry))
+
+        drSubKey.SetValue("dtOption_Old_Master_Date", CStr(dtOption_Old_Master_Date))
+        drSubKey.SetValue("dtOption_Old_Master_File_No", CInt(dtOption_Old_Master_File_No))
 
         drSubKey.Close()
 

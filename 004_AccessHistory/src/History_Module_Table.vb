@@ -871,7 +871,7 @@ Module History_Module_Table
 
     Public dcProgram_Aggregate_Path As String                                                 '履歴データ処理用集約PATH
     Public dcProgram_Aggregate_File As String = "History_Aggregate_"                          '履歴データ集約用ファイル名
-    Public dcProgram_Aggregate_File_Ext As String = ".History_Aggregate "                     '履歴データ集約用拡張子
+    Public dcProgram_Aggregate_File_Ext As String = ".History_Aggregate"                     '履歴データ集約用拡張子
     Public dcProgram_Aggregate_File_Count As Int16                                            '履歴集約カウント
     Public dcProgram_Watcher_Dir As String = "\Watcher"                                       'Watcherデータパス
     Public dcProgram_Watcher_File_Dir As String

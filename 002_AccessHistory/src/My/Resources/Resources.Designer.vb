@@ -59,6 +59,13 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property Access_Aggregate_32() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Access_Aggregate_32", resourceCulture)
+                Return CType(obj, System.Drawing.Bitmap)
+            End Get
+        End Property
+
         Friend ReadOnly Property History_32() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("History_32", resourceCulture)
