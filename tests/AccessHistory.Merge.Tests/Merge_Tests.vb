@@ -3,7 +3,6 @@ Imports Microsoft.Win32
 Imports Access_History
 Imports Access_History.History_Module_Table
 Imports Access_History.History_Module_Merge_Table
-Imports Access_History.History_Module_Registry_Process
 
 ''' <summary>
 ''' The merge program (002), started as Access_History starts it, from the tests' output folder,
@@ -23,22 +22,6 @@ Public Class Merge_Tests
         File.WriteAllText(dcKept, "")
     End Sub
 
-    ''' <summary>Writes the registered (or trial) state and the options through the program's own save routines.</summary>
-    Private Shared Sub Save_State(wkFlag As Integer, wkOption_16 As Integer)
-        History_Module_Table_Sub_First_Initilaize()
-        History_Module_Registry_Initilaize()
-        dcProgram_Reg_Version = dcProgram_Version
-        dcProgram_Reg_Revision = dcProgram_Revision
-        dcProgram_Reg_Key_Version = dcProgram_key_Version
-        dcProgram_Reg_Key_Number = dcProgram_key_Number
-        dtOption_Select_00 = wkFlag : dtOption_Select_18 = wkFlag : dtOption_Select_19 = wkFlag
-        dtOption_Select_16 = wkOption_16
-        dtOption_Home_Dir = dcHome
-        History_Module_Registry_Sub_Version_Save()
-        History_Module_Registry_Sub_Registry_Save()
-        History_Module_Registry_Sub_Registry_Color_Save()
-    End Sub
-
     Private Shared Sub Write_History(wkName As String, ParamArray wkRows As String())
         File.WriteAllText(Path.Combine(dcHistory, wkName), String.Join(vbCrLf, wkRows) & vbCrLf & "dtHistory_Ended : " & wkRows.Length & ",0" & vbCrLf)
     End Sub
@@ -56,7 +39,7 @@ Public Class Merge_Tests
 
     <Fact>
     Public Sub Merge_Writes_The_Master_Marks_Missing_Paths_H_And_Deletes_The_Inputs()
-        Save_State(1, 0)
+        Save_Registered_State(1, dcHome, 0)
         Write_History("History_Master_20261201_100000_01_001.history",
                       "12/01/2026 10:00:00,F,A,<Created>," & dcKept,
                       "12/01/2026 10:00:01,F,A,<Deleted>," & Path.Combine(dcHome, "gone.txt"))
@@ -74,7 +57,7 @@ Public Class Merge_Tests
 
     <Fact>
     Public Sub A_Second_Merge_Adds_To_The_Existing_Master()
-        Save_State(1, 0)
+        Save_Registered_State(1, dcHome, 0)
         Write_History("History_Master_20261201_100000_01_001.history", "12/01/2026 10:00:00,F,A,<Created>," & dcKept)
         Run_Merge()
         Write_History("History_Master_20261202_100000_01_001.history", "12/02/2026 09:00:00,F,A,<Changed>," & dcKept)
@@ -87,7 +70,7 @@ Public Class Merge_Tests
 
     <Fact>
     Public Sub Option_16_Moves_The_Inputs_Aside_For_The_Aggregate()
-        Save_State(1, 1)
+        Save_Registered_State(1, dcHome, 1)
         Write_History("History_Master_20261201_100000_01_001.history", "12/01/2026 10:00:00,F,A,<Created>," & dcKept)
         Run_Merge()
         Assert.Empty(Directory.GetFiles(dcHistory, "*.history"))
@@ -96,7 +79,7 @@ Public Class Merge_Tests
 
     <Fact>
     Public Sub Without_A_Finished_Setup_It_Merges_Nothing()
-        Save_State(0, 0)
+        Save_Registered_State(0, dcHome, 0)
         Write_History("History_Master_20261201_100000_01_001.history", "12/01/2026 10:00:00,F,A,<Created>," & dcKept)
         Run_Merge()
         Assert.Single(Directory.GetFiles(dcHistory, "*.history"))

@@ -24,19 +24,7 @@ Public Class Access_History_Started
             If Directory.Exists(wkDir) Then Directory.Delete(wkDir, True)
             Directory.CreateDirectory(wkDir)
         Next
-        ' The registered state and the home folder, through the program's own save routines.
-        History_Module_Table_Sub_First_Initilaize()
-        History_Module_Registry_Initilaize()
-        dcProgram_Reg_Version = dcProgram_Version
-        dcProgram_Reg_Revision = dcProgram_Revision
-        dcProgram_Reg_Key_Version = dcProgram_key_Version
-        dcProgram_Reg_Key_Number = dcProgram_key_Number
-        dtOption_Select_00 = 1 : dtOption_Select_18 = 1 : dtOption_Select_19 = 1
-        dtOption_Select_129 = 1
-        dtOption_Home_Dir = Home
-        History_Module_Registry_Sub_Version_Save()
-        History_Module_Registry_Sub_Registry_Save()
-        History_Module_Registry_Sub_Registry_Color_Save()
+        Save_Registered_State(1, Home, 0)
         Directory.CreateDirectory(Path.Combine(Home, "Watcher"))
         File.WriteAllText(Path.Combine(Home, "Watcher", "History_Watcher_Master.watch"),
             "dtWatcher_Make_Date ," & Format(Now, "yyyyMMdd") & vbCrLf &

@@ -1,0 +1,25 @@
+Imports Access_History.History_Module_Table
+Imports Access_History.History_Module_Registry_Process
+
+''' <summary>
+''' Writes into the tests' scratch registry the state a finished setup leaves (flags 00, 18 and 19
+''' at 1, or 0 for a trial), with the home folder and option 16, through the program's own save
+''' routines. Shared by the Access_History and merge tests, each against its own program.
+''' </summary>
+Friend Module Registered_State
+    Sub Save_Registered_State(wkFlag As Integer, wkHome As String, wkOption_16 As Integer)
+        History_Module_Table_Sub_First_Initilaize()
+        History_Module_Registry_Initilaize()
+        dcProgram_Reg_Version = dcProgram_Version
+        dcProgram_Reg_Revision = dcProgram_Revision
+        dcProgram_Reg_Key_Version = dcProgram_key_Version
+        dcProgram_Reg_Key_Number = dcProgram_key_Number
+        dtOption_Select_00 = wkFlag : dtOption_Select_18 = wkFlag : dtOption_Select_19 = wkFlag
+        dtOption_Select_16 = wkOption_16
+        dtOption_Select_129 = 1
+        dtOption_Home_Dir = wkHome
+        History_Module_Registry_Sub_Version_Save()
+        History_Module_Registry_Sub_Registry_Save()
+        History_Module_Registry_Sub_Registry_Color_Save()
+    End Sub
+End Module
