@@ -26,21 +26,21 @@ Module History_Module_Table
 
     Public Const dcProgram_Reg_Key As String = "Software\Access_History"
 
-    Public Const dcProgram_Reg_Version As String = "00"
-    Public Const dcProgram_Reg_Revision As String = "00"
+    Public dcProgram_Reg_Version As String = "00"
+    Public dcProgram_Reg_Revision As String = "00"
 
-    Public Const dcProgram_Reg_Key_Version As Short = 0
-    Public Const dcProgram_Reg_Key_Number As Short = 0
+    Public dcProgram_Reg_Key_Version As Short = 0
+    Public dcProgram_Reg_Key_Number As Short = 0
 
-    Public Const dcProgram_Reg_Setup_Date As String = "yyyymmdd"
-    Public Const dcProgram_Reg_Mode As String = ""
+    Public dcProgram_Reg_Setup_Date As String = "yyyymmdd"
+    Public dcProgram_Reg_Mode As String = ""
 
     Public Const dcProgram_Folder_Mode As String = ""
     Public Const dcProgram_Cooperation_Mode As String = ""
-    Public Const dcProgram_key_Status As String = ""
+    Public dcProgram_key_Status As String = ""
 
-    Public Const dcProgram_Reg_Master As Char = "0"
-    Public Const dcProgram_Reg_Master_Key = "0000000000"
+    Public dcProgram_Reg_Master As Char = "0"
+    Public dcProgram_Reg_Master_Key As String = "0000000000"
     Public Const dcProgram_Reg_Key_Count As Short = 0
 
     Public Const dcProgram_Protect_Index_Max_Entry As Short = 15 ' 19->15 2022/04/04
@@ -72,6 +72,7 @@ Module History_Module_Table
     Public drProgram_Version_OpenSubKey As String
     Public drProgram_Option_OpenSubKey As String
     Public drProgram_Color_OpenSubKey As String
+    Public drProgram_Count_OpenSubKey As String
 
     ''' <summary>
     ''' Filled at startup with the year followed by text in the form 3月5日（火）. The month and day are
@@ -138,7 +139,7 @@ Module History_Module_Table
 
     Public Const dcProgram_History_Process_File As String = "History_Data_View_Process_"
     Public Const dcProgram_History_Accesss_Process_File As String = "History_Data_View_"
-    Public Const dcProgram_History_Process_File_NO As Short = 0
+    Public dcProgram_History_Process_File_NO As Short = 0
 
     Public dcProgram_History_Process_Path As String
 
@@ -149,6 +150,7 @@ Module History_Module_Table
     Public Const dcProgram_History_View_Extension As String = "Save_Extension("
     Public Const dcProgram_View_Dir As String = "\Save"
     Public dcProgram_View_File_Dir As String
+    Public dcProgram_Save_File_Dir As String
 
     Public Const dcProgram_Watcher_Dir As String = "\Watcher"
     Public dcProgram_Watcher_File_Dir As String
@@ -365,6 +367,43 @@ Module History_Module_Table
     ''' Set at startup to today's date as eight digits in yyyyMMdd form.
     ''' </summary>
     Public dtOption_Proc_Date As String = ""
+    Public dtOption_Proc_Count As Integer = 0
+    Public dtOption_Proc_Time As String = ""
+    Public dtOption_Merge_Date As String = ""
+    Public dtOption_Merge_Proc_Count As Integer = 0
+    Public dtOption_Aggregate_Date As String = ""
+    Public dtOption_Aggregate_File_No As Integer = 0
+    Public dtOption_Sum_Master_Path As String = ""
+    Public dtOption_Sum_Master_Date As String = ""
+    Public dtOption_Sum_Master_Date_No As Integer = 0
+    Public dtOption_Sum_Master_File_No As Integer = 0
+    Public dtOption_Sum_Master_Use_Entry As Integer = 0
+    Public dtOption_Old_Master_Date As String = ""
+    Public dtOption_Old_Master_File_No As Integer = 0
+
+    ' 監視件数（レジストリのカウント情報）
+    Structure Dummy_Watcher_Data
+        Dim Watcher_Data As String
+        Dim File_Out As Int64
+        Dim Changed As Int64
+        Dim Changed_Out As Int64
+        Dim Created As Int64
+        Dim Created_Out As Int64
+        Dim Deleted As Int64
+        Dim Deleted_Out As Int64
+        Dim Renamed As Int64
+        Dim Renamed_Out As Int64
+        Dim Data_Input As Int64
+        Dim Data_Output As Int64
+        Dim History_Changed As Int64
+        Dim History_Created As Int64
+        Dim History_Deleted As Int64
+        Dim History_Renamed As Int64
+        Dim Data_Error As Int64
+        Dim Buff_Skip As Int64
+    End Structure
+    Public dcProgram_Count_Sum As Dummy_Watcher_Data
+    Public dcProgram_Count As Dummy_Watcher_Data
 
     ' ------------------------------------------------------------
     '   dcCommand
@@ -587,6 +626,14 @@ Module History_Module_Table
     ''' </summary>
     Public dtHistory_Folder(701),
               dtHistory_Folder_Read As Dummy_History_Folder
+
+    ' 月次集計マスター（History_Module_Aggregate_Folder の集計用処理）
+    Public dcProgram_Aggregate_Master_Path As String
+    Public dcProgram_Aggregate_Master_File As String = "History_Aggregate_Master_"
+    Public dcProgram_Aggregate_Master_SUB As String = "yyyyMM"
+    Public dcProgram_Aggregate_Master_Ext As String = ".Master_Aggregate"
+    Public dtHistory_Folder_Master_Status As Char = "N"
+    Public dtHistory_Folder_Master As Dummy_History_Folder
     ' ------------------------------------------------------------
     '   Data_View
     ' ------------------------------------------------------------
@@ -1003,7 +1050,7 @@ Module History_Module_Table
 
         ' Year, Month and Day return plain integers with no zero padding, so month 3, day 5 gives
         ' "3月5日", not "03月05日".
-        dcProgram_YyyyMmDd = Year(dmTime) & "年" & Month(dmTime) & "月" & Day(dmTime) & "日"
+        dcProgram_YyyyMmDd = Year(dmTime) & "年" & Month(dmTime) & "月" & DateAndTime.Day(dmTime) & "日"
 
         ' DayOfWeek runs from Sunday = 0 to Saturday = 6, and all seven values are matched, so a
         ' weekday suffix is always appended, for example "（火）" on a Tuesday. The brackets are

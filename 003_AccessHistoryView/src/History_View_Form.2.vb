@@ -100,7 +100,7 @@ Partial Public Class History_View_Form
         History_View_Initilaize_File_Path()
 
         ' ***** Log File BackUp *****
-        History_View_Module_Log_BackUp()
+        History_Aggregate_Module_Log_BackUp()
 
         ' ***** Init Short Message Form Show *****
         History_Short_Msg_Form.Show()
@@ -355,6 +355,7 @@ Partial Public Class History_View_Form
 
         ' ***** View File Path *****
         dcProgram_View_File_Dir = dcProgram_Home_Dir & dcProgram_View_Dir
+        dcProgram_Save_File_Dir = dcProgram_View_File_Dir
         If Directory.Exists(dcProgram_View_File_Dir) Then
         Else
             ' ***** Not Exits Make Folder  *****

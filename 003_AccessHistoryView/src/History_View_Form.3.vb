@@ -20,7 +20,7 @@ Partial Public Class History_View_Form
                 ' views open it to 700.
                 History_View_Select_Panel.Width = 3
                 History_View_ComboBox.Items.Clear()
-                Call History_View_Folder_List_Master()
+                Call History_Module_Menu_Folder_List_Master()
                 If dtHistory_Folder_Use_Entry > 0 Then
                     Me.Height = History_View_HDR_Panel.Height
                     ' Only the first folder entry is read here.
@@ -65,7 +65,7 @@ Partial Public Class History_View_Form
                 ' again at index 0, and the selection handler ignores that index.
                 History_View_ComboBox.Items.Add("＜表示するアクセス履歴を選択します。＞")
                 History_View_ComboBox.Text = "＜表示するアクセス履歴を選択します。＞"
-                Call History_View_Folder_List_Sum_Master()
+                Call History_Module_Menu_Folder_List_Sum_Master()
                 dtHistory_View_Form_View_Entry = 0
                 dtHistory_View_Form_Path = ""
                 If dtHistory_Folder_Use_Entry > 0 Then
@@ -128,7 +128,7 @@ Partial Public Class History_View_Form
                         End If
                 End Select
                 History_View_HDR_Button.Text = "≪ファイルの展開中≫"
-                Call History_View_Folder_List_Master()
+                Call History_Module_Menu_Folder_List_Master()
                 If dtHistory_Folder_Use_Entry > 0 Then
                     Me.Height = History_View_HDR_Panel.Height
                     dtHistory_Folder_Read = dtHistory_Folder(0)
@@ -196,7 +196,7 @@ Partial Public Class History_View_Form
                 History_View_ComboBox.Text = "＜表示するアクセス履歴を選択します。＞"
                 History_View_Select_Panel.Width = 700
                 History_View_Fome_Button.Text = ""
-                Call History_View_Folder_List_View_Master()
+                Call History_Module_Menu_Folder_List_Save_Master()
                 If dtHistory_Folder_Use_Entry > 0 Then
                     Me.Height = History_View_HDR_Panel.Height
                     Call History_View_History_Folder_ComboBox()
@@ -348,8 +348,8 @@ Partial Public Class History_View_Form
         dtLeft_Form_Menu(4) = "･[ソート] ステータス情報の昇順⇔降順" & ChrW(12288)
         dtLeft_Form_Menu(5) = "･[ソート] アクセス履歴のソート解除" & ChrW(12288)
 
-        History_View_Left_Menu_Form.ShowDialog()
-        History_View_Left_Menu_Form.Dispose()
+        History_Aggregate_Left_Menu_Form.ShowDialog()
+        History_Aggregate_Left_Menu_Form.Dispose()
         Select Case dtLeft_Form_Select
             ' Item 1 is labelled path ascending and calls the _Path_Down routine. Item 2 is
             ' labelled path descending and calls _Path_Up.

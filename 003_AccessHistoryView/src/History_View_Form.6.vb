@@ -637,8 +637,8 @@ Partial Public Class History_View_Form
         dtLeft_Form_Menu(4) = "･[履歴] 保存したアクセス履歴の表示　"
         dtLeft_Form_Menu(5) = "･[履歴] リソース状況の表示　"
 
-        My.Forms.History_View_Left_Menu_Form.ShowDialog()
-        My.Forms.History_View_Left_Menu_Form.Dispose()
+        My.Forms.History_Aggregate_Left_Menu_Form.ShowDialog()
+        My.Forms.History_Aggregate_Left_Menu_Form.Dispose()
 
         Select Case dtLeft_Form_Select
             ' A selection of 0 means no item was chosen, so only the header text is reset.

@@ -24,8 +24,8 @@ Partial Public Class History_View_Form
         dtLeft_Form_Menu(3) = "･[検索] アクセス履歴の拡張子検索　"
 
         ' The form is disposed after each showing, so the next My.Forms access builds a new one.
-        My.Forms.History_View_Left_Menu_Form.ShowDialog()
-        My.Forms.History_View_Left_Menu_Form.Dispose()
+        My.Forms.History_Aggregate_Left_Menu_Form.ShowDialog()
+        My.Forms.History_Aggregate_Left_Menu_Form.Dispose()
 
         ' Only the search mode is set here. The search itself is not run by this routine.
         Select Case dtLeft_Form_Select
@@ -101,8 +101,8 @@ Partial Public Class History_View_Form
 
         ' The dialog is disposed after each use, so the next My.Forms access creates a new
         ' instance.
-        My.Forms.History_View_Left_Menu_Form.ShowDialog()
-        My.Forms.History_View_Left_Menu_Form.Dispose()
+        My.Forms.History_Aggregate_Left_Menu_Form.ShowDialog()
+        My.Forms.History_Aggregate_Left_Menu_Form.Dispose()
 
         ' The menu sets dtLeft_Form_Select, and 0 means the menu was closed without a choice.
         Select Case dtLeft_Form_Select
@@ -628,8 +628,8 @@ Partial Public Class History_View_Form
                 dtLeft_Form_Req_Menu_Entry = 2
                 dtLeft_Form_Menu(1) = "･[履歴] 表示中アクセス履歴の上書き保存　"
                 dtLeft_Form_Menu(2) = "･[履歴] 表示中アクセス履歴をSaveファイルに保存　"
-                My.Forms.History_View_Left_Menu_Form.ShowDialog()
-                My.Forms.History_View_Left_Menu_Form.Dispose()
+                My.Forms.History_Aggregate_Left_Menu_Form.ShowDialog()
+                My.Forms.History_Aggregate_Left_Menu_Form.Dispose()
 
                 Select Case dtLeft_Form_Select
 
@@ -649,8 +649,8 @@ Partial Public Class History_View_Form
             Case Else
                 dtLeft_Form_Req_Menu_Entry = 1
                 dtLeft_Form_Menu(1) = "･[履歴] 表示中アクセス履歴をSaveファイルに保存　"
-                My.Forms.History_View_Left_Menu_Form.ShowDialog()
-                My.Forms.History_View_Left_Menu_Form.Dispose()
+                My.Forms.History_Aggregate_Left_Menu_Form.ShowDialog()
+                My.Forms.History_Aggregate_Left_Menu_Form.Dispose()
 
                 Select Case dtLeft_Form_Select
 

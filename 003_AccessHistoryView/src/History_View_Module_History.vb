@@ -156,9 +156,9 @@ READ_RETRY:
             dcProgram_File_Error_Mode = "StreamReader"
             dcProgram_File_Error_Path = dcProgram_History_Master_Path
             ' Error Message Form の呼び出し
-            History_View_Error_Form.ShowDialog()
+            History_Aggregate_Error_Form.ShowDialog()
             ' リソースの解放
-            History_View_Error_Form.Dispose()
+            History_Aggregate_Error_Form.Dispose()
 
         End Try
 
@@ -364,9 +364,9 @@ READ_RETRY:
             dcProgram_File_Error_Mode = "StreamReader"
             dcProgram_File_Error_Path = dcProgram_History_Master_Path
             ' Error Message Form の呼び出し
-            History_View_Error_Form.ShowDialog()
+            History_Aggregate_Error_Form.ShowDialog()
             ' リソースの解放
-            History_View_Error_Form.Dispose()
+            History_Aggregate_Error_Form.Dispose()
 
         End Try
 
@@ -557,9 +557,9 @@ READ_RETRY:
                 dcProgram_File_Error_Mode = "StreamReader"
                 dcProgram_File_Error_Path = dcProgram_History_Master_Path
                 ' Error Message Form の呼び出し
-                History_View_Error_Form.ShowDialog()
+                History_Aggregate_Error_Form.ShowDialog()
                 ' リソースの解放
-                History_View_Error_Form.Dispose()
+                History_Aggregate_Error_Form.Dispose()
 
             End Try
 
@@ -649,9 +649,9 @@ WRITE_RETRY:
             dcProgram_File_Error_Mode = "StreamWriter"
             dcProgram_File_Error_Path = dcProgram_History_Master_Path
             ' Error Message Form の呼び出し
-            History_View_Error_Form.ShowDialog()
+            History_Aggregate_Error_Form.ShowDialog()
             ' リソースの解放
-            History_View_Error_Form.Dispose()
+            History_Aggregate_Error_Form.Dispose()
         End Try
 
         If dcProgram_File_Error_Return = "Retry" Then
@@ -741,9 +741,9 @@ WRITE_RETRY:
             dcProgram_File_Error_Mode = "StreamWriter"
             dcProgram_File_Error_Path = dcProgram_Temp_Save_File_Path
             ' Error Message Form の呼び出し
-            History_View_Error_Form.ShowDialog()
+            History_Aggregate_Error_Form.ShowDialog()
             ' リソースの解放
-            History_View_Error_Form.Dispose()
+            History_Aggregate_Error_Form.Dispose()
         End Try
 
         If dcProgram_File_Error_Return = "Retry" Then
@@ -826,9 +826,9 @@ READ_RETRY:
             dcProgram_File_Error_Mode = "StreamReader"
             dcProgram_File_Error_Path = dcProgram_Temp_Save_File_Path
             ' Error Message Form の呼び出し
-            History_View_Error_Form.ShowDialog()
+            History_Aggregate_Error_Form.ShowDialog()
             ' リソースの解放
-            History_View_Error_Form.Dispose()
+            History_Aggregate_Error_Form.Dispose()
 
         End Try
 

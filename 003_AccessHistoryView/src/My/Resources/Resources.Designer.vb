@@ -46,6 +46,14 @@ Namespace My.Resources
             End Set
         End Property
         
+        Friend ReadOnly Property Access_Aggregate_32() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Access_Aggregate_32", resourceCulture)
+                Return CType(obj, System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        
         Friend ReadOnly Property Access_History_24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Access_History_24", resourceCulture)
