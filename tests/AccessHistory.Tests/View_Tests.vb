@@ -1,0 +1,146 @@
+Imports System.IO
+Imports System.Reflection
+Imports Microsoft.Win32
+Imports Access_History_View
+Imports Access_History_View.History_Module_Table
+Imports Access_History_View.History_Module_Registry_Process
+
+''' <summary>
+''' Starts the history viewer (003) once, as its own default instance, behind the registered state.
+''' Its home is the folder of the program that runs it (Application.StartupPath), here the test
+''' host's folder: the data folders are made there and removed again.
+''' </summary>
+Public Class View_Started
+    Implements IDisposable
+
+    Public ReadOnly Home As String = Path.GetDirectoryName(Path.GetFullPath(Environment.GetCommandLineArgs()(0)))
+    Public ReadOnly Kept As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "kept.txt")
+    Public ReadOnly Gone As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "gone.txt")
+    Public ReadOnly Form As History_View_Form
+    ''' <summary>The grid's row count and each row's status right after the start.</summary>
+    Public ReadOnly Shown_Rows As Integer
+    Public ReadOnly Shown_Status As New Dictionary(Of String, Char)
+
+    Public Sub New()
+        Application.DoEvents()
+        Remove_Data_Folders()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
+        History_Module_Table_Sub_First_Initilaize()
+        History_Module_Registry_Initilaize()
+        dcProgram_Reg_Version = dcProgram_Version
+        dcProgram_Reg_Revision = dcProgram_Revision
+        dcProgram_Reg_Key_Version = dcProgram_key_Version
+        dcProgram_Reg_Key_Number = dcProgram_key_Number
+        dtOption_Select_00 = 1 : dtOption_Select_18 = 1 : dtOption_Select_19 = 1
+        dtOption_Home_Dir = Home
+        History_Module_Registry_Sub_Version_Save()
+        History_Module_Registry_Sub_Registry_Save()
+        History_Module_Registry_Sub_Registry_Color_Save()
+        File.WriteAllText(Kept, "")
+        Directory.CreateDirectory(Path.Combine(Home, "History"))
+        File.WriteAllText(Path.Combine(Home, "History", "History_Master.Master"),
+            "12/01/2026 10:00:00,F,A,<Created>," & Kept & vbCrLf &
+            "12/01/2026 09:00:00,F,A,<Changed>," & Gone & vbCrLf & "dtHistory_Ended : 2" & vbCrLf)
+        Form = Global.Access_History_View.My.MyProject.Forms.History_View_Form
+        Form.Show()
+        Shown_Rows = Form.History_DataGridView.Rows.Count
+        For wkRow = 0 To dtHistory_Data_Use_Entry - 1
+            Shown_Status(dtHistory_Data(wkRow).Path) = dtHistory_Data(wkRow).Status
+        Next
+    End Sub
+
+    Public Sub Key(wkKeys As Keys)
+        GetType(History_View_Form).GetMethod("History_Form_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {Form, New KeyEventArgs(wkKeys)})
+    End Sub
+
+    Private Sub Remove_Data_Folders()
+        For Each wkName In {"Proc", "Temp", "History", "Save", "Watcher"}
+            If Directory.Exists(Path.Combine(Home, wkName)) Then Directory.Delete(Path.Combine(Home, wkName), True)
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form.Hide()
+        Form.History_NotifyIcon.Visible = False
+        Remove_Data_Folders()
+    End Sub
+End Class
+
+Public Class View_Tests
+    Implements IClassFixture(Of View_Started)
+
+    Private ReadOnly wkView As View_Started
+
+    Public Sub New(wkStarted As View_Started)
+        wkView = wkStarted
+    End Sub
+
+    Private Function Row_Of(wkPath As String) As Integer
+        Return Enumerable.Range(0, dtHistory_Data_Use_Entry).First(Function(i) dtHistory_Data(i).Path = wkPath)
+    End Function
+
+    ''' <summary>Selects the grid row that shows the data row, as a click would.</summary>
+    Private Sub Select_Row(wkRow As Integer)
+        Dim wkGrid = wkView.Form.History_DataGridView
+        wkGrid.ClearSelection()
+        wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("viColumn_No").Value) = wkRow + 1).Selected = True
+    End Sub
+
+    <Fact>
+    Public Sub Start_Shows_The_Master_With_Hold_For_Missing_Paths()
+        Assert.Equal(2, wkView.Shown_Rows)
+        Assert.Equal("A"c, wkView.Shown_Status(wkView.Kept))
+        Assert.Equal("H"c, wkView.Shown_Status(wkView.Gone))
+    End Sub
+
+    <Fact>
+    Public Sub Selected_Rows_Are_Marked_Deleted_And_Restored()
+        Dim wkRow = Row_Of(wkView.Kept)
+        Select_Row(wkRow)
+        wkView.Key(Keys.Shift Or Keys.D)
+        Assert.Equal("D"c, dtHistory_Data(wkRow).Status)
+        Select_Row(wkRow)
+        wkView.Key(Keys.Shift Or Keys.R)
+        Assert.Equal("A"c, dtHistory_Data(wkRow).Status)
+    End Sub
+
+    <Fact>
+    Public Sub Held_Rows_Are_Erased_And_The_Rest_Saved_As_A_Save_File()
+        wkView.Key(Keys.Shift Or Keys.H)
+        wkView.Key(Keys.Shift Or Keys.E)
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick())
+            wkView.Key(Keys.Alt Or Keys.B)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Dim wkSaved = Directory.GetFiles(Path.Combine(wkView.Home, "Save"), "*.Save_Master").Single()
+        Dim wkRows = File.ReadAllLines(wkSaved)
+        Assert.Contains(wkRows, Function(l) l.EndsWith("," & wkView.Kept))
+        Assert.DoesNotContain(wkRows, Function(l) l.EndsWith("," & wkView.Gone))
+    End Sub
+
+    <Fact>
+    Public Sub A_Document_Row_Opens_With_Explorer()
+        Dim wkGrid = wkView.Form.History_DataGridView
+        Dim wkRow = wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) dtHistory_Data(CInt(r.Cells("viColumn_No").Value) - 1).Path = wkView.Kept).Index
+        ' The stand-in prints what it opens and ends at once, so the test watches for it closely.
+        Dim wkLine As String = Nothing
+        Dim wkWatch = New Threading.Thread(Sub()
+                                               Dim wkEnd = Now.AddSeconds(10)
+                                               While wkLine Is Nothing AndAlso Now < wkEnd
+                                                   For Each wkDir In Directory.GetDirectories("/proc")
+                                                       Try
+                                                           Dim wkCmd = File.ReadAllText(Path.Combine(wkDir, "cmdline"))
+                                                           If wkCmd.Contains("EXPLORER.EXE") Then wkLine = wkCmd
+                                                       Catch ex As IOException
+                                                       End Try
+                                                   Next
+                                               End While
+                                           End Sub)
+        wkWatch.Start()
+        GetType(History_View_Form).GetMethod("History_DataGridView_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)})
+        wkWatch.Join()
+        Assert.NotNull(wkLine)
+        Assert.Contains(wkView.Kept, wkLine)
+    End Sub
+End Class
