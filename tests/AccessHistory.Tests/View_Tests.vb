@@ -40,7 +40,8 @@ Public Class View_Started
         Directory.CreateDirectory(Path.Combine(Home, "History"))
         File.WriteAllText(Path.Combine(Home, "History", "History_Master.Master"),
             "12/01/2026 10:00:00,F,A,<Created>," & Kept & vbCrLf &
-            "12/01/2026 09:00:00,F,A,<Changed>," & Gone & vbCrLf & "dtHistory_Ended : 2" & vbCrLf)
+            "12/01/2026 09:00:00,F,A,<Changed>," & Gone & vbCrLf &
+            "12/01/2026 08:00:00,F,A,<Created>," & Kept & vbCrLf & "dtHistory_Ended : 3" & vbCrLf)
         Form = Global.Access_History_View.My.MyProject.Forms.History_View_Form
         Form.Show()
         Shown_Rows = Form.History_DataGridView.Rows.Count
@@ -88,7 +89,7 @@ Public Class View_Tests
 
     <Fact>
     Public Sub Start_Shows_The_Master_With_Hold_For_Missing_Paths()
-        Assert.Equal(2, wkView.Shown_Rows)
+        Assert.Equal(3, wkView.Shown_Rows)
         Assert.Equal("A"c, wkView.Shown_Status(wkView.Kept))
         Assert.Equal("H"c, wkView.Shown_Status(wkView.Gone))
     End Sub
@@ -117,6 +118,21 @@ Public Class View_Tests
         Dim wkRows = File.ReadAllLines(wkSaved)
         Assert.Contains(wkRows, Function(l) l.EndsWith("," & wkView.Kept))
         Assert.DoesNotContain(wkRows, Function(l) l.EndsWith("," & wkView.Gone))
+    End Sub
+
+    <Fact>
+    Public Sub Sorting_By_Date_Orders_The_Rows_And_Again_Reverses_Them()
+        Dim wkDates As New List(Of Date())
+        For wkTime = 1 To 2
+            Using answers As New Dialog_Answers()
+                answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_003.PerformClick())
+                wkView.Key(Keys.Alt Or Keys.S)
+            End Using
+            wkDates.Add(Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(Function(i) dtHistory_Data(i).Access_Date).ToArray())
+        Next
+        Dim wkUp = wkDates(0).OrderBy(Function(d) d).ToArray()
+        Assert.True(wkDates(0).SequenceEqual(wkUp) OrElse wkDates(0).SequenceEqual(wkUp.Reverse()))
+        Assert.Equal(wkDates(0).Reverse(), wkDates(1))
     End Sub
 
     <Fact>
