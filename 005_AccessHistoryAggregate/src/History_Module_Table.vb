@@ -393,6 +393,7 @@ Module History_Module_Table
     Public drProgram_Version_OpenSubKey As String
     Public drProgram_Option_OpenSubKey As String
     Public drProgram_Color_OpenSubKey As String
+    Public drProgram_Count_OpenSubKey As String
 
     '=
     Public dtHistory_Aggregate_Form_Menu As String
@@ -470,6 +471,43 @@ Module History_Module_Table
 
     Public dtOption_File_Date As String = ""
     Public dtOption_Proc_Date As String = ""
+    Public dtOption_Proc_Count As Integer = 0
+    Public dtOption_Proc_Time As String = ""
+    Public dtOption_Merge_Date As String = ""
+    Public dtOption_Merge_Proc_Count As Integer = 0
+    Public dtOption_Aggregate_Date As String = ""
+    Public dtOption_Aggregate_File_No As Integer = 0
+    Public dtOption_Sum_Master_Path As String = ""
+    Public dtOption_Sum_Master_Date As String = ""
+    Public dtOption_Sum_Master_Date_No As Integer = 0
+    Public dtOption_Sum_Master_File_No As Integer = 0
+    Public dtOption_Sum_Master_Use_Entry As Integer = 0
+    Public dtOption_Old_Master_Date As String = ""
+    Public dtOption_Old_Master_File_No As Integer = 0
+
+    ' 監視件数（レジストリのカウント情報）
+    Structure Dummy_Watcher_Data
+        Dim Watcher_Data As String
+        Dim File_Out As Int64
+        Dim Changed As Int64
+        Dim Changed_Out As Int64
+        Dim Created As Int64
+        Dim Created_Out As Int64
+        Dim Deleted As Int64
+        Dim Deleted_Out As Int64
+        Dim Renamed As Int64
+        Dim Renamed_Out As Int64
+        Dim Data_Input As Int64
+        Dim Data_Output As Int64
+        Dim History_Changed As Int64
+        Dim History_Created As Int64
+        Dim History_Deleted As Int64
+        Dim History_Renamed As Int64
+        Dim Data_Error As Int64
+        Dim Buff_Skip As Int64
+    End Structure
+    Public dcProgram_Count_Sum As Dummy_Watcher_Data
+    Public dcProgram_Count As Dummy_Watcher_Data
 
     '   Log Output Mode (Saara Save attribute)
     Public dcLog_Output_Mode As Char = "N"      'Y=Output N=Non Output

@@ -74,8 +74,42 @@ Module History_View_Module_History
 
         dtHistory_Menu_Ksy_Mode = Nothing
 
+        ' Fills the two templates used to blank rows. Numeric fields left as Nothing become 0, and the
+        ' Char fields hold "N".
+
+        dtHistory_Data_Init.Entry = Nothing
+        dtHistory_Data_Init.Ext_Entry = Nothing
+        dtHistory_Data_Init.Access_Date = Nothing
+        dtHistory_Data_Init.Type = "N"
+        dtHistory_Data_Init.ID = "N"
+        dtHistory_Data_Init.Status = "N"
+        dtHistory_Data_Init.Status_Old = "N"
+        dtHistory_Data_Init.Access_Mode = Nothing
+        dtHistory_Data_Init.Path = Nothing
+        dtHistory_Data_Init.File_Name = Nothing
+        dtHistory_Data_Init.File_Kaku = Nothing
+
+        dtHistory_Aggregate_Data_Init.Entry = Nothing
+        dtHistory_Aggregate_Data_Init.Access_Date = Nothing
+        ' Make_Sub reads a Data_Entry of 0 as no record yet in this group, so the template must
+        ' keep it at 0.
+        dtHistory_Aggregate_Data_Init.Data_Entry = Nothing
+        dtHistory_Aggregate_Data_Init.Changed = Nothing
+        dtHistory_Aggregate_Data_Init.Created = Nothing
+        dtHistory_Aggregate_Data_Init.Deleted = Nothing
+        dtHistory_Aggregate_Data_Init.Renamed = Nothing
+        dtHistory_Aggregate_Data_Init.Type = "N"
+        dtHistory_Aggregate_Data_Init.ID = "N"
+        dtHistory_Aggregate_Data_Init.Status = "N"
+        dtHistory_Aggregate_Data_Init.Status_Old = "N"
+        dtHistory_Aggregate_Data_Init.Access_Mode = Nothing
+        dtHistory_Aggregate_Data_Init.Path = Nothing
+        dtHistory_Aggregate_Data_Init.File_Name = Nothing
+        dtHistory_Aggregate_Data_Init.File_Kaku = Nothing
+
     End Sub
 
+#If False Then ' Out of the build: nothing calls these, and the controls they name are on no form.
     Public Sub History_View_Module_View_Aggregate_Master(f_Data_Selct As String)
         '*******************************************
         '*  Warning Control Data Disply            *
@@ -303,4 +337,5 @@ u_NextLoop:
 
     End Sub
 
+#End If
 End Module

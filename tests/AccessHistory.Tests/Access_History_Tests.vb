@@ -152,13 +152,22 @@ Public Class Access_History_Tests
     End Function
 
     Private Function Started_By(wkAction As Action, wkExe As String) As String
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Access_History_Key_Help.exe"), Path.Combine(wkApp.Home, wkExe), True)
+        Return Command_Of_Started(Path.Combine(wkApp.Home, wkExe), wkAction)
+    End Function
+
+    ''' <summary>
+    ''' Puts a program (the key help) at the given path, runs the action, and returns the command line
+    ''' of the program the action started from there, which is then ended.
+    ''' </summary>
+    Friend Shared Function Command_Of_Started(wkExe_Path As String, wkAction As Action) As String
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Access_History_Key_Help.exe"), wkExe_Path, True)
+        Dim wkExe = Path.GetFileName(wkExe_Path)
         Dim wkBefore = Process.GetProcesses().Select(Function(p) p.Id).ToList()
         wkAction()
         Dim wkLine As String = Nothing
         Access_History_Started.Pump(Function()
                                         For Each p In Process.GetProcesses().Where(Function(q) Not wkBefore.Contains(q.Id))
-                                            Dim wkCmd = Access_History_Tests.Command_Line(p)
+                                            Dim wkCmd = Command_Line(p)
                                             If wkCmd.Contains(wkExe) Then wkLine = wkCmd : p.Kill() : Return True
                                         Next
                                         Return False

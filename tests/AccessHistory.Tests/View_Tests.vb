@@ -139,24 +139,9 @@ Public Class View_Tests
     Public Sub A_Document_Row_Opens_With_Explorer()
         Dim wkGrid = wkView.Form.History_DataGridView
         Dim wkRow = wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) dtHistory_Data(CInt(r.Cells("viColumn_No").Value) - 1).Path = wkView.Kept).Index
-        ' The stand-in prints what it opens and ends at once, so the test watches for it closely.
-        Dim wkLine As String = Nothing
-        Dim wkWatch = New Threading.Thread(Sub()
-                                               Dim wkEnd = Now.AddSeconds(10)
-                                               While wkLine Is Nothing AndAlso Now < wkEnd
-                                                   For Each wkDir In Directory.GetDirectories("/proc")
-                                                       Try
-                                                           Dim wkCmd = File.ReadAllText(Path.Combine(wkDir, "cmdline"))
-                                                           If wkCmd.Contains("EXPLORER.EXE") Then wkLine = wkCmd
-                                                       Catch ex As IOException
-                                                       End Try
-                                                   Next
-                                               End While
-                                           End Sub)
-        wkWatch.Start()
-        GetType(History_View_Form).GetMethod("History_DataGridView_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)})
-        wkWatch.Join()
-        Assert.NotNull(wkLine)
+        ' A program put in the current folder as EXPLORER.EXE shows what the viewer asks it to open.
+        Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(Environment.CurrentDirectory, "EXPLORER.EXE"),
+            Sub() GetType(History_View_Form).GetMethod("History_DataGridView_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)}))
         Assert.Contains(wkView.Kept, wkLine)
     End Sub
 End Class
