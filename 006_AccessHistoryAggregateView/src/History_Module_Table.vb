@@ -32,6 +32,7 @@ Module History_Module_Table
     Public drProgram_Version_OpenSubKey As String
     Public drProgram_Option_OpenSubKey As String
     Public drProgram_Color_OpenSubKey As String
+    Public drProgram_Count_OpenSubKey As String
     '
     Public dcProgram_key_Status As String = ""
     Public dcProgram_Reg_Master As Char = "0"
@@ -833,6 +834,43 @@ Module History_Module_Table
     '
     Public dtOption_File_Date As String = ""
     Public dtOption_Proc_Date As String = ""
+    Public dtOption_Proc_Count As Integer = 0
+    Public dtOption_Proc_Time As String = ""
+    Public dtOption_Merge_Date As String = ""
+    Public dtOption_Merge_Proc_Count As Integer = 0
+    Public dtOption_Aggregate_Date As String = ""
+    Public dtOption_Aggregate_File_No As Integer = 0
+    Public dtOption_Sum_Master_Path As String = ""
+    Public dtOption_Sum_Master_Date As String = ""
+    Public dtOption_Sum_Master_Date_No As Integer = 0
+    Public dtOption_Sum_Master_File_No As Integer = 0
+    Public dtOption_Sum_Master_Use_Entry As Integer = 0
+    Public dtOption_Old_Master_Date As String = ""
+    Public dtOption_Old_Master_File_No As Integer = 0
+
+    ' 監視件数（レジストリのカウント情報）
+    Structure Dummy_Watcher_Data
+        Dim Watcher_Data As String
+        Dim File_Out As Int64
+        Dim Changed As Int64
+        Dim Changed_Out As Int64
+        Dim Created As Int64
+        Dim Created_Out As Int64
+        Dim Deleted As Int64
+        Dim Deleted_Out As Int64
+        Dim Renamed As Int64
+        Dim Renamed_Out As Int64
+        Dim Data_Input As Int64
+        Dim Data_Output As Int64
+        Dim History_Changed As Int64
+        Dim History_Created As Int64
+        Dim History_Deleted As Int64
+        Dim History_Renamed As Int64
+        Dim Data_Error As Int64
+        Dim Buff_Skip As Int64
+    End Structure
+    Public dcProgram_Count_Sum As Dummy_Watcher_Data
+    Public dcProgram_Count As Dummy_Watcher_Data
     '
     '   20240814  20240803
     Public dcCommand_Entry As Short = 0
@@ -1089,7 +1127,7 @@ Module History_Module_Table
         ' The fixed-width form is dtOption_Proc_Date.
         dcProgram_YyyyMmDd = Year(DtNow) & "年" &
                               Month(DtNow) & "月" &
-                              Day(DtNow) & "日"
+                              DateAndTime.Day(DtNow) & "日"
         '
         wkWeek = DtNow.DayOfWeek
         '
