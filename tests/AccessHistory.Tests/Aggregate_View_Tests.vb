@@ -1,0 +1,94 @@
+Imports System.IO
+Imports System.Reflection
+Imports Microsoft.Win32
+Imports Access_History_Aggregate_View
+Imports Access_History_Aggregate_View.History_Module_Table
+Imports Access_History_Aggregate_View.History_Module_Registry_Process
+
+''' <summary>
+''' Starts the aggregate viewer (006) once, behind the registered state, on the month's aggregate
+''' that the Param file names. Like the history viewer, its home is the test host's folder.
+''' </summary>
+Public Class Aggregate_View_Started
+    Implements IDisposable
+
+    Public ReadOnly Home As String = Path.GetDirectoryName(Path.GetFullPath(Environment.GetCommandLineArgs()(0)))
+    Public ReadOnly Master As String
+    Public ReadOnly Form As History_Aggregate_View_Form
+    Public ReadOnly Shown_Rows As Integer
+
+    Public Sub New()
+        Application.DoEvents()
+        Remove_Data_Folders()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
+        History_Module_Table_Sub_First_Initilaize()
+        History_Module_Registry_Initilaize()
+        dcProgram_Reg_Version = dcProgram_Version
+        dcProgram_Reg_Revision = dcProgram_Revision
+        dcProgram_Reg_Key_Version = dcProgram_key_Version
+        dcProgram_Reg_Key_Number = dcProgram_key_Number
+        dtOption_Select_00 = 1 : dtOption_Select_18 = 1 : dtOption_Select_19 = 1
+        dtOption_Home_Dir = Home
+        History_Module_Registry_Sub_Version_Save()
+        History_Module_Registry_Sub_Registry_Save()
+        History_Module_Registry_Sub_Registry_Color_Save()
+        Directory.CreateDirectory(Path.Combine(Home, "History"))
+        Directory.CreateDirectory(Path.Combine(Home, "Proc"))
+        ' Written as the programs join it (folder, "\", name), so the viewer knows it as the month's master.
+        Master = Home & "\History\History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate"
+        File.WriteAllText(Master,
+            "0,0,12/01/2026 10:00:00,3,2,1,0,0,F,D,A, ,<Created>," & Path.Combine(Home, "kept.txt") & ",,.txt" & vbCrLf &
+            "0,0,12/01/2026 10:07:00,1,0,0,1,0,F,D,H, ,<Deleted>," & Path.Combine(Home, "gone.txt") & ",,.txt" & vbCrLf)
+        File.WriteAllText(Path.Combine(Home, "Proc", "Access_History_Aggregate_Proc.Param"),
+            "dtAggregate_Mode    ,Aggregate" & vbCrLf & "dtAggregate_Menu    ,Aggregate" & vbCrLf & "dtAggregate_Type    ,Menu" & vbCrLf &
+            "dtAggregate_Path    ," & Master & vbCrLf & "dtAggregate_Ended   ," & Now & vbCrLf)
+        Form = Global.Access_History_Aggregate_View.My.MyProject.Forms.History_Aggregate_View_Form
+        Form.Show()
+        ' The viewer reads the file on its menu timer's first tick, after the start.
+        Access_History_Started.Pump(Function() Form.History_Aggregate_DataGridView.Rows.Count > 0)
+        Shown_Rows = Form.History_Aggregate_DataGridView.Rows.Count
+    End Sub
+
+    Public Sub Key(wkKeys As Keys)
+        GetType(History_Aggregate_View_Form).GetMethod("History_Form_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {Form, New KeyEventArgs(wkKeys)})
+    End Sub
+
+    Private Sub Remove_Data_Folders()
+        For Each wkName In {"Proc", "Temp", "History", "Save", "Watcher"}
+            If Directory.Exists(Path.Combine(Home, wkName)) Then Directory.Delete(Path.Combine(Home, wkName), True)
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form.Hide()
+        Form.History_Aggregate_NotifyIcon.Visible = False
+        Remove_Data_Folders()
+    End Sub
+End Class
+
+Public Class Aggregate_View_Tests
+    Implements IClassFixture(Of Aggregate_View_Started)
+
+    Private ReadOnly wkView As Aggregate_View_Started
+
+    Public Sub New(wkStarted As Aggregate_View_Started)
+        wkView = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub Start_Shows_The_Aggregate_The_Param_File_Names()
+        Assert.Equal(2, wkView.Shown_Rows)
+        Assert.Equal(wkView.Master, dtHistory_Aggregate_Master_Path)
+    End Sub
+
+    <Fact>
+    Public Sub The_Months_Master_Is_Saved_As_A_Save_Aggregate()
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick())
+            wkView.Key(Keys.Alt Or Keys.U)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Dim wkSaved = Directory.GetFiles(Path.Combine(wkView.Home, "History"), "History_Aggregate_Save_*.Save_Aggregate").Single()
+        Assert.Equal(2, File.ReadAllLines(wkSaved).Count(Function(l) l.Contains(".txt")))
+    End Sub
+End Class
