@@ -303,10 +303,10 @@ Partial Public Class History_Menu_Form
                  & " (" & dcProgram_key_Version & "." & dcProgram_key_Number & "_" _
                  & dtOption_Select_00 & dtOption_Select_01 & dtOption_Select_02 & dtOption_Select_03 & ") "
         '
-        Call History_Menu_Message_OK_Form.ShowDialog()
+        Call History_Message_OK_Form.ShowDialog()
         ' Windows Forms does not dispose a form closed after ShowDialog. Disposing it here makes
         ' the next use of the default instance build a fresh form.
-        History_Menu_Message_OK_Form.Dispose()
+        History_Message_OK_Form.Dispose()
         '
     End Sub
     '
@@ -330,8 +330,8 @@ Partial Public Class History_Menu_Form
                  & " (" & dcProgram_key_Version & "." & dcProgram_key_Number & "_" _
                  & dtOption_Select_00 & dtOption_Select_01 & dtOption_Select_02 & dtOption_Select_03 & ") "
         '
-        Call History_Menu_Message_OK_Form.ShowDialog()
-        History_Menu_Message_OK_Form.Dispose()
+        Call History_Message_OK_Form.ShowDialog()
+        History_Message_OK_Form.Dispose()
         '
     End Sub
     '

@@ -59,13 +59,13 @@ Program_Extension_Data_File_Retry:
                     End While
                 End Using
             Catch ex As Exception
-                ' Error details reach History_Menu_File_Error_Form through these module-level
+                ' Error details reach History_File_Error_Form through these module-level
                 ' fields.
                 dcProgram_File_Error = ex.Message
                 dcProgram_File_Error_Name = "アクセス履歴拡張子情報ファイル"
                 dcProgram_File_Error_Mode = "StreamReader"
                 dcProgram_File_Error_Path = History_Exce_File
-                History_Menu_File_Error_Form.ShowDialog()
+                History_File_Error_Form.ShowDialog()
             End Try
             If dcProgram_File_Error_Return = "Retry" Then
                 GoTo Program_Extension_Data_File_Retry
@@ -218,7 +218,7 @@ Program_Icon_Information_File_Retry:
                     dcProgram_File_Error_Name = "実行プログラム情報ファイル"
                     dcProgram_File_Error_Mode = "StreamReader"
                     dcProgram_File_Error_Path = Program_Icon_File
-                    History_Menu_File_Error_Form.ShowDialog()
+                    History_File_Error_Form.ShowDialog()
                 End Try
                 If dcProgram_File_Error_Return = "Retry" Then
                     GoTo Program_Icon_Information_File_Retry

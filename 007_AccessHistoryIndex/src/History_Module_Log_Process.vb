@@ -81,7 +81,7 @@ Module History_Module_Log_Process
                     dcProgram_File_Error_Name = "プログラム実行ファイル情報"
                     dcProgram_File_Error_Mode = "StreamWriter"
                     dcProgram_File_Error_Path = dcProgram_Temp_Log_Path
-                    History_Menu_File_Error_Form.ShowDialog()
+                    History_File_Error_Form.ShowDialog()
                 End Try
             Loop While dcProgram_File_Error_Return = "Retry"
             ' These resets run after the loop whatever the dialog returned. If the dialog ends

@@ -160,13 +160,13 @@ READ_RETRY:
             '
             History_Module_Table.dcProgram_File_Error = ex.Message
             ' The message, the operation and the path are left in shared fields for
-            ' History_Menu_File_Error_Form to show.
+            ' History_File_Error_Form to show.
             History_Module_Table.dcProgram_File_Error_Mode = "StreamReader"
             History_Module_Table.dcProgram_File_Error_Path = History_Module_Table.dcProgram_History_Master_Path
             '
-            History_Menu_File_Error_Form.ShowDialog()
+            History_File_Error_Form.ShowDialog()
             ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
-            History_Menu_File_Error_Form.Dispose()
+            History_File_Error_Form.Dispose()
             '
         End Try
         '
@@ -464,8 +464,8 @@ READ_RETRY:
             History_Module_Table.dcProgram_File_Error_Mode = "StreamReader"
             History_Module_Table.dcProgram_File_Error_Path = History_Module_Table.dcProgram_History_Master_Path
             '
-            History_Menu_File_Error_Form.ShowDialog()
-            History_Menu_File_Error_Form.Dispose()
+            History_File_Error_Form.ShowDialog()
+            History_File_Error_Form.Dispose()
             '
         End Try
         '
@@ -750,8 +750,8 @@ READ_RETRY:
                 History_Module_Table.dcProgram_File_Error_Mode = "StreamReader"
                 History_Module_Table.dcProgram_File_Error_Path = History_Module_Table.dcProgram_History_Master_Path
                 '
-                History_Menu_File_Error_Form.ShowDialog()
-                History_Menu_File_Error_Form.Dispose()
+                History_File_Error_Form.ShowDialog()
+                History_File_Error_Form.Dispose()
                 '
             End Try
             '
@@ -846,8 +846,8 @@ WRITE_RETRY:
             History_Module_Table.dcProgram_File_Error_Mode = "StreamWriter"
             History_Module_Table.dcProgram_File_Error_Path = History_Module_Table.dcProgram_History_Master_Path
             '
-            History_Menu_File_Error_Form.ShowDialog()
-            History_Menu_File_Error_Form.Dispose()
+            History_File_Error_Form.ShowDialog()
+            History_File_Error_Form.Dispose()
             '
         End Try
         '
@@ -951,8 +951,8 @@ TEMP_SAVE_WRITE_RETRY:
             History_Module_Table.dcProgram_File_Error_Mode = "StreamWriter"
             History_Module_Table.dcProgram_File_Error_Path = History_Module_Table.dcProgram_Temp_Save_File_Name
             '
-            History_Menu_File_Error_Form.ShowDialog()
-            History_Menu_File_Error_Form.Dispose()
+            History_File_Error_Form.ShowDialog()
+            History_File_Error_Form.Dispose()
             '
         End Try
         '
@@ -1067,8 +1067,8 @@ READ_RETRY:
             ' Errors here report the temp file path rather than the master path.
             History_Module_Table.dcProgram_File_Error_Path = History_Module_Table.dcProgram_Temp_Save_File_Name
             '
-            History_Menu_File_Error_Form.ShowDialog()
-            History_Menu_File_Error_Form.Dispose()
+            History_File_Error_Form.ShowDialog()
+            History_File_Error_Form.Dispose()
             '
         End Try
         '

@@ -29,6 +29,7 @@ Module History_Module_Table
     Public drProgram_Version_OpenSubKey As String
     Public drProgram_Option_OpenSubKey As String
     Public drProgram_Color_OpenSubKey As String
+    Public drProgram_Count_OpenSubKey As String
 
     '-----　実行情報
     Public dcProgram_YyyyMmDd As String
@@ -659,6 +660,7 @@ Module History_Module_Table
         ''' These counters are Long, so they do not overflow at the 32767 limit of the Short entry
         ''' counters used elsewhere in this module.
         ''' </summary>
+        Dim Watcher_Data As String
         Dim File_Out As Long
         Dim Changed As Long
         Dim Changed_Out As Long
@@ -1734,6 +1736,19 @@ Module History_Module_Table
     Public dtOption_File_Date As String = ""
 
     Public dtOption_Proc_Date As String = ""         '処理日付
+    Public dtOption_Proc_Count As Integer = 0
+    Public dtOption_Proc_Time As String = ""
+    Public dtOption_Merge_Date As String = ""
+    Public dtOption_Merge_Proc_Count As Integer = 0
+    Public dtOption_Aggregate_Date As String = ""
+    Public dtOption_Aggregate_File_No As Integer = 0
+    Public dtOption_Sum_Master_Path As String = ""
+    Public dtOption_Sum_Master_Date As String = ""
+    Public dtOption_Sum_Master_Date_No As Integer = 0
+    Public dtOption_Sum_Master_File_No As Integer = 0
+    Public dtOption_Sum_Master_Use_Entry As Integer = 0
+    Public dtOption_Old_Master_Date As String = ""
+    Public dtOption_Old_Master_File_No As Integer = 0
 
     Public dcLog_Output_Mode As Char = "N" 'Log書込み処理 ( Y:処理中)
     Public dcLog_Save_Entry As Short = 0                           'Log書込み件数
