@@ -41,7 +41,10 @@ Public Class View_Started
         File.WriteAllText(Path.Combine(Home, "History", "History_Master.Master"),
             "12/01/2026 10:00:00,F,A,<Created>," & Kept & vbCrLf &
             "12/01/2026 09:00:00,F,A,<Changed>," & Gone & vbCrLf &
-            "12/01/2026 08:00:00,F,A,<Created>," & Kept & vbCrLf & "dtHistory_Ended : 3" & vbCrLf)
+            "12/01/2026 08:00:00,F,A,<Created>," & Kept & vbCrLf &
+            "12/01/2026 07:00:00,F,A,<Created>," & Path.Combine(Home, "elsewhere.txt") & vbCrLf & "dtHistory_Ended : 4" & vbCrLf)
+        ' Each fixture starts a new viewer, as a new run of the program would.
+        Global.Access_History_View.My.MyProject.Forms.History_View_Form = Nothing
         Form = Global.Access_History_View.My.MyProject.Forms.History_View_Form
         Form.Show()
         Shown_Rows = Form.History_DataGridView.Rows.Count
@@ -89,7 +92,7 @@ Public Class View_Tests
 
     <Fact>
     Public Sub Start_Shows_The_Master_With_Hold_For_Missing_Paths()
-        Assert.Equal(3, wkView.Shown_Rows)
+        Assert.Equal(4, wkView.Shown_Rows)
         Assert.Equal("A"c, wkView.Shown_Status(wkView.Kept))
         Assert.Equal("H"c, wkView.Shown_Status(wkView.Gone))
     End Sub
@@ -143,5 +146,34 @@ Public Class View_Tests
         Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(Environment.CurrentDirectory, "EXPLORER.EXE"),
             Sub() GetType(History_View_Form).GetMethod("History_DataGridView_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)}))
         Assert.Contains(wkView.Kept, wkLine)
+    End Sub
+End Class
+
+''' <summary>The search replaces the rows shown, so it runs on a viewer of its own.</summary>
+Public Class View_Search_Tests
+    Implements IClassFixture(Of View_Started)
+
+    Private ReadOnly wkView As View_Started
+
+    Public Sub New(wkStarted As View_Started)
+        wkView = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub Searching_By_Folder_Keeps_Only_The_Rows_Under_It()
+        Dim wkFolder = Path.GetDirectoryName(wkView.Kept)
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick()) _
+                   .Answer(Of History_Select_Folder_Form)(Sub(f)
+                                                              f.History_Select_Folder_DirListBox.Path = Path.GetDirectoryName(wkFolder)
+                                                              f.History_Select_Folder_DirListBox.SelectedIndex = f.History_Select_Folder_DirListBox.Items.IndexOf("  " & Path.GetFileName(wkFolder))
+                                                              f.History_Folder_Select_Button.PerformClick()
+                                                          End Sub)
+            wkView.Key(Keys.Alt Or Keys.D5)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Dim wkShown = Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(Function(i) dtHistory_Data(i).Path).ToList()
+        Assert.Contains(wkView.Kept, wkShown)
+        Assert.All(wkShown, Sub(p) Assert.StartsWith(wkFolder, p))
     End Sub
 End Class
