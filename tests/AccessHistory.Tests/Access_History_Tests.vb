@@ -53,7 +53,14 @@ Public Class Access_History_Started
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Global.Access_History.My.MyProject.Forms.History_Watcher_Form.History_Watcher_Stop()
+        Dim wkWatcher = Global.Access_History.My.MyProject.Forms.History_Watcher_Form
+        wkWatcher.History_Watcher_Stop()
+        ' The program's timers would go on saving into the registry the later tests set up.
+        For Each wkForm As Form In {Form, wkWatcher}
+            For Each wkField In wkForm.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(f) f.FieldType Is GetType(Timer))
+                DirectCast(wkField.GetValue(wkForm), Timer).Enabled = False
+            Next
+        Next
         Form.Hide()
     End Sub
 End Class

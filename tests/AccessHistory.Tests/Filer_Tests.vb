@@ -3,7 +3,6 @@ Imports System.Reflection
 Imports Microsoft.Win32
 Imports Access_History_Index
 Imports Access_History_Index.History_Module_Table
-Imports Access_History_Index.History_Module_Registry_Process
 
 ''' <summary>
 ''' Starts the filer (007) once, behind the registered state, on a master of two rows. Like the
@@ -20,19 +19,9 @@ Public Class Filer_Started
 
     Public Sub New()
         Application.DoEvents()
-        Remove_Data_Folders()
+        Remove_Data_Folders(Home)
         Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
-        History_Module_Table_Sub_First_Initilaize()
-        History_Module_Registry_Initilaize()
-        dcProgram_Reg_Version = dcProgram_Version
-        dcProgram_Reg_Revision = dcProgram_Revision
-        dcProgram_Reg_Key_Version = dcProgram_key_Version
-        dcProgram_Reg_Key_Number = dcProgram_key_Number
-        dtOption_Select_00 = 1 : dtOption_Select_18 = 1 : dtOption_Select_19 = 1
-        dtOption_Home_Dir = Home
-        History_Module_Registry_Sub_Version_Save()
-        History_Module_Registry_Sub_Registry_Save()
-        History_Module_Registry_Sub_Registry_Color_Save()
+        Save_Registered_State(1, Home, 0)
         File.WriteAllText(Kept, "")
         Directory.CreateDirectory(Path.Combine(Home, "History"))
         File.WriteAllText(Path.Combine(Home, "History", "History_Master.Master"),
@@ -58,15 +47,9 @@ Public Class Filer_Started
         GetType(History_Menu_Form).GetMethod("History_Main_Form_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {Form, New KeyEventArgs(wkKeys)})
     End Sub
 
-    Private Sub Remove_Data_Folders()
-        For Each wkName In {"Proc", "Temp", "History", "Save", "Watcher"}
-            If Directory.Exists(Path.Combine(Home, wkName)) Then Directory.Delete(Path.Combine(Home, wkName), True)
-        Next
-    End Sub
-
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Hide()
-        Remove_Data_Folders()
+        Remove_Data_Folders(Home)
     End Sub
 End Class
 

@@ -22,4 +22,11 @@ Friend Module Registered_State
         History_Module_Registry_Sub_Registry_Save()
         History_Module_Registry_Sub_Registry_Color_Save()
     End Sub
+
+    ''' <summary>Removes the data folders a program made in its home.</summary>
+    Sub Remove_Data_Folders(wkHome As String)
+        For Each wkName In {"Proc", "Temp", "History", "Save", "Watcher"}
+            If IO.Directory.Exists(IO.Path.Combine(wkHome, wkName)) Then IO.Directory.Delete(IO.Path.Combine(wkHome, wkName), True)
+        Next
+    End Sub
 End Module
