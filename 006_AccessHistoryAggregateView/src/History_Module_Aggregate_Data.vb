@@ -140,8 +140,8 @@ Module History_Module_Aggregate_Data
     End Sub
 
     ''' <summary>
-    ''' Same as the master reader but uses the temp path, and reports errors as "StreamReader_T01"
-    ''' so the two can be told apart.
+    ''' Same as the master reader but uses the temp path, keeps the deleted mark of edited rows, and
+    ''' reports errors as "StreamReader_T01" so the two can be told apart.
     ''' </summary>
     Sub History_Module_Aggregate_History_Data_Temp()
         Do
@@ -172,6 +172,8 @@ Module History_Module_Aggregate_Data
                         History_Module_Table.dtHistory_Aggregate_Data_Read.File_Name = allWords(14).Trim(CType("""", Char))
                         History_Module_Table.dtHistory_Aggregate_Data_Read.File_Kaku = allWords(15).Trim(CType("""", Char))
 
+                        ' The temp copy holds the rows as edited: a row marked deleted keeps its mark.
+                        If History_Module_Table.dtHistory_Aggregate_Data_Read.Status <> "D"c Then
                         Select Case History_Module_Table.dtHistory_Aggregate_Data_Read.Type
                             Case "F"c           '対象が ファイル
                                 If File.Exists(History_Module_Table.dtHistory_Aggregate_Data_Read.Path) = True Then
@@ -191,6 +193,7 @@ Module History_Module_Aggregate_Data
                                     History_Module_Table.dtHistory_Aggregate_Data_Read.Status = "H"
                                 End If
                         End Select
+                        End If
 
                         'Master 読込処理
                         History_Module_Table.dtHistory_Aggregate_Master_Use_Entry = History_Module_Table.dtHistory_Aggregate_Master_Use_Entry + 1

@@ -23,10 +23,11 @@ Public Class Aggregate_View_Started
         Save_Registered_State(1, Home, 0)
         Directory.CreateDirectory(Path.Combine(Home, "History"))
         Directory.CreateDirectory(Path.Combine(Home, "Proc"))
+        File.WriteAllText(Path.Combine(Home, "History", "kept.txt"), "")
         ' Written as the programs join it (folder, "\", name), so the viewer knows it as the month's master.
         Master = Home & "\History\History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate"
         File.WriteAllText(Master,
-            "0,0,12/01/2026 10:00:00,3,2,1,0,0,F,D,A, ,<Created>," & Path.Combine(Home, "kept.txt") & ",,.txt" & vbCrLf &
+            "0,0,12/01/2026 10:00:00,3,2,1,0,0,F,D,A, ,<Created>," & Path.Combine(Home, "History", "kept.txt") & ",,.txt" & vbCrLf &
             "0,0,12/01/2026 10:07:00,1,0,0,1,0,F,D,H, ,<Deleted>," & Path.Combine(Home, "gone.txt") & ",,.txt" & vbCrLf)
         File.WriteAllText(Path.Combine(Home, "Proc", "Access_History_Aggregate_Proc.Param"),
             "dtAggregate_Mode    ,Aggregate" & vbCrLf & "dtAggregate_Menu    ,Aggregate" & vbCrLf & "dtAggregate_Type    ,Menu" & vbCrLf &
@@ -62,6 +63,24 @@ Public Class Aggregate_View_Tests
     Public Sub Start_Shows_The_Aggregate_The_Param_File_Names()
         Assert.Equal(2, wkView.Shown_Rows)
         Assert.Equal(wkView.Master, dtHistory_Aggregate_Master_Path)
+    End Sub
+
+    ''' <summary>The grid row that shows the path; the grid is rebuilt after each change.</summary>
+    Private Function Row_Of(wkPath As String) As DataGridViewRow
+        Return wkView.Form.History_Aggregate_DataGridView.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("viColumn_Path").Value) = wkPath)
+    End Function
+
+    <Fact>
+    Public Sub Selected_Rows_Are_Marked_Deleted_And_Restored()
+        Dim wkKept = Path.Combine(wkView.Home, "History", "kept.txt")
+        Dim wkWas = Row_Of(wkKept).Cells("viColumn_Status_Char").Value
+        wkView.Form.History_Aggregate_DataGridView.ClearSelection()
+        Row_Of(wkKept).Selected = True
+        wkView.Key(Keys.Shift Or Keys.D)
+        Assert.Equal("D", Row_Of(wkKept).Cells("viColumn_Status_Char").Value)
+        Row_Of(wkKept).Selected = True
+        wkView.Key(Keys.Shift Or Keys.R)
+        Assert.Equal(wkWas, Row_Of(wkKept).Cells("viColumn_Status_Char").Value)
     End Sub
 
     <Fact>
