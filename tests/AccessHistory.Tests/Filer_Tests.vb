@@ -16,8 +16,14 @@ Public Class Filer_Started
     Public ReadOnly Gone As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "gone.txt")
     Public ReadOnly Form As History_Menu_Form
     Public ReadOnly Shown_Status As New Dictionary(Of String, Char)
+    Public ReadOnly Shown_Rows As Integer
 
     Public Sub New()
+        Me.New(0)
+    End Sub
+
+    ''' <summary>A master of the two rows and as many more rows of the kept file.</summary>
+    Protected Sub New(wkMore As Integer)
         Application.DoEvents()
         Remove_Data_Folders(Home)
         Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
@@ -26,12 +32,17 @@ Public Class Filer_Started
         Directory.CreateDirectory(Path.Combine(Home, "History"))
         File.WriteAllText(Path.Combine(Home, "History", "History_Master.Master"),
             "12/01/2026 10:00:00,F,A,<Created>," & Kept & vbCrLf &
-            "12/01/2026 09:00:00,F,A,<Changed>," & Gone & vbCrLf & "dtHistory_Ended : 2" & vbCrLf)
+            "12/01/2026 09:00:00,F,A,<Changed>," & Gone & vbCrLf &
+            String.Concat(Enumerable.Range(1, wkMore).Select(Function(i) "11/01/2026 09:" & (i Mod 60).ToString("00") & ":00,F,A,<Changed>," & Kept & vbCrLf)) &
+            "dtHistory_Ended : " & (2 + wkMore) & vbCrLf)
+        ' Each fixture starts a new filer, as a new run of the program would.
+        Global.Access_History_Index.My.MyProject.Forms.History_Menu_Form = Nothing
         Form = Global.Access_History_Index.My.MyProject.Forms.History_Menu_Form
         Form.Show()
         For Each wkRow In Rows()
             Shown_Status(Path_Of(wkRow)) = dtIndex(wkRow).Status
         Next
+        Shown_Rows = Rows().Count()
     End Sub
 
     ''' <summary>The index rows in use on the page.</summary>
@@ -64,7 +75,7 @@ Public Class Filer_Tests
 
     <Fact>
     Public Sub Start_Shows_The_Master_As_Index_Rows_With_Hold_For_Missing_Paths()
-        Assert.Equal(2, wkFiler.Shown_Status.Count)
+        Assert.Equal(2, wkFiler.Shown_Rows)
         Assert.Equal("A"c, wkFiler.Shown_Status(wkFiler.Kept))
         Assert.Equal("H"c, wkFiler.Shown_Status(wkFiler.Gone))
     End Sub
@@ -80,5 +91,58 @@ Public Class Filer_Tests
         wkFiler.Key(Keys.Shift Or Keys.R)
         wkRow = Filer_Started.Rows().First(Function(i) Filer_Started.Path_Of(i) = wkFiler.Kept)
         Assert.Equal("A"c, dtIndex(wkRow).Status)
+    End Sub
+End Class
+
+Public Class Filer_Save_Tests
+    Implements IClassFixture(Of Filer_Started)
+
+    Private ReadOnly wkFiler As Filer_Started
+
+    Public Sub New(wkStarted As Filer_Started)
+        wkFiler = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub The_Shown_History_Is_Saved_As_A_Save_File()
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Menu_Left_Form)(Sub(f) f.History_Menu_Button_001.PerformClick())
+            wkFiler.Key(Keys.Alt Or Keys.S)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Dim wkSaved = Directory.GetFiles(Path.Combine(wkFiler.Home, "Save"), "*.Save_Master").Single()
+        Assert.Contains(File.ReadAllLines(wkSaved), Function(l) l.EndsWith("," & wkFiler.Kept))
+    End Sub
+End Class
+
+''' <summary>A master longer than a page.</summary>
+Public Class Filer_Started_Pages
+    Inherits Filer_Started
+
+    Public Sub New()
+        MyBase.New(58)
+    End Sub
+End Class
+
+Public Class Filer_Page_Tests
+    Implements IClassFixture(Of Filer_Started_Pages)
+
+    Private ReadOnly wkFiler As Filer_Started_Pages
+
+    Public Sub New(wkStarted As Filer_Started_Pages)
+        wkFiler = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub Rows_Come_A_Page_At_A_Time_And_Page_Down_Shows_The_Next()
+        Dim wkPage = wkFiler.Shown_Rows
+        Assert.InRange(wkPage, 1, 50)
+        Assert.True(wkPage < 60, "the first page holds part of the 60 rows")
+        Dim wkFirst = Filer_Started.Rows().Select(Function(i) dtIndex(i).History_Entry).ToList()
+        wkFiler.Key(Keys.PageDown)
+        Dim wkSecond = Filer_Started.Rows().Select(Function(i) dtIndex(i).History_Entry).ToList()
+        Assert.NotEmpty(wkSecond)
+        Assert.Empty(wkFirst.Intersect(wkSecond))
+        Assert.Equal(wkPage + 1, wkSecond.Min())
     End Sub
 End Class
