@@ -159,4 +159,13 @@ Public Class View_Search_Tests
         Assert.Contains(wkView.Kept, wkShown)
         Assert.All(wkShown, Sub(p) Assert.StartsWith(wkFolder, p))
     End Sub
+    <Fact>
+    Public Sub Past_History_Shows_The_Chosen_Sum_Master()
+        Dim wkSum = Path.Combine(wkView.Home, "History", "History_Master_20261101.Sum_Master")
+        File.WriteAllText(wkSum, "11/02/2026 08:00:00,F,A,<Created>," & wkView.Kept & vbCrLf & "dtHistory_Ended : 1" & vbCrLf)
+        wkView.Key(Keys.Alt Or Keys.D4)
+        wkView.Form.History_View_ComboBox.SelectedIndex = 1
+        Assert.EndsWith("History_Master_20261101.Sum_Master", dtHistory_View_Form_Path)
+        Assert.Equal({#11/02/2026 08:00:00 AM#}, Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(Function(i) dtHistory_Data(i).Access_Date).ToArray())
+    End Sub
 End Class
