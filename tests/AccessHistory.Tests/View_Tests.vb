@@ -31,7 +31,8 @@ Public Class View_Started
             "12/01/2026 10:00:00,F,A,<Created>," & Kept & vbCrLf &
             "12/01/2026 09:00:00,F,A,<Changed>," & Gone & vbCrLf &
             "12/01/2026 08:00:00,F,A,<Created>," & Kept & vbCrLf &
-            "12/01/2026 07:00:00,F,A,<Created>," & Path.Combine(Home, "elsewhere.txt") & vbCrLf & "dtHistory_Ended : 4" & vbCrLf)
+            "12/01/2026 07:00:00,F,A,<Created>," & Path.Combine(Home, "elsewhere.txt") & vbCrLf &
+            "12/01/2026 06:00:00,F,A,<Created>," & Path.Combine(Home, "notes.log") & vbCrLf & "dtHistory_Ended : 5" & vbCrLf)
         ' Each fixture starts a new viewer, as a new run of the program would.
         Global.Access_History_View.My.MyProject.Forms.History_View_Form = Nothing
         Form = Global.Access_History_View.My.MyProject.Forms.History_View_Form
@@ -75,7 +76,7 @@ Public Class View_Tests
 
     <Fact>
     Public Sub Start_Shows_The_Master_With_Hold_For_Missing_Paths()
-        Assert.Equal(4, wkView.Shown_Rows)
+        Assert.Equal(5, wkView.Shown_Rows)
         Assert.Equal("A"c, wkView.Shown_Status(wkView.Kept))
         Assert.Equal("H"c, wkView.Shown_Status(wkView.Gone))
     End Sub
@@ -119,6 +120,35 @@ Public Class View_Tests
         Dim wkUp = wkDates(0).OrderBy(Function(d) d).ToArray()
         Assert.True(wkDates(0).SequenceEqual(wkUp) OrElse wkDates(0).SequenceEqual(wkUp.Reverse()))
         Assert.Equal(wkDates(0).Reverse(), wkDates(1))
+    End Sub
+
+    <Fact>
+    Public Sub Shift_V_Writes_The_Log_And_Alt_Z_Shows_The_Resources()
+        wkView.Key(Keys.Shift Or Keys.V)
+        Assert.True(File.Exists(dcProgram_Temp_Log_Path))
+        Dim wkText As String = Nothing
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Message_Time_Form)(Sub(f)
+                                                             wkText = f.History_Msg_Label.Text
+                                                             f.Close()
+                                                         End Sub)
+            wkView.Key(Keys.Alt Or Keys.Z)
+        End Using
+        Assert.Contains("物理メモリ使用量", wkText)
+    End Sub
+
+    <Fact>
+    Public Sub The_Window_Buttons_Hide_To_The_Tray_And_Cycle_The_Size()
+        wkView.Key(Keys.Alt Or Keys.Q)
+        Assert.False(wkView.Form.Visible)
+        GetType(History_View_Form).GetMethod("History_NotifyIcon_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkView.Form, EventArgs.Empty})
+        Assert.True(wkView.Form.Visible)
+        Dim wkSizes As New List(Of Size)
+        For wkTime = 1 To 3
+            wkView.Key(Keys.Alt Or Keys.M)
+            wkSizes.Add(wkView.Form.Size)
+        Next
+        Assert.True(wkSizes.Distinct().Count() >= 2, "the size changes as the button cycles")
     End Sub
 
     <Fact>
@@ -167,5 +197,54 @@ Public Class View_Search_Tests
         wkView.Form.History_View_ComboBox.SelectedIndex = 1
         Assert.EndsWith("History_Master_20261101.Sum_Master", dtHistory_View_Form_Path)
         Assert.Equal({#11/02/2026 08:00:00 AM#}, Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(Function(i) dtHistory_Data(i).Access_Date).ToArray())
+    End Sub
+    <Fact>
+    Public Sub Saved_History_Is_Shown_And_Overwritten_Keeping_A_Back_Copy()
+        Directory.CreateDirectory(Path.Combine(wkView.Home, "Save"))
+        Dim wkSaved = Path.Combine(wkView.Home, "Save", "Save_Master_20261101_000000.Save_Master")
+        File.WriteAllText(wkSaved, "11/03/2026 08:00:00,F,A,<Created>," & wkView.Kept & vbCrLf & "dtHistory_Ended : 1" & vbCrLf)
+        wkView.Key(Keys.Alt Or Keys.D6)
+        wkView.Form.History_View_ComboBox.SelectedIndex = 1
+        Assert.Equal({#11/03/2026 08:00:00 AM#}, Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(Function(i) dtHistory_Data(i).Access_Date).ToArray())
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick())
+            wkView.Key(Keys.Alt Or Keys.B)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Assert.True(File.Exists(wkSaved & "_Back"))
+        Assert.Contains(File.ReadAllLines(wkSaved), Function(l) l.EndsWith("," & wkView.Kept))
+    End Sub
+    <Fact>
+    Public Sub Searching_By_File_Keeps_Only_Its_Rows()
+        Dim wkFolder = Path.GetDirectoryName(wkView.Kept)
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_002.PerformClick()) _
+                   .Answer(Of History_Select_Folder_Form)(Sub(f)
+                                                              f.History_Select_Folder_DirListBox.Path = Path.GetDirectoryName(wkFolder)
+                                                              f.History_Select_Folder_DirListBox.SelectedIndex = f.History_Select_Folder_DirListBox.Items.IndexOf("  " & Path.GetFileName(wkFolder))
+                                                              f.History_Select_Folder_ListBox.SelectedIndex = f.History_Select_Folder_ListBox.Items.IndexOf("F>kept.txt")
+                                                              f.History_Folder_Select_Button.PerformClick()
+                                                          End Sub)
+            wkView.Key(Keys.Alt Or Keys.D5)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Dim wkShown = Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(Function(i) dtHistory_Data(i).Path).ToList()
+        Assert.NotEmpty(wkShown)
+        Assert.All(wkShown, Sub(p) Assert.Equal(wkView.Kept, p))
+    End Sub
+    <Fact>
+    Public Sub Searching_By_Extension_Keeps_Only_Its_Rows()
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_003.PerformClick()) _
+                   .Answer(Of History_Select_Extension_Form)(Sub(f)
+                                                                 f.History_Select_Extension_TextBox.Text = "*.log"
+                                                                 f.History_Select_Extension_Add_Button.PerformClick()
+                                                                 f.History_Select_Extension_Button.PerformClick()
+                                                             End Sub)
+            wkView.Key(Keys.Alt Or Keys.D5)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Dim wkShown = Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(Function(i) dtHistory_Data(i).Path).ToList()
+        Assert.Equal({Path.Combine(wkView.Home, "notes.log")}, wkShown)
     End Sub
 End Class
