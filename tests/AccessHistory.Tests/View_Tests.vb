@@ -248,3 +248,52 @@ Public Class View_Search_Tests
         Assert.Equal({Path.Combine(wkView.Home, "notes.log")}, wkShown)
     End Sub
 End Class
+
+''' <summary>Sorting and marking on a viewer of its own, so the order of the other tests does not matter.</summary>
+Public Class View_Edit_Tests
+    Implements IClassFixture(Of View_Started)
+
+    Private ReadOnly wkView As View_Started
+
+    Public Sub New(wkStarted As View_Started)
+        wkView = wkStarted
+    End Sub
+
+    Private Function Column(Of T)(wkOf As Func(Of Integer, T)) As T()
+        Return Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(wkOf).ToArray()
+    End Function
+
+    Private Sub Sort(wkButton As String)
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) DirectCast(f.Controls.Find(wkButton, True)(0), Button).PerformClick())
+            wkView.Key(Keys.Alt Or Keys.S)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Sorting_By_Path_And_Status_And_Back_To_The_File_Order()
+        Dim wkOriginal = Column(Function(i) dtHistory_Data(i).Entry)
+        Sort("History_Menu_Button_001")
+        Dim wkPaths = Column(Function(i) LCase(dtHistory_Data(i).Path))
+        Assert.True(wkPaths.SequenceEqual(wkPaths.OrderBy(Function(p) p, StringComparer.Ordinal)) OrElse wkPaths.SequenceEqual(wkPaths.OrderByDescending(Function(p) p, StringComparer.Ordinal)))
+        Sort("History_Menu_Button_004")
+        Dim wkStatus = Column(Function(i) dtHistory_Data(i).Status)
+        Assert.True(wkStatus.SequenceEqual(wkStatus.OrderBy(Function(c) c)) OrElse wkStatus.SequenceEqual(wkStatus.OrderByDescending(Function(c) c)))
+        Sort("History_Menu_Button_005")
+        Assert.Equal(wkOriginal.OrderBy(Function(e) e), Column(Function(i) dtHistory_Data(i).Entry))
+    End Sub
+
+    <Fact>
+    Public Sub Held_Rows_Are_Marked_Deleted_And_Restored_And_All_Rows_Selected_Or_None()
+        wkView.Key(Keys.Shift Or Keys.H)
+        Dim wkGone = Column(Function(i) dtHistory_Data(i)).First(Function(d) d.Path = wkView.Gone)
+        Assert.Equal("D"c, wkGone.Status)
+        wkView.Key(Keys.Shift Or Keys.J)
+        wkGone = Column(Function(i) dtHistory_Data(i)).First(Function(d) d.Path = wkView.Gone)
+        Assert.Equal("H"c, wkGone.Status)
+        wkView.Key(Keys.Shift Or Keys.C)
+        Assert.Equal(wkView.Form.History_DataGridView.Rows.Count, wkView.Form.History_DataGridView.SelectedRows.Count)
+        wkView.Key(Keys.Shift Or Keys.F)
+        Assert.Equal(0, wkView.Form.History_DataGridView.SelectedRows.Count)
+    End Sub
+End Class
