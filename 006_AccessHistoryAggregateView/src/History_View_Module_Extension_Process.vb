@@ -202,6 +202,7 @@ Module History_View_Module_Extension_Process
             If dtExtension_Data_Use_Entry <= 20 Then
                 ' Up to 20 entries form one block, keyed by the last (largest) key.
                 dtExtension_Index_Use_Entry = 1
+                dtExtension_Index_Entry = 1
                 dtExtension_Index(dtExtension_Index_Entry - 1).Entry = dtExtension_Index_Entry
                 dtExtension_Index(dtExtension_Index_Entry - 1).Kaku = dtExtension_Data(dtExtension_Data_Use_Entry - 1).Kaku
                 dtExtension_Index(dtExtension_Index_Entry - 1).Start_Entry = 1

@@ -26,6 +26,18 @@ Public Class View_Started
         Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
         Save_Registered_State(1, Home, 0)
         File.WriteAllText(Kept, "")
+        File.WriteAllText(Path.Combine(Home, "notes.log"), "")
+        ' The extension table names the programs that open .log and .zip files.
+        Directory.CreateDirectory(Path.Combine(Home, "Proc"))
+        File.WriteAllText(Path.Combine(Home, "Proc", "Extension_Data.txt"),
+            "dtExtension_Entry   ,1" & vbCrLf & "dtExtension_Status  ,A" & vbCrLf & "dtExtension_Mode    ,P" & vbCrLf &
+            "dtExtension_Kaku    ,*.log" & vbCrLf & "dtExtension_Program ,log_viewer.exe" & vbCrLf &
+            "dtExtension_Path    ," & Path.Combine(Home, "log_viewer.exe") & vbCrLf & "dtExtension_Operand ," & vbCrLf &
+            "dtExtension_Comment ," & vbCrLf &
+            "dtExtension_Entry   ,2" & vbCrLf & "dtExtension_Status  ,A" & vbCrLf & "dtExtension_Mode    ,P" & vbCrLf &
+            "dtExtension_Kaku    ,*.zip" & vbCrLf & "dtExtension_Program ,zip.exe" & vbCrLf &
+            "dtExtension_Path    ," & Path.Combine(Home, "zip.exe") & vbCrLf & "dtExtension_Operand ," & vbCrLf &
+            "dtExtension_Comment ," & vbCrLf & "dtExtension_Ended   ,2" & vbCrLf)
         Directory.CreateDirectory(Path.Combine(Home, "History"))
         File.WriteAllText(Path.Combine(Home, "History", "History_Master.Master"),
             "12/01/2026 10:00:00,F,A,<Created>," & Kept & vbCrLf &
@@ -295,5 +307,14 @@ Public Class View_Edit_Tests
         Assert.Equal(wkView.Form.History_DataGridView.Rows.Count, wkView.Form.History_DataGridView.SelectedRows.Count)
         wkView.Key(Keys.Shift Or Keys.F)
         Assert.Equal(0, wkView.Form.History_DataGridView.SelectedRows.Count)
+    End Sub
+    <Fact>
+    Public Sub A_Row_Opens_With_The_Program_Its_Extension_Names()
+        Dim wkGrid = wkView.Form.History_DataGridView
+        Dim wkLog = Path.Combine(wkView.Home, "notes.log")
+        Dim wkRow = wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) dtHistory_Data(CInt(r.Cells("viColumn_No").Value) - 1).Path = wkLog).Index
+        Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(wkView.Home, "log_viewer.exe"),
+            Sub() GetType(History_View_Form).GetMethod("History_DataGridView_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)}))
+        Assert.Contains(wkLog, wkLine)
     End Sub
 End Class
