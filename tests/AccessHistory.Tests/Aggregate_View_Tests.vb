@@ -32,6 +32,8 @@ Public Class Aggregate_View_Started
         File.WriteAllText(Path.Combine(Home, "Proc", "Access_History_Aggregate_Proc.Param"),
             "dtAggregate_Mode    ,Aggregate" & vbCrLf & "dtAggregate_Menu    ,Aggregate" & vbCrLf & "dtAggregate_Type    ,Menu" & vbCrLf &
             "dtAggregate_Path    ," & Master & vbCrLf & "dtAggregate_Ended   ," & Now & vbCrLf)
+        ' Each fixture starts a new viewer, as a new run of the program would.
+        Global.Access_History_Aggregate_View.My.MyProject.Forms.History_Aggregate_View_Form = Nothing
         Form = Global.Access_History_Aggregate_View.My.MyProject.Forms.History_Aggregate_View_Form
         Form.Show()
         ' The viewer reads the file on its menu timer's first tick, after the start.
@@ -92,5 +94,37 @@ Public Class Aggregate_View_Tests
         End Using
         Dim wkSaved = Directory.GetFiles(Path.Combine(wkView.Home, "History"), "History_Aggregate_Save_*.Save_Aggregate").Single()
         Assert.Equal(2, File.ReadAllLines(wkSaved).Count(Function(l) l.Contains(".txt")))
+    End Sub
+End Class
+
+''' <summary>Held rows, erasing and re-reading, on a viewer of its own.</summary>
+Public Class Aggregate_View_Edit_Tests
+    Implements IClassFixture(Of Aggregate_View_Started)
+
+    Private ReadOnly wkView As Aggregate_View_Started
+
+    Public Sub New(wkStarted As Aggregate_View_Started)
+        wkView = wkStarted
+    End Sub
+
+    Private Function Status_Of(wkName As String) As Object
+        Dim wkRow = wkView.Form.History_Aggregate_DataGridView.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells("viColumn_Path").Value).EndsWith(wkName))
+        Return wkRow?.Cells("viColumn_Status_Char").Value
+    End Function
+
+    <Fact>
+    Public Sub Held_Rows_Are_Marked_Restored_Erased_And_Read_Back_And_The_Log_Written()
+        wkView.Key(Keys.Shift Or Keys.H)
+        Assert.Equal("D", Status_Of("gone.txt"))
+        wkView.Key(Keys.Shift Or Keys.J)
+        Assert.Equal("H", Status_Of("gone.txt"))
+        wkView.Key(Keys.Shift Or Keys.H)
+        wkView.Key(Keys.Shift Or Keys.E)
+        Assert.Null(Status_Of("gone.txt"))
+        wkView.Key(Keys.Shift Or Keys.N)
+        Access_History_Started.Pump(Function() Status_Of("gone.txt") IsNot Nothing)
+        Assert.Equal("H", Status_Of("gone.txt"))
+        wkView.Key(Keys.Shift Or Keys.V)
+        Assert.True(File.Exists(dcProgram_Temp_Log_Path))
     End Sub
 End Class
