@@ -127,4 +127,18 @@ Public Class Aggregate_View_Edit_Tests
         wkView.Key(Keys.Shift Or Keys.V)
         Assert.True(File.Exists(dcProgram_Temp_Log_Path))
     End Sub
+    <Fact>
+    Public Sub Alt_E_Keeps_The_Months_Master_And_Alt_Z_Shows_The_Resources()
+        wkView.Key(Keys.Alt Or Keys.E)
+        Assert.True(File.Exists(wkView.Master))
+        Dim wkText As String = Nothing
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Message_Time_Form)(Sub(f)
+                                                             wkText = f.History_Msg_Label.Text
+                                                             f.Close()
+                                                         End Sub)
+            wkView.Key(Keys.Alt Or Keys.Z)
+        End Using
+        Assert.Contains("物理メモリ使用量", wkText)
+    End Sub
 End Class
