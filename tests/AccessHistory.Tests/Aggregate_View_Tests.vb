@@ -141,4 +141,32 @@ Public Class Aggregate_View_Edit_Tests
         End Using
         Assert.Contains("物理メモリ使用量", wkText)
     End Sub
+    <Fact>
+    Public Sub A_Document_Row_Opens_With_Explorer()
+        Dim wkGrid = wkView.Form.History_Aggregate_DataGridView
+        Dim wkKept = Path.Combine(wkView.Home, "History", "kept.txt")
+        Dim wkRow = wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("viColumn_Path").Value) = wkKept).Index
+        Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(Environment.CurrentDirectory, "EXPLORER.EXE"),
+            Sub() GetType(History_Aggregate_View_Form).GetMethod("History_Aggregate_DataGridView_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)}))
+        Assert.Contains(wkKept, wkLine)
+    End Sub
+    <Fact>
+    Public Sub The_Window_Buttons_Collapse_Hide_To_The_Tray_And_Cycle_The_Size()
+        Dim wkForm = wkView.Form
+        Dim wkFull = wkForm.Height
+        wkView.Key(Keys.Alt Or Keys.L)
+        Assert.True(wkForm.Height < wkFull, "collapsed to the strip")
+        wkView.Key(Keys.Alt Or Keys.L)
+        Assert.Equal(wkFull, wkForm.Height)
+        wkView.Key(Keys.Alt Or Keys.Q)
+        Assert.False(wkForm.Visible)
+        GetType(History_Aggregate_View_Form).GetMethod("History_Aggregate_NotifyIcon_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkForm, {wkForm, EventArgs.Empty})
+        Assert.True(wkForm.Visible)
+        Dim wkSizes As New List(Of Size)
+        For wkTime = 1 To 3
+            wkView.Key(Keys.Alt Or Keys.M)
+            wkSizes.Add(wkForm.Size)
+        Next
+        Assert.True(wkSizes.Distinct().Count() >= 2, "the size changes as the button cycles")
+    End Sub
 End Class
