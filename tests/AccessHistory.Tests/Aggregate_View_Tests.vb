@@ -170,3 +170,30 @@ Public Class Aggregate_View_Edit_Tests
         Assert.True(wkSizes.Distinct().Count() >= 2, "the size changes as the button cycles")
     End Sub
 End Class
+
+''' <summary>The search replaces the rows shown, so it runs on a viewer of its own.</summary>
+Public Class Aggregate_View_Search_Tests
+    Implements IClassFixture(Of Aggregate_View_Started)
+
+    Private ReadOnly wkView As Aggregate_View_Started
+
+    Public Sub New(wkStarted As Aggregate_View_Started)
+        wkView = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub Searching_By_Folder_Keeps_Only_The_Rows_Under_It()
+        Dim wkFolder = Path.Combine(wkView.Home, "History")
+        Dim wkGrid = wkView.Form.History_Aggregate_DataGridView
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Select_Folder_Form)(Sub(f)
+                                                              f.History_Select_Folder_DirListBox.Path = wkView.Home
+                                                              f.History_Select_Folder_DirListBox.SelectedIndex = f.History_Select_Folder_DirListBox.Items.IndexOf("  History")
+                                                              f.History_Folder_Select_Button.PerformClick()
+                                                          End Sub)
+            wkView.Key(Keys.Alt Or Keys.D4)
+            Access_History_Started.Pump(Function() answers.Pending = 0 AndAlso wkGrid.Rows.Count = 1)
+        End Using
+        Assert.Equal({Path.Combine(wkFolder, "kept.txt")}, wkGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToArray())
+    End Sub
+End Class
