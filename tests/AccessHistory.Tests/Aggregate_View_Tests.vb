@@ -196,4 +196,16 @@ Public Class Aggregate_View_Search_Tests
         End Using
         Assert.Equal({Path.Combine(wkFolder, "kept.txt")}, wkGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToArray())
     End Sub
+    <Fact>
+    Public Sub An_Aggregate_Chosen_From_The_List_Is_Shown()
+        Dim wkSave = Path.Combine(wkView.Home, "History", "History_Aggregate_Save_202611_20261130_120000.Save_Aggregate")
+        File.WriteAllText(wkSave, "0,0,11/30/2026 10:00:00,1,1,0,0,0,F,D,A, ,<Changed>," & Path.Combine(wkView.Home, "History", "kept.txt") & ",,.txt" & vbCrLf)
+        Dim wkCombo = wkView.Form.History_Aggregate_ComboBox
+        wkView.Key(Keys.Alt Or Keys.D3)
+        Access_History_Started.Pump(Function() wkCombo.Items.Cast(Of Object).Any(Function(o) CStr(o).Contains("Save_Aggregate")))
+        wkCombo.SelectedIndex = wkCombo.Items.Cast(Of Object).ToList().FindIndex(Function(o) CStr(o).Contains("Save_Aggregate"))
+        Access_History_Started.Pump(Function() dtHistory_Aggregate_Master_Path.EndsWith(".Save_Aggregate"))
+        Assert.EndsWith("History_Aggregate_Save_202611_20261130_120000.Save_Aggregate", dtHistory_Aggregate_Master_Path)
+        Assert.Equal(1, wkView.Form.History_Aggregate_DataGridView.Rows.Count)
+    End Sub
 End Class
