@@ -208,4 +208,43 @@ Public Class Aggregate_View_Search_Tests
         Assert.EndsWith("History_Aggregate_Save_202611_20261130_120000.Save_Aggregate", dtHistory_Aggregate_Master_Path)
         Assert.Equal(1, wkView.Form.History_Aggregate_DataGridView.Rows.Count)
     End Sub
+    <Fact>
+    Public Sub A_Saved_Aggregate_Is_Overwritten_And_Then_Deleted()
+        Dim wkSave = Path.Combine(wkView.Home, "History", "History_Aggregate_Save_202610_20261031_120000.Save_Aggregate")
+        File.WriteAllText(wkSave, "0,0,10/31/2026 10:00:00,1,1,0,0,0,F,D,A, ,<Changed>," & Path.Combine(wkView.Home, "History", "kept.txt") & ",,.txt" & vbCrLf)
+        Dim wkCombo = wkView.Form.History_Aggregate_ComboBox
+        wkView.Key(Keys.Alt Or Keys.D3)
+        Access_History_Started.Pump(Function() wkCombo.Items.Cast(Of Object).Any(Function(o) CStr(o).Contains("20261031")))
+        wkCombo.SelectedIndex = wkCombo.Items.Cast(Of Object).ToList().FindIndex(Function(o) CStr(o).Contains("20261031"))
+        Access_History_Started.Pump(Function() dtHistory_Aggregate_Master_Path.EndsWith("20261031_120000.Save_Aggregate"))
+        File.WriteAllText(wkSave, "")
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick())
+            wkView.Key(Keys.Alt Or Keys.U)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Assert.Contains("kept.txt", File.ReadAllText(wkSave))
+        wkView.Key(Keys.Alt Or Keys.E)
+        Assert.False(File.Exists(wkSave))
+    End Sub
+End Class
+
+''' <summary>Closing ends the viewer, so it has a viewer of its own.</summary>
+Public Class Aggregate_View_Exit_Tests
+    Implements IClassFixture(Of Aggregate_View_Started)
+
+    Private ReadOnly wkView As Aggregate_View_Started
+
+    Public Sub New(wkStarted As Aggregate_View_Started)
+        wkView = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub Closing_Deletes_The_Temp_Copies_And_Writes_The_Log()
+        Dim wkHistory = Path.Combine(wkView.Home, "History")
+        Assert.NotEmpty(Directory.GetFiles(wkHistory, "*.Temp_Aggregate"))
+        wkView.Key(Keys.Alt Or Keys.T)
+        Assert.Empty(Directory.GetFiles(wkHistory, "*.Temp_Aggregate"))
+        Assert.True(File.Exists(dcProgram_Temp_Log_Path))
+    End Sub
 End Class
