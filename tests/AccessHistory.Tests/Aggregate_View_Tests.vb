@@ -28,7 +28,8 @@ Public Class Aggregate_View_Started
         Master = Home & "\History\History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate"
         File.WriteAllText(Master,
             "0,0,12/01/2026 10:00:00,3,2,1,0,0,F,D,A, ,<Created>," & Path.Combine(Home, "History", "kept.txt") & ",,.txt" & vbCrLf &
-            "0,0,12/01/2026 10:07:00,1,0,0,1,0,F,D,H, ,<Deleted>," & Path.Combine(Home, "gone.txt") & ",,.txt" & vbCrLf)
+            "0,0,12/01/2026 10:07:00,1,0,0,1,0,F,D,H, ,<Deleted>," & Path.Combine(Home, "gone.txt") & ",,.txt" & vbCrLf &
+            "0,0,12/01/2026 10:08:00,1,1,0,0,0,F,D,H, ,<Changed>," & Path.Combine(Home, "notes.log") & ",,.log" & vbCrLf)
         File.WriteAllText(Path.Combine(Home, "Proc", "Access_History_Aggregate_Proc.Param"),
             "dtAggregate_Mode    ,Aggregate" & vbCrLf & "dtAggregate_Menu    ,Aggregate" & vbCrLf & "dtAggregate_Type    ,Menu" & vbCrLf &
             "dtAggregate_Path    ," & Master & vbCrLf & "dtAggregate_Ended   ," & Now & vbCrLf)
@@ -63,7 +64,7 @@ Public Class Aggregate_View_Tests
 
     <Fact>
     Public Sub Start_Shows_The_Aggregate_The_Param_File_Names()
-        Assert.Equal(2, wkView.Shown_Rows)
+        Assert.Equal(3, wkView.Shown_Rows)
         Assert.Equal(wkView.Master, dtHistory_Aggregate_Master_Path)
     End Sub
 
@@ -246,5 +247,50 @@ Public Class Aggregate_View_Exit_Tests
         wkView.Key(Keys.Alt Or Keys.T)
         Assert.Empty(Directory.GetFiles(wkHistory, "*.Temp_Aggregate"))
         Assert.True(File.Exists(dcProgram_Temp_Log_Path))
+    End Sub
+End Class
+
+''' <summary>The file and extension searches, on a viewer of their own.</summary>
+Public Class Aggregate_View_Find_Tests
+    Implements IClassFixture(Of Aggregate_View_Started)
+
+    Private ReadOnly wkView As Aggregate_View_Started
+
+    Public Sub New(wkStarted As Aggregate_View_Started)
+        wkView = wkStarted
+    End Sub
+
+    Private Function Shown_Paths() As String()
+        Return wkView.Form.History_Aggregate_DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Searching_By_Extension_And_By_File_Keep_Only_Their_Rows()
+        Dim wkLog = Path.Combine(wkView.Home, "notes.log")
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Select_Extension_Form)(Sub(f)
+                                                                 f.History_Select_Extension_TextBox.Text = "*.log"
+                                                                 f.History_Select_Extension_Add_Button.PerformClick()
+                                                                 f.History_Select_Extension_Button.PerformClick()
+                                                             End Sub)
+            wkView.Key(Keys.Alt Or Keys.D6)
+            Access_History_Started.Pump(Function() answers.Pending = 0 AndAlso Shown_Paths().Length = 1)
+        End Using
+        Assert.Equal({wkLog}, Shown_Paths())
+        ' Each search works on the rows shown: read the file again first.
+        wkView.Key(Keys.Shift Or Keys.N)
+        Access_History_Started.Pump(Function() Shown_Paths().Length = 3)
+        Dim wkKept = Path.Combine(wkView.Home, "History", "kept.txt")
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Select_Folder_Form)(Sub(f)
+                                                              f.History_Select_Folder_DirListBox.Path = wkView.Home
+                                                              f.History_Select_Folder_DirListBox.SelectedIndex = f.History_Select_Folder_DirListBox.Items.IndexOf("  History")
+                                                              f.History_Select_Folder_ListBox.SelectedIndex = f.History_Select_Folder_ListBox.Items.IndexOf("F>kept.txt")
+                                                              f.History_Folder_Select_Button.PerformClick()
+                                                          End Sub)
+            wkView.Key(Keys.Alt Or Keys.D5)
+            Access_History_Started.Pump(Function() answers.Pending = 0 AndAlso Shown_Paths().Length = 1)
+        End Using
+        Assert.Equal({wkKept}, Shown_Paths())
     End Sub
 End Class
