@@ -24,6 +24,13 @@ Public Class Aggregate_View_Started
         Directory.CreateDirectory(Path.Combine(Home, "History"))
         Directory.CreateDirectory(Path.Combine(Home, "Proc"))
         File.WriteAllText(Path.Combine(Home, "History", "kept.txt"), "")
+        File.WriteAllText(Path.Combine(Home, "notes.log"), "")
+        ' The extension table names the programs that open .log and .zip files.
+        File.WriteAllText(Path.Combine(Home, "Proc", "Extension_Data.txt"), String.Concat(
+            {(1, "*.log", "log_viewer.exe"), (2, "*.zip", "zip.exe")}.Select(Function(x) "dtExtension_Entry   ," & x.Item1 & vbCrLf & "dtExtension_Status  ,A" & vbCrLf & "dtExtension_Mode    ,P" & vbCrLf &
+                "dtExtension_Kaku    ," & x.Item2 & vbCrLf & "dtExtension_Program ," & x.Item3 & vbCrLf &
+                "dtExtension_Path    ," & Path.Combine(Home, x.Item3) & vbCrLf & "dtExtension_Operand ," & vbCrLf &
+                "dtExtension_Comment ," & vbCrLf)) & "dtExtension_Ended   ,2" & vbCrLf)
         ' Written as the programs join it (folder, "\", name), so the viewer knows it as the month's master.
         Master = Home & "\History\History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate"
         File.WriteAllText(Master,
@@ -169,6 +176,15 @@ Public Class Aggregate_View_Edit_Tests
             wkSizes.Add(wkForm.Size)
         Next
         Assert.True(wkSizes.Distinct().Count() >= 2, "the size changes as the button cycles")
+    End Sub
+    <Fact>
+    Public Sub A_Row_Opens_With_The_Program_Its_Extension_Names()
+        Dim wkGrid = wkView.Form.History_Aggregate_DataGridView
+        Dim wkLog = Path.Combine(wkView.Home, "notes.log")
+        Dim wkRow = wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("viColumn_Path").Value) = wkLog).Index
+        Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(wkView.Home, "log_viewer.exe"),
+            Sub() GetType(History_Aggregate_View_Form).GetMethod("History_Aggregate_DataGridView_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)}))
+        Assert.Contains(wkLog, wkLine)
     End Sub
 End Class
 
