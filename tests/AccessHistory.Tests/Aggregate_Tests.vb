@@ -15,6 +15,8 @@ Public Class Aggregate_Tests
     Private Shared ReadOnly dcMaster As String = Path.Combine(dcHistory, "History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate")
 
     Public Sub New()
+        ' A program closed by an earlier test leaves a quit message that would end the next dialog.
+        Application.DoEvents()
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
         If Directory.Exists(dcHistory) Then Directory.Delete(dcHistory, True)
         Directory.CreateDirectory(dcHistory)
