@@ -92,6 +92,21 @@ Public Class Filer_Tests
         wkRow = Filer_Started.Rows().First(Function(i) Filer_Started.Path_Of(i) = wkFiler.Kept)
         Assert.Equal("A"c, dtIndex(wkRow).Status)
     End Sub
+    <Fact>
+    Public Sub All_Rows_Are_Checked_And_Unchecked_And_The_Log_Written()
+        wkFiler.Key(Keys.Shift Or Keys.C)
+        Assert.All(Filer_Started.Rows(), Sub(i) Assert.Equal("C"c, dtIndex(i).Check))
+        wkFiler.Key(Keys.Shift Or Keys.F)
+        Assert.All(Filer_Started.Rows(), Sub(i) Assert.NotEqual("C"c, dtIndex(i).Check))
+        wkFiler.Key(Keys.Shift Or Keys.V)
+        Assert.True(File.Exists(dcProgram_Temp_Log_Path))
+    End Sub
+    <Fact>
+    Public Sub Held_Rows_Are_Marked_Deleted()
+        wkFiler.Key(Keys.Shift Or Keys.H)
+        Assert.Equal("D"c, dtIndex(Filer_Started.Rows().First(Function(i) Filer_Started.Path_Of(i) = wkFiler.Gone)).Status)
+        Assert.Equal("A"c, dtIndex(Filer_Started.Rows().First(Function(i) Filer_Started.Path_Of(i) = wkFiler.Kept)).Status)
+    End Sub
 End Class
 
 Public Class Filer_Save_Tests
