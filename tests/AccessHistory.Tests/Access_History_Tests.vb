@@ -41,7 +41,7 @@ Public Class Access_History_Started
 
     ''' <summary>Sends a key to the bar's own key handler.</summary>
     Public Sub Key(wkKeys As Keys)
-        GetType(History_Form).GetMethod("History_Form_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {Form, New KeyEventArgs(wkKeys)})
+        Run_Handler(Form, "History_Form_KeyDown", Form, New KeyEventArgs(wkKeys))
     End Sub
 
     Public Shared Sub Pump(wkUntil As Func(Of Boolean), Optional wkSeconds As Integer = 10)
@@ -121,7 +121,7 @@ Public Class Access_History_Tests
     <Fact>
     Public Sub Tray_Click_Shows_The_Hidden_Bar()
         wkApp.Form.Hide()
-        GetType(History_Form).GetMethod("History_NotifyIcon_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkApp.Form, {wkApp.Form, EventArgs.Empty})
+        Run_Handler(wkApp.Form, "History_NotifyIcon_Click", wkApp.Form, EventArgs.Empty)
         Assert.True(wkApp.Form.Visible)
     End Sub
 

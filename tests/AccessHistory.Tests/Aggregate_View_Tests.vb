@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Microsoft.Win32
 Imports Access_History_Aggregate_View
 Imports Access_History_Aggregate_View.History_Module_Table
@@ -50,7 +49,7 @@ Public Class Aggregate_View_Started
     End Sub
 
     Public Sub Key(wkKeys As Keys)
-        GetType(History_Aggregate_View_Form).GetMethod("History_Form_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {Form, New KeyEventArgs(wkKeys)})
+        Run_Handler(Form, "History_Form_KeyDown", Form, New KeyEventArgs(wkKeys))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -155,7 +154,7 @@ Public Class Aggregate_View_Edit_Tests
         Dim wkKept = Path.Combine(wkView.Home, "History", "kept.txt")
         Dim wkRow = wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("viColumn_Path").Value) = wkKept).Index
         Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(Environment.CurrentDirectory, "EXPLORER.EXE"),
-            Sub() GetType(History_Aggregate_View_Form).GetMethod("History_Aggregate_DataGridView_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)}))
+            Sub() Run_Handler(wkView.Form, "History_Aggregate_DataGridView_CellContentClick", wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)))
         Assert.Contains(wkKept, wkLine)
     End Sub
     <Fact>
@@ -168,7 +167,7 @@ Public Class Aggregate_View_Edit_Tests
         Assert.Equal(wkFull, wkForm.Height)
         wkView.Key(Keys.Alt Or Keys.Q)
         Assert.False(wkForm.Visible)
-        GetType(History_Aggregate_View_Form).GetMethod("History_Aggregate_NotifyIcon_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkForm, {wkForm, EventArgs.Empty})
+        Run_Handler(wkForm, "History_Aggregate_NotifyIcon_Click", wkForm, EventArgs.Empty)
         Assert.True(wkForm.Visible)
         Dim wkSizes As New List(Of Size)
         For wkTime = 1 To 3
@@ -183,7 +182,7 @@ Public Class Aggregate_View_Edit_Tests
         Dim wkLog = Path.Combine(wkView.Home, "notes.log")
         Dim wkRow = wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("viColumn_Path").Value) = wkLog).Index
         Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(wkView.Home, "log_viewer.exe"),
-            Sub() GetType(History_Aggregate_View_Form).GetMethod("History_Aggregate_DataGridView_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)}))
+            Sub() Run_Handler(wkView.Form, "History_Aggregate_DataGridView_CellContentClick", wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)))
         Assert.Contains(wkLog, wkLine)
     End Sub
 End Class

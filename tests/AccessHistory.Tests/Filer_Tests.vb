@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Microsoft.Win32
 Imports Access_History_Index
 Imports Access_History_Index.History_Module_Table
@@ -55,7 +54,7 @@ Public Class Filer_Started
     End Function
 
     Public Sub Key(wkKeys As Keys)
-        GetType(History_Menu_Form).GetMethod("History_Main_Form_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {Form, New KeyEventArgs(wkKeys)})
+        Run_Handler(Form, "History_Main_Form_KeyDown", Form, New KeyEventArgs(wkKeys))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -1,12 +1,7 @@
-Imports System.Reflection
 Imports Access_History_Key_Help
 
 ''' <summary>The key help window (001) through its own handlers.</summary>
 Public Class Key_Help_Tests
-
-    Private Shared Sub Raise(form As Access_History_Key_Form, handler As String, e As EventArgs)
-        GetType(Access_History_Key_Form).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {form, e})
-    End Sub
 
     <Fact>
     Public Sub Start_Opens_At_The_Right_Edge_With_Four_Filled_Tabs()
@@ -29,7 +24,7 @@ Public Class Key_Help_Tests
             form.Show()
             form.History_Help_Key_Form_Taskber_Button.PerformClick()
             Assert.False(form.Visible)
-            Raise(form, "Friend_Help_Key_NotifyIcon_Click", EventArgs.Empty)
+            Run_Handler(form, "Friend_Help_Key_NotifyIcon_Click", form, EventArgs.Empty)
             Assert.True(form.Visible)
             Assert.Equal(New Point(form.dtHelp_Key_Form_Left, form.dtHelp_Key_Form_Top), form.Location)
         End Using
@@ -53,8 +48,8 @@ Public Class Key_Help_Tests
         Using form As New Access_History_Key_Form()
             form.Show()
             Dim before = form.Location
-            Raise(form, "Friend_Help_Key_Form_MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 50, 10, 0))
-            Raise(form, "Friend_Help_Key_Form_MouseMove", New MouseEventArgs(MouseButtons.Left, 0, 30, 25, 0))
+            Run_Handler(form, "Friend_Help_Key_Form_MouseDown", form, New MouseEventArgs(MouseButtons.Left, 1, 50, 10, 0))
+            Run_Handler(form, "Friend_Help_Key_Form_MouseMove", form, New MouseEventArgs(MouseButtons.Left, 0, 30, 25, 0))
             Assert.Equal(New Point(before.X - 20, before.Y + 15), form.Location)
         End Using
     End Sub

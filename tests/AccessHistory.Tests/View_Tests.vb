@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Microsoft.Win32
 Imports Access_History_View
 Imports Access_History_View.History_Module_Table
@@ -56,7 +55,7 @@ Public Class View_Started
     End Sub
 
     Public Sub Key(wkKeys As Keys)
-        GetType(History_View_Form).GetMethod("History_Form_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {Form, New KeyEventArgs(wkKeys)})
+        Run_Handler(Form, "History_Form_KeyDown", Form, New KeyEventArgs(wkKeys))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -153,7 +152,7 @@ Public Class View_Tests
     Public Sub The_Window_Buttons_Hide_To_The_Tray_And_Cycle_The_Size()
         wkView.Key(Keys.Alt Or Keys.Q)
         Assert.False(wkView.Form.Visible)
-        GetType(History_View_Form).GetMethod("History_NotifyIcon_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkView.Form, EventArgs.Empty})
+        Run_Handler(wkView.Form, "History_NotifyIcon_Click", wkView.Form, EventArgs.Empty)
         Assert.True(wkView.Form.Visible)
         Dim wkSizes As New List(Of Size)
         For wkTime = 1 To 3
@@ -169,7 +168,7 @@ Public Class View_Tests
         Dim wkRow = wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) dtHistory_Data(CInt(r.Cells("viColumn_No").Value) - 1).Path = wkView.Kept).Index
         ' A program put in the current folder as EXPLORER.EXE shows what the viewer asks it to open.
         Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(Environment.CurrentDirectory, "EXPLORER.EXE"),
-            Sub() GetType(History_View_Form).GetMethod("History_DataGridView_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)}))
+            Sub() Run_Handler(wkView.Form, "History_DataGridView_CellContentClick", wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)))
         Assert.Contains(wkView.Kept, wkLine)
     End Sub
 End Class
@@ -314,7 +313,7 @@ Public Class View_Edit_Tests
         Dim wkLog = Path.Combine(wkView.Home, "notes.log")
         Dim wkRow = wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) dtHistory_Data(CInt(r.Cells("viColumn_No").Value) - 1).Path = wkLog).Index
         Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(wkView.Home, "log_viewer.exe"),
-            Sub() GetType(History_View_Form).GetMethod("History_DataGridView_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(wkView.Form, {wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)}))
+            Sub() Run_Handler(wkView.Form, "History_DataGridView_CellContentClick", wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)))
         Assert.Contains(wkLog, wkLine)
     End Sub
 End Class
