@@ -21,8 +21,11 @@ Public Class Filer_Started
         Me.New(0)
     End Sub
 
-    ''' <summary>A master of the two rows and as many more rows of the kept file.</summary>
-    Protected Sub New(wkMore As Integer)
+    ''' <summary>
+    ''' A master of the two rows and as many more rows of the kept file; wkPrepare readies the home
+    ''' before the start.
+    ''' </summary>
+    Protected Sub New(wkMore As Integer, Optional wkPrepare As Action(Of String) = Nothing)
         Application.DoEvents()
         Remove_Data_Folders(Home)
         Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
@@ -34,19 +37,22 @@ Public Class Filer_Started
             "12/01/2026 09:00:00,F,A,<Changed>," & Gone & vbCrLf &
             String.Concat(Enumerable.Range(1, wkMore).Select(Function(i) "11/01/2026 09:" & (i Mod 60).ToString("00") & ":00,F,A,<Changed>," & Kept & vbCrLf)) &
             "dtHistory_Ended : " & (2 + wkMore) & vbCrLf)
+        wkPrepare?.Invoke(Home)
         ' Each fixture starts a new filer, as a new run of the program would.
         Global.Access_History_Index.My.MyProject.Forms.History_Menu_Form = Nothing
         Form = Global.Access_History_Index.My.MyProject.Forms.History_Menu_Form
         Form.Show()
+        ' The start ends with a timer 200 ms after the window shows; a key before it would meet it.
+        Access_History_Started.Pump(Function() dtHistory_Menu_Form_Mode = "Index")
         For Each wkRow In Rows()
             Shown_Status(Path_Of(wkRow)) = dtIndex(wkRow).Status
         Next
         Shown_Rows = Rows().Count()
     End Sub
 
-    ''' <summary>The index rows in use on the page.</summary>
+    ''' <summary>The index rows open on the page.</summary>
     Public Shared Function Rows() As IEnumerable(Of Integer)
-        Return Enumerable.Range(0, dtIndex_Max_Entry).Where(Function(i) dtIndex(i).History_Entry > 0)
+        Return Enumerable.Range(0, dtIndex_Max_Entry).Where(Function(i) dtIndex(i).Mode = "O"c)
     End Function
 
     Public Shared Function Path_Of(wkRow As Integer) As String
@@ -58,7 +64,10 @@ Public Class Filer_Started
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Form.Hide()
+        ' The filer's windows close as they would when its process ends, so the next filer opens new ones.
+        For Each wkWindow In Application.OpenForms.OfType(Of Form)().Where(Function(f) f.GetType().Assembly Is GetType(History_Menu_Form).Assembly).ToList()
+            wkWindow.Close()
+        Next
         Remove_Data_Folders(Home)
     End Sub
 End Class

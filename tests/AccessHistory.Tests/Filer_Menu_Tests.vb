@@ -1,0 +1,167 @@
+Imports System.IO
+Imports Access_History_Index
+Imports Access_History_Index.History_Module_Table
+
+''' <summary>Past, saved and searched history: each replaces the rows shown, so they have a filer of their own.</summary>
+Public Class Filer_History_Tests
+    Implements IClassFixture(Of Filer_Started)
+
+    Private ReadOnly wkFiler As Filer_Started
+
+    Public Sub New(wkStarted As Filer_Started)
+        wkFiler = wkStarted
+    End Sub
+
+    Private Function Shown_Paths() As List(Of String)
+        Return Filer_Started.Rows().Select(Function(i) Filer_Started.Path_Of(i)).ToList()
+    End Function
+
+    Private Sub Search(wkButton As String, wkAnswer As Action(Of Form), wkDialog As Type)
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Menu_Left_Form)(Sub(f) DirectCast(f.Controls.Find(wkButton, True)(0), Button).PerformClick())
+            If wkDialog Is GetType(History_Menu_Extension_Form) Then
+                answers.Answer(Of History_Menu_Extension_Form)(wkAnswer)
+            Else
+                answers.Answer(Of History_Menu_Select_Folder_Form)(wkAnswer)
+            End If
+            wkFiler.Key(Keys.Alt Or Keys.D5)
+            Assert.Equal(0, answers.Pending)
+        End Using
+    End Sub
+
+    ''' <summary>The master the searches read: two rows in the kept file's folder, two in the home.</summary>
+    Private Sub Write_Search_Master()
+        File.WriteAllText(Path.Combine(wkFiler.Home, "History", "History_Master.Master"),
+            "12/01/2026 10:00:00,F,A,<Created>," & wkFiler.Kept & vbCrLf &
+            "12/01/2026 09:00:00,F,A,<Created>," & wkFiler.Gone & vbCrLf &
+            "12/01/2026 07:00:00,F,A,<Created>," & Path.Combine(wkFiler.Home, "elsewhere.txt") & vbCrLf &
+            "12/01/2026 06:00:00,F,A,<Created>," & Path.Combine(wkFiler.Home, "notes.log") & vbCrLf & "dtHistory_Ended : 4" & vbCrLf)
+    End Sub
+
+    Private Sub Choose_Folder(wkDialog As History_Menu_Select_Folder_Form)
+        Dim wkFolder = Path.GetDirectoryName(wkFiler.Kept)
+        wkDialog.History_Select_Folder_DirListBox.Path = Path.GetDirectoryName(wkFolder)
+        wkDialog.History_Select_Folder_DirListBox.SelectedIndex = wkDialog.History_Select_Folder_DirListBox.Items.IndexOf("  " & Path.GetFileName(wkFolder))
+    End Sub
+
+    <Fact>
+    Public Sub Past_History_Shows_The_Chosen_Sum_Master()
+        File.WriteAllText(Path.Combine(wkFiler.Home, "History", "History_Master_20261101.Sum_Master"),
+            "11/02/2026 08:00:00,F,A,<Created>," & wkFiler.Kept & vbCrLf & "dtHistory_Ended : 1" & vbCrLf)
+        wkFiler.Key(Keys.Alt Or Keys.D4)
+        wkFiler.Form.History_Menu_Folder_ComboBox.SelectedIndex = 1
+        Assert.Equal({#11/02/2026 08:00:00 AM#}, Filer_Started.Rows().Select(Function(i) dtHistory_Data(dtIndex(i).History_Entry - 1).Access_Date).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Saved_History_Is_Shown_And_Overwritten_Keeping_A_Back_Copy()
+        Directory.CreateDirectory(Path.Combine(wkFiler.Home, "Save"))
+        Dim wkSaved = Path.Combine(wkFiler.Home, "Save", "Save_Master_20261101_000000.Save_Master")
+        Dim wkText = "11/03/2026 08:00:00,F,A,<Created>," & wkFiler.Kept & vbCrLf &
+                     "11/03/2026 07:00:00,F,A,<Created>," & wkFiler.Gone & vbCrLf & "dtHistory_Ended : 2" & vbCrLf
+        File.WriteAllText(wkSaved, wkText)
+        wkFiler.Key(Keys.Alt Or Keys.D6)
+        wkFiler.Form.History_Menu_Folder_ComboBox.SelectedIndex = 1
+        Assert.Equal(New HashSet(Of String)({wkFiler.Kept, wkFiler.Gone}), New HashSet(Of String)(Shown_Paths()))
+        ' The held row is marked and erased, then the rest is written over the file.
+        wkFiler.Key(Keys.Shift Or Keys.H)
+        wkFiler.Key(Keys.Shift Or Keys.E)
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Menu_Left_Form)(Sub(f) f.History_Menu_Button_001.PerformClick())
+            wkFiler.Key(Keys.Alt Or Keys.S)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Assert.Equal(wkText, File.ReadAllText(wkSaved & "_Back"))
+        Dim wkLines = File.ReadAllLines(wkSaved)
+        Assert.Contains(wkLines, Function(l) l.Contains(wkFiler.Kept))
+        Assert.DoesNotContain(wkLines, Function(l) l.Contains(wkFiler.Gone))
+    End Sub
+
+    <Fact>
+    Public Sub Searching_By_Folder_Keeps_Only_The_Rows_Under_It()
+        Write_Search_Master()
+        Search("History_Menu_Button_001", Sub(f)
+                                              Choose_Folder(DirectCast(f, History_Menu_Select_Folder_Form))
+                                              DirectCast(f, History_Menu_Select_Folder_Form).History_Select_Folder_Button.PerformClick()
+                                          End Sub, GetType(History_Menu_Select_Folder_Form))
+        Assert.Equal(New HashSet(Of String)({wkFiler.Kept, wkFiler.Gone}), New HashSet(Of String)(Shown_Paths()))
+    End Sub
+
+    <Fact>
+    Public Sub Searching_By_File_Keeps_Only_Its_Rows()
+        Write_Search_Master()
+        Search("History_Menu_Button_002", Sub(f)
+                                              Dim wkDialog = DirectCast(f, History_Menu_Select_Folder_Form)
+                                              Choose_Folder(wkDialog)
+                                              wkDialog.History_Select_Folder_ListBox.SelectedIndex = wkDialog.History_Select_Folder_ListBox.Items.IndexOf("F>kept.txt")
+                                              wkDialog.History_Select_Folder_Button.PerformClick()
+                                          End Sub, GetType(History_Menu_Select_Folder_Form))
+        ' Rows of the same file name in the past history are found too.
+        Assert.NotEmpty(Shown_Paths())
+        Assert.All(Shown_Paths(), Sub(p) Assert.Equal(wkFiler.Kept, p))
+    End Sub
+
+    <Fact>
+    Public Sub Searching_By_Extension_Keeps_Only_Its_Rows()
+        Write_Search_Master()
+        Search("History_Menu_Button_003", Sub(f)
+                                              Dim wkDialog = DirectCast(f, History_Menu_Extension_Form)
+                                              wkDialog.History_Select_Extension_TextBox.Text = "*.log"
+                                              wkDialog.History_Select_Extension_Add_Button.PerformClick()
+                                              wkDialog.History_Select_Extension_Button.PerformClick()
+                                          End Sub, GetType(History_Menu_Extension_Form))
+        Assert.Equal({Path.Combine(wkFiler.Home, "notes.log")}, Shown_Paths())
+    End Sub
+End Class
+
+''' <summary>Sorting, erasing and reloading on a filer of their own, with a master of 60 rows.</summary>
+Public Class Filer_Sort_Tests
+    Implements IClassFixture(Of Filer_Started_Pages)
+
+    Private ReadOnly wkFiler As Filer_Started_Pages
+
+    Public Sub New(wkStarted As Filer_Started_Pages)
+        wkFiler = wkStarted
+    End Sub
+
+    Private Function Column(Of T)(wkOf As Func(Of Dummy_History_Data, T)) As T()
+        Return Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(Function(i) wkOf(dtHistory_Data(i))).ToArray()
+    End Function
+
+    Private Sub Sort(wkButton As String)
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Menu_Left_Form)(Sub(f) DirectCast(f.Controls.Find(wkButton, True)(0), Button).PerformClick())
+            wkFiler.Key(Keys.Shift Or Keys.S)
+            Assert.Equal(0, answers.Pending)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Sorting_By_Path_Date_And_Status_And_Back_To_The_File_Order()
+        Sort("History_Menu_Button_001")
+        Dim wkPaths = Column(Function(d) LCase(d.Path))
+        Assert.Equal(wkPaths.OrderBy(Function(p) p, StringComparer.Ordinal), wkPaths)
+        Sort("History_Menu_Button_002")
+        wkPaths = Column(Function(d) LCase(d.Path))
+        Assert.Equal(wkPaths.OrderByDescending(Function(p) p, StringComparer.Ordinal), wkPaths)
+        Sort("History_Menu_Button_003")
+        Dim wkDates = Column(Function(d) d.Access_Date)
+        Assert.True(wkDates.SequenceEqual(wkDates.OrderBy(Function(d) d)) OrElse wkDates.SequenceEqual(wkDates.OrderByDescending(Function(d) d)))
+        Sort("History_Menu_Button_004")
+        Dim wkStatus = Column(Function(d) d.Status)
+        Assert.True(wkStatus.SequenceEqual(wkStatus.OrderBy(Function(c) c)) OrElse wkStatus.SequenceEqual(wkStatus.OrderByDescending(Function(c) c)))
+        Sort("History_Menu_Button_005")
+        Assert.Equal(Enumerable.Range(1, 60), Column(Function(d) CInt(d.Entry)))
+    End Sub
+
+    <Fact>
+    Public Sub Deleted_Rows_Are_Erased_And_Reloading_Brings_Them_Back()
+        wkFiler.Key(Keys.Shift Or Keys.H)
+        wkFiler.Key(Keys.Shift Or Keys.E)
+        Assert.Equal(59, dtHistory_Data_Use_Entry)
+        Assert.DoesNotContain(wkFiler.Gone, Column(Function(d) d.Path))
+        wkFiler.Key(Keys.Shift Or Keys.U)
+        Assert.Equal(60, dtHistory_Data_Use_Entry)
+        Assert.Equal("H"c, Column(Function(d) d).First(Function(d) d.Path = wkFiler.Gone).Status)
+    End Sub
+End Class
