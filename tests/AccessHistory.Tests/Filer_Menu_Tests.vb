@@ -165,3 +165,105 @@ Public Class Filer_Sort_Tests
         Assert.Equal("H"c, Column(Function(d) d).First(Function(d) d.Path = wkFiler.Gone).Status)
     End Sub
 End Class
+
+''' <summary>A master of a document, a .log file that the extension table gives a program, and a program.</summary>
+Public Class Filer_Started_Rows
+    Inherits Filer_Started
+
+    Public Sub New()
+        MyBase.New(0, AddressOf Prepare)
+    End Sub
+
+    Private Shared Sub Prepare(wkHome As String)
+        Dim wkProgram = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Access_History_Key_Help.exe")
+        File.Copy(wkProgram, Path.Combine(wkHome, "log_viewer.exe"), True)
+        File.Copy(wkProgram, Path.Combine(wkHome, "tool.exe"), True)
+        File.WriteAllText(Path.Combine(wkHome, "notes.log"), "")
+        Directory.CreateDirectory(Path.Combine(wkHome, "Proc"))
+        File.WriteAllText(Path.Combine(wkHome, "Proc", "Extension_Data.txt"),
+            "dtExtension_Entry   ,1" & vbCrLf & "dtExtension_Status  ,A" & vbCrLf & "dtExtension_Mode    ,P" & vbCrLf &
+            "dtExtension_Kaku    ,*.log" & vbCrLf & "dtExtension_Program ,log_viewer.exe" & vbCrLf &
+            "dtExtension_Path    ," & Path.Combine(wkHome, "log_viewer.exe") & vbCrLf & "dtExtension_Operand ," & vbCrLf &
+            "dtExtension_Comment ," & vbCrLf & "dtExtension_Ended   ,1" & vbCrLf)
+        File.WriteAllText(Path.Combine(wkHome, "History", "History_Master.Master"),
+            "12/01/2026 10:00:00,F,A,<Created>," & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "kept.txt") & vbCrLf &
+            "12/01/2026 09:00:00,F,A,<Created>," & Path.Combine(wkHome, "notes.log") & vbCrLf &
+            "12/01/2026 08:00:00,F,A,<Created>," & Path.Combine(wkHome, "tool.exe") & vbCrLf & "dtHistory_Ended : 3" & vbCrLf)
+    End Sub
+End Class
+
+Public Class Filer_Row_Tests
+    Implements IClassFixture(Of Filer_Started_Rows)
+
+    Private ReadOnly wkFiler As Filer_Started_Rows
+
+    Public Sub New(wkStarted As Filer_Started_Rows)
+        wkFiler = wkStarted
+    End Sub
+
+    ''' <summary>The window of the row that shows the path: History_Index_001_Form for the first row.</summary>
+    Private Function Row_Window(wkPath As String) As Form
+        Dim wkName = "History_Index_" & (Filer_Started.Rows().First(Function(i) Filer_Started.Path_Of(i) = wkPath) + 1).ToString("000") & "_Form"
+        Return Application.OpenForms.OfType(Of Form).First(Function(f) f.Visible AndAlso f.GetType().Name = wkName)
+    End Function
+
+    Private Function Opened_By(wkProgram As String, wkPath As String) As String
+        Return Access_History_Tests.Command_Of_Started(wkProgram, Sub() Run_Handler(Row_Window(wkPath), "History_Data_Button_Click", Nothing, EventArgs.Empty))
+    End Function
+
+    <Fact>
+    Public Sub Clicking_A_Row_Opens_Its_Target()
+        Dim wkLog = Path.Combine(wkFiler.Home, "notes.log")
+        Dim wkTool = Path.Combine(wkFiler.Home, "tool.exe")
+        Assert.Contains(wkFiler.Kept, Opened_By(Path.Combine(Environment.CurrentDirectory, "EXPLORER.EXE"), wkFiler.Kept))
+        Assert.Contains(wkLog, Opened_By(Path.Combine(wkFiler.Home, "log_viewer.exe"), wkLog))
+        Assert.Contains(wkTool, Opened_By(wkTool, wkTool))
+    End Sub
+
+    <Fact>
+    Public Sub Clicking_The_Icon_Toggles_The_Check_And_A_Right_Click_Shows_The_Properties()
+        Dim wkRow = Filer_Started.Rows().First(Function(i) Filer_Started.Path_Of(i) = wkFiler.Kept)
+        Run_Handler(Row_Window(wkFiler.Kept), "History_Index_Image_Button_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("C"c, dtIndex(wkRow).Check)
+        Run_Handler(Row_Window(wkFiler.Kept), "History_Index_Image_Button_Click", Nothing, EventArgs.Empty)
+        Assert.NotEqual("C"c, dtIndex(wkRow).Check)
+        Dim wkText As String = Nothing
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Index_Property_Form)(Sub(f)
+                                                               wkText = f.History_Property_Label.Text
+                                                               f.History_Property_Button.PerformClick()
+                                                           End Sub)
+            Run_Handler(Row_Window(wkFiler.Kept), "History_File_Button_MouseDown", Nothing, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        End Using
+        Assert.Contains(wkFiler.Kept, wkText)
+        Assert.Contains("0 B", wkText)
+    End Sub
+
+    <Fact>
+    Public Sub The_Alt_Arrow_Keys_Select_Check_And_Open_A_Row()
+        wkFiler.Key(Keys.Alt Or Keys.Down)
+        wkFiler.Key(Keys.Alt Or Keys.Down)
+        wkFiler.Key(Keys.Alt Or Keys.Right)
+        Assert.Equal("C"c, dtIndex(Filer_Started.Rows().First(Function(i) Filer_Started.Path_Of(i) = Path.Combine(wkFiler.Home, "notes.log"))).Check)
+        wkFiler.Key(Keys.Alt Or Keys.Up)
+        Assert.Contains(wkFiler.Kept, Access_History_Tests.Command_Of_Started(Path.Combine(Environment.CurrentDirectory, "EXPLORER.EXE"), Sub() wkFiler.Key(Keys.Alt Or Keys.Enter)))
+    End Sub
+End Class
+
+''' <summary>Closing ends the filer, so it has a filer of its own.</summary>
+Public Class Filer_Exit_Tests
+    Implements IClassFixture(Of Filer_Started)
+
+    Private ReadOnly wkFiler As Filer_Started
+
+    Public Sub New(wkStarted As Filer_Started)
+        wkFiler = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub Alt_T_Writes_The_Log_And_Closes_The_Filer()
+        wkFiler.Key(Keys.Alt Or Keys.T)
+        Assert.True(File.Exists(dcProgram_Temp_Log_Path))
+        Assert.DoesNotContain(Application.OpenForms.OfType(Of Form), Function(f) f.Visible AndAlso f.GetType().Assembly Is GetType(History_Menu_Form).Assembly)
+    End Sub
+End Class

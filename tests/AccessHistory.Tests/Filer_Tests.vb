@@ -115,6 +115,26 @@ Public Class Filer_Tests
         Assert.Equal("D"c, dtIndex(Filer_Started.Rows().First(Function(i) Filer_Started.Path_Of(i) = wkFiler.Gone)).Status)
         Assert.Equal("A"c, dtIndex(Filer_Started.Rows().First(Function(i) Filer_Started.Path_Of(i) = wkFiler.Kept)).Status)
     End Sub
+    <Fact>
+    Public Sub Alt_L_Hides_And_Shows_The_Rows()
+        Dim wkShown = Function() Application.OpenForms.OfType(Of Form).Count(Function(f) f.Visible AndAlso f.GetType().Name.StartsWith("History_Index_0"))
+        wkFiler.Key(Keys.Alt Or Keys.L)
+        Assert.Equal(0, wkShown())
+        wkFiler.Key(Keys.Alt Or Keys.L)
+        Assert.Equal(2, wkShown())
+    End Sub
+    <Fact>
+    Public Sub Alt_Z_Shows_The_Resource_Status()
+        Dim wkText As String = Nothing
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Menu_Message_Time_Form)(Sub(f)
+                                                                  wkText = f.History_Msg_Label.Text
+                                                                  f.Close()
+                                                              End Sub)
+            wkFiler.Key(Keys.Alt Or Keys.Z)
+        End Using
+        Assert.Contains("物理メモリ使用量", wkText)
+    End Sub
 End Class
 
 Public Class Filer_Save_Tests
@@ -167,5 +187,18 @@ Public Class Filer_Page_Tests
         Assert.NotEmpty(wkSecond)
         Assert.Empty(wkFirst.Intersect(wkSecond))
         Assert.Equal(wkPage + 1, wkSecond.Min())
+    End Sub
+
+    <Fact>
+    Public Sub The_Page_Picker_Shows_The_Chosen_Page_And_Page_Up_The_One_Before()
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Index_Page_Form)(Sub(f) f.History_Page_Name_Button_002.PerformClick())
+            wkFiler.Key(Keys.Alt Or Keys.P)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Assert.Equal(2, dtPage_Proc_Entry)
+        Assert.Equal(wkFiler.Shown_Rows + 1, Filer_Started.Rows().Min(Function(i) dtIndex(i).History_Entry))
+        wkFiler.Key(Keys.PageUp)
+        Assert.Equal(1, Filer_Started.Rows().Min(Function(i) dtIndex(i).History_Entry))
     End Sub
 End Class
