@@ -383,7 +383,7 @@ Module History_Module_History_Index_Page
                 '2-->
                 For dtHistory_Data_Entry = dtHistory_Data_Proc_Entry To dtHistory_Data_Use_Entry
                     '3-->
-                    If dtPage_Proc_Edit.History_Use_Entry < dtPage_Proc_Index_Max Then
+                    If dtPage_Proc(dtPage_Proc_Entry - 1).History_Use_Entry < dtPage_Proc_Index_Max Then
                         '4-->
                         dtHistory_Data(dtHistory_Data_Entry - 1).Top = dtPage_Proc_Next_Top
                         dtPage_Proc_Next_Top = dtPage_Proc_Next_Top + dtHistory_Data(dtHistory_Data_Entry - 1).Height

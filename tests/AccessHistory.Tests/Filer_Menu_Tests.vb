@@ -29,13 +29,14 @@ Public Class Filer_History_Tests
         End Using
     End Sub
 
-    ''' <summary>The master the searches read: two rows in the kept file's folder, two in the home.</summary>
+    ''' <summary>The master the searches read: two rows in the kept file's folder, one in a subfolder of it, two in the home.</summary>
     Private Sub Write_Search_Master()
         File.WriteAllText(Path.Combine(wkFiler.Home, "History", "History_Master.Master"),
             "12/01/2026 10:00:00,F,A,<Created>," & wkFiler.Kept & vbCrLf &
             "12/01/2026 09:00:00,F,A,<Created>," & wkFiler.Gone & vbCrLf &
+            "12/01/2026 08:00:00,F,A,<Created>," & Path.GetDirectoryName(wkFiler.Kept) & "\sub\deep.txt" & vbCrLf &
             "12/01/2026 07:00:00,F,A,<Created>," & Path.Combine(wkFiler.Home, "elsewhere.txt") & vbCrLf &
-            "12/01/2026 06:00:00,F,A,<Created>," & Path.Combine(wkFiler.Home, "notes.log") & vbCrLf & "dtHistory_Ended : 4" & vbCrLf)
+            "12/01/2026 06:00:00,F,A,<Created>," & Path.Combine(wkFiler.Home, "notes.log") & vbCrLf & "dtHistory_Ended : 5" & vbCrLf)
     End Sub
 
     Private Sub Choose_Folder(wkDialog As History_Menu_Select_Folder_Form)
@@ -78,13 +79,24 @@ Public Class Filer_History_Tests
     End Sub
 
     <Fact>
-    Public Sub Searching_By_Folder_Keeps_Only_The_Rows_Under_It()
+    Public Sub Searching_By_Folder_Keeps_The_Rows_In_It_And_In_Its_Subfolders_When_Asked()
         Write_Search_Master()
-        Search("History_Menu_Button_001", Sub(f)
-                                              Choose_Folder(DirectCast(f, History_Menu_Select_Folder_Form))
-                                              DirectCast(f, History_Menu_Select_Folder_Form).History_Select_Folder_Button.PerformClick()
-                                          End Sub, GetType(History_Menu_Select_Folder_Form))
-        Assert.Equal(New HashSet(Of String)({wkFiler.Kept, wkFiler.Gone}), New HashSet(Of String)(Shown_Paths()))
+        Dim wkDeep = Path.GetDirectoryName(wkFiler.Kept) & "\sub\deep.txt"
+        For Each wkSub_Folders In {False, True}
+            Search("History_Menu_Button_001", Sub(f)
+                                                  Dim wkDialog = DirectCast(f, History_Menu_Select_Folder_Form)
+                                                  wkDialog.History_Watcher_Sub_Folder_CheckBox.Checked = wkSub_Folders
+                                                  Choose_Folder(wkDialog)
+                                                  wkDialog.History_Select_Folder_Button.PerformClick()
+                                              End Sub, GetType(History_Menu_Select_Folder_Form))
+            If wkSub_Folders Then
+                ' The subfolder test matches the folder and a "\" on the row's path, as Windows writes it.
+                Assert.Contains(wkDeep, Shown_Paths())
+                Assert.All(Shown_Paths(), Sub(p) Assert.StartsWith(Path.GetDirectoryName(wkFiler.Kept), p))
+            Else
+                Assert.Equal(New HashSet(Of String)({wkFiler.Kept, wkFiler.Gone}), New HashSet(Of String)(Shown_Paths()))
+            End If
+        Next
     End Sub
 
     <Fact>

@@ -201,4 +201,19 @@ Public Class Filer_Page_Tests
         wkFiler.Key(Keys.PageUp)
         Assert.Equal(1, Filer_Started.Rows().Min(Function(i) dtIndex(i).History_Entry))
     End Sub
+
+    <Fact>
+    Public Sub A_Page_Ends_Above_The_Screen_Bottom_And_At_50_Rows()
+        Assert.InRange(Filer_Started.Rows().Max(Function(i) dtIndex(i).Top + dtIndex(i).Height), 0, dcWindows_Max_Height)
+        ' On a screen tall enough for all 60 rows, the page still stops at 50; reloading pages again.
+        Dim wkHeight = dcWindows_Max_Height
+        dcWindows_Max_Height = 30000
+        Try
+            wkFiler.Key(Keys.Shift Or Keys.U)
+            Assert.Equal(50, Filer_Started.Rows().Count())
+        Finally
+            dcWindows_Max_Height = wkHeight
+            wkFiler.Key(Keys.Shift Or Keys.U)
+        End Try
+    End Sub
 End Class
