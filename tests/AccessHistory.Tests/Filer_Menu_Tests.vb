@@ -52,6 +52,9 @@ Public Class Filer_History_Tests
         wkFiler.Key(Keys.Alt Or Keys.D4)
         wkFiler.Form.History_Menu_Folder_ComboBox.SelectedIndex = 1
         Assert.Equal({#11/02/2026 08:00:00 AM#}, Filer_Started.Rows().Select(Function(i) dtHistory_Data(dtIndex(i).History_Entry - 1).Access_Date).ToArray())
+        ' Alt+3 goes back to the current history.
+        wkFiler.Key(Keys.Alt Or Keys.D3)
+        Assert.Contains(#12/01/2026 10:00:00 AM#, Filer_Started.Rows().Select(Function(i) dtHistory_Data(dtIndex(i).History_Entry - 1).Access_Date))
     End Sub
 
     <Fact>
