@@ -376,8 +376,8 @@ READ_RETRY:
     End Sub
     ''' <summary>
     ''' Applies the same filtering as the master read to every registered folder log in
-    ''' dtHistory_Folder order, adding all matches to one list. Only the view count is reset here,
-    ''' so dtHistory_Data_Use_Entry must be reset by the caller. Afterwards
+    ''' dtHistory_Folder order, adding all matches to the rows already read, so the caller resets
+    ''' dtHistory_Data_Use_Entry before the master read. Afterwards
     ''' dcProgram_History_Master_Path holds the last folder read, and Csv_Write would write to that
     ''' file.
     ''' </summary>
@@ -385,8 +385,6 @@ READ_RETRY:
         Dim wsSub_File_Name As String
         Dim wsSub_File_Meg As Short
         Dim wsRead_File_Meg As Short
-
-        dtHistory_Data_View_Use_Entry = 0
 
         For dtHistory_Folder_Entry = 1 To dtHistory_Folder_Use_Entry
             dtHistory_Folder_Read = dtHistory_Folder(dtHistory_Folder_Entry - 1)

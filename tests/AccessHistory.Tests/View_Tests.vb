@@ -183,6 +183,11 @@ Public Class View_Search_Tests
         wkView = wkStarted
     End Sub
 
+    ''' <summary>The paths in the grid, as the user sees them.</summary>
+    Private Function Shown_Paths() As List(Of String)
+        Return wkView.Form.History_DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToList()
+    End Function
+
     <Fact>
     Public Sub Searching_By_Folder_Keeps_Only_The_Rows_Under_It()
         Dim wkFolder = Path.GetDirectoryName(wkView.Kept)
@@ -196,7 +201,7 @@ Public Class View_Search_Tests
             wkView.Key(Keys.Alt Or Keys.D5)
             Assert.Equal(0, answers.Pending)
         End Using
-        Dim wkShown = Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(Function(i) dtHistory_Data(i).Path).ToList()
+        Dim wkShown = Shown_Paths()
         Assert.Contains(wkView.Kept, wkShown)
         Assert.All(wkShown, Sub(p) Assert.StartsWith(wkFolder, p))
     End Sub
@@ -239,7 +244,7 @@ Public Class View_Search_Tests
             wkView.Key(Keys.Alt Or Keys.D5)
             Assert.Equal(0, answers.Pending)
         End Using
-        Dim wkShown = Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(Function(i) dtHistory_Data(i).Path).ToList()
+        Dim wkShown = Shown_Paths()
         Assert.NotEmpty(wkShown)
         Assert.All(wkShown, Sub(p) Assert.Equal(wkView.Kept, p))
     End Sub
@@ -255,7 +260,7 @@ Public Class View_Search_Tests
             wkView.Key(Keys.Alt Or Keys.D5)
             Assert.Equal(0, answers.Pending)
         End Using
-        Dim wkShown = Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(Function(i) dtHistory_Data(i).Path).ToList()
+        Dim wkShown = Shown_Paths()
         Assert.Equal({Path.Combine(wkView.Home, "notes.log")}, wkShown)
     End Sub
 End Class
