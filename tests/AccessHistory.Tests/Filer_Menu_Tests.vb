@@ -16,14 +16,14 @@ Public Class Filer_History_Tests
         Return Filer_Started.Rows().Select(Function(i) Filer_Started.Path_Of(i)).ToList()
     End Function
 
-    Private Sub Search(wkButton As String, wkAnswer As Action(Of Form), wkDialog As Type)
+    Private Function Shown_Dates() As IEnumerable(Of Date)
+        Return Filer_Started.Rows().Select(Function(i) dtHistory_Data(dtIndex(i).History_Entry - 1).Access_Date)
+    End Function
+
+    Private Sub Search(Of T As Form)(wkButton As String, wkAnswer As Action(Of T))
         Using answers As New Dialog_Answers()
-            answers.Answer(Of History_Menu_Left_Form)(Sub(f) DirectCast(f.Controls.Find(wkButton, True)(0), Button).PerformClick())
-            If wkDialog Is GetType(History_Menu_Extension_Form) Then
-                answers.Answer(Of History_Menu_Extension_Form)(wkAnswer)
-            Else
-                answers.Answer(Of History_Menu_Select_Folder_Form)(wkAnswer)
-            End If
+            answers.Answer(Of History_Menu_Left_Form)(Sub(f) DirectCast(f.Controls.Find(wkButton, True)(0), Button).PerformClick()) _
+                   .Answer(wkAnswer)
             wkFiler.Key(Keys.Alt Or Keys.D5)
             Assert.Equal(0, answers.Pending)
         End Using
@@ -51,10 +51,10 @@ Public Class Filer_History_Tests
             "11/02/2026 08:00:00,F,A,<Created>," & wkFiler.Kept & vbCrLf & "dtHistory_Ended : 1" & vbCrLf)
         wkFiler.Key(Keys.Alt Or Keys.D4)
         wkFiler.Form.History_Menu_Folder_ComboBox.SelectedIndex = 1
-        Assert.Equal({#11/02/2026 08:00:00 AM#}, Filer_Started.Rows().Select(Function(i) dtHistory_Data(dtIndex(i).History_Entry - 1).Access_Date).ToArray())
+        Assert.Equal({#11/02/2026 08:00:00 AM#}, Shown_Dates())
         ' Alt+3 goes back to the current history.
         wkFiler.Key(Keys.Alt Or Keys.D3)
-        Assert.Contains(#12/01/2026 10:00:00 AM#, Filer_Started.Rows().Select(Function(i) dtHistory_Data(dtIndex(i).History_Entry - 1).Access_Date))
+        Assert.Contains(#12/01/2026 10:00:00 AM#, Shown_Dates())
     End Sub
 
     <Fact>
@@ -86,12 +86,11 @@ Public Class Filer_History_Tests
         Write_Search_Master()
         Dim wkDeep = Path.GetDirectoryName(wkFiler.Kept) & "\sub\deep.txt"
         For Each wkSub_Folders In {False, True}
-            Search("History_Menu_Button_001", Sub(f)
-                                                  Dim wkDialog = DirectCast(f, History_Menu_Select_Folder_Form)
-                                                  wkDialog.History_Watcher_Sub_Folder_CheckBox.Checked = wkSub_Folders
-                                                  Choose_Folder(wkDialog)
-                                                  wkDialog.History_Select_Folder_Button.PerformClick()
-                                              End Sub, GetType(History_Menu_Select_Folder_Form))
+            Search(Of History_Menu_Select_Folder_Form)("History_Menu_Button_001", Sub(f)
+                f.History_Watcher_Sub_Folder_CheckBox.Checked = wkSub_Folders
+                Choose_Folder(f)
+                f.History_Select_Folder_Button.PerformClick()
+            End Sub)
             If wkSub_Folders Then
                 ' The subfolder test matches the folder and a "\" on the row's path, as Windows writes it.
                 Assert.Contains(wkDeep, Shown_Paths())
@@ -105,12 +104,11 @@ Public Class Filer_History_Tests
     <Fact>
     Public Sub Searching_By_File_Keeps_Only_Its_Rows()
         Write_Search_Master()
-        Search("History_Menu_Button_002", Sub(f)
-                                              Dim wkDialog = DirectCast(f, History_Menu_Select_Folder_Form)
-                                              Choose_Folder(wkDialog)
-                                              wkDialog.History_Select_Folder_ListBox.SelectedIndex = wkDialog.History_Select_Folder_ListBox.Items.IndexOf("F>kept.txt")
-                                              wkDialog.History_Select_Folder_Button.PerformClick()
-                                          End Sub, GetType(History_Menu_Select_Folder_Form))
+        Search(Of History_Menu_Select_Folder_Form)("History_Menu_Button_002", Sub(f)
+            Choose_Folder(f)
+            f.History_Select_Folder_ListBox.SelectedIndex = f.History_Select_Folder_ListBox.Items.IndexOf("F>kept.txt")
+            f.History_Select_Folder_Button.PerformClick()
+        End Sub)
         ' Rows of the same file name in the past history are found too.
         Assert.NotEmpty(Shown_Paths())
         Assert.All(Shown_Paths(), Sub(p) Assert.Equal(wkFiler.Kept, p))
@@ -119,12 +117,11 @@ Public Class Filer_History_Tests
     <Fact>
     Public Sub Searching_By_Extension_Keeps_Only_Its_Rows()
         Write_Search_Master()
-        Search("History_Menu_Button_003", Sub(f)
-                                              Dim wkDialog = DirectCast(f, History_Menu_Extension_Form)
-                                              wkDialog.History_Select_Extension_TextBox.Text = "*.log"
-                                              wkDialog.History_Select_Extension_Add_Button.PerformClick()
-                                              wkDialog.History_Select_Extension_Button.PerformClick()
-                                          End Sub, GetType(History_Menu_Extension_Form))
+        Search(Of History_Menu_Extension_Form)("History_Menu_Button_003", Sub(f)
+            f.History_Select_Extension_TextBox.Text = "*.log"
+            f.History_Select_Extension_Add_Button.PerformClick()
+            f.History_Select_Extension_Button.PerformClick()
+        End Sub)
         Assert.Equal({Path.Combine(wkFiler.Home, "notes.log")}, Shown_Paths())
     End Sub
 End Class
