@@ -25,11 +25,7 @@ Public Class Aggregate_View_Started
         File.WriteAllText(Path.Combine(Home, "History", "kept.txt"), "")
         File.WriteAllText(Path.Combine(Home, "notes.log"), "")
         ' The extension table names the programs that open .log and .zip files.
-        File.WriteAllText(Path.Combine(Home, "Proc", "Extension_Data.txt"), String.Concat(
-            {(1, "*.log", "log_viewer.exe"), (2, "*.zip", "zip.exe")}.Select(Function(x) "dtExtension_Entry   ," & x.Item1 & vbCrLf & "dtExtension_Status  ,A" & vbCrLf & "dtExtension_Mode    ,P" & vbCrLf &
-                "dtExtension_Kaku    ," & x.Item2 & vbCrLf & "dtExtension_Program ," & x.Item3 & vbCrLf &
-                "dtExtension_Path    ," & Path.Combine(Home, x.Item3) & vbCrLf & "dtExtension_Operand ," & vbCrLf &
-                "dtExtension_Comment ," & vbCrLf)) & "dtExtension_Ended   ,2" & vbCrLf)
+        Write_Extension_Data(Home, ("*.log", "log_viewer.exe"), ("*.zip", "zip.exe"))
         ' Written as the programs join it (folder, "\", name), so the viewer knows it as the month's master.
         Master = Home & "\History\History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate"
         File.WriteAllText(Master,

@@ -191,12 +191,7 @@ Public Class Filer_Started_Rows
         File.Copy(wkProgram, Path.Combine(wkHome, "log_viewer.exe"), True)
         File.Copy(wkProgram, Path.Combine(wkHome, "tool.exe"), True)
         File.WriteAllText(Path.Combine(wkHome, "notes.log"), "")
-        Directory.CreateDirectory(Path.Combine(wkHome, "Proc"))
-        File.WriteAllText(Path.Combine(wkHome, "Proc", "Extension_Data.txt"),
-            "dtExtension_Entry   ,1" & vbCrLf & "dtExtension_Status  ,A" & vbCrLf & "dtExtension_Mode    ,P" & vbCrLf &
-            "dtExtension_Kaku    ,*.log" & vbCrLf & "dtExtension_Program ,log_viewer.exe" & vbCrLf &
-            "dtExtension_Path    ," & Path.Combine(wkHome, "log_viewer.exe") & vbCrLf & "dtExtension_Operand ," & vbCrLf &
-            "dtExtension_Comment ," & vbCrLf & "dtExtension_Ended   ,1" & vbCrLf)
+        Write_Extension_Data(wkHome, ("*.log", "log_viewer.exe"))
         File.WriteAllText(Path.Combine(wkHome, "History", "History_Master.Master"),
             "12/01/2026 10:00:00,F,A,<Created>," & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "kept.txt") & vbCrLf &
             "12/01/2026 09:00:00,F,A,<Created>," & Path.Combine(wkHome, "notes.log") & vbCrLf &

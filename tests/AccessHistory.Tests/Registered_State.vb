@@ -23,6 +23,16 @@ Friend Module Registered_State
         History_Module_Registry_Sub_Registry_Color_Save()
     End Sub
 
+    ''' <summary>Writes the extension table Proc\Extension_Data.txt: each extension opens with the named program in the home.</summary>
+    Sub Write_Extension_Data(wkHome As String, ParamArray wkPrograms As (Kaku As String, Program As String)())
+        IO.Directory.CreateDirectory(IO.Path.Combine(wkHome, "Proc"))
+        IO.File.WriteAllText(IO.Path.Combine(wkHome, "Proc", "Extension_Data.txt"), String.Concat(
+            wkPrograms.Select(Function(x, i) "dtExtension_Entry   ," & (i + 1) & vbCrLf & "dtExtension_Status  ,A" & vbCrLf & "dtExtension_Mode    ,P" & vbCrLf &
+                "dtExtension_Kaku    ," & x.Kaku & vbCrLf & "dtExtension_Program ," & x.Program & vbCrLf &
+                "dtExtension_Path    ," & IO.Path.Combine(wkHome, x.Program) & vbCrLf & "dtExtension_Operand ," & vbCrLf &
+                "dtExtension_Comment ," & vbCrLf)) & "dtExtension_Ended   ," & wkPrograms.Length & vbCrLf)
+    End Sub
+
     ''' <summary>Removes the data folders a program made in its home.</summary>
     Sub Remove_Data_Folders(wkHome As String)
         For Each wkName In {"Proc", "Temp", "History", "Save", "Watcher"}

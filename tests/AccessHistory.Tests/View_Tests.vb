@@ -27,16 +27,7 @@ Public Class View_Started
         File.WriteAllText(Kept, "")
         File.WriteAllText(Path.Combine(Home, "notes.log"), "")
         ' The extension table names the programs that open .log and .zip files.
-        Directory.CreateDirectory(Path.Combine(Home, "Proc"))
-        File.WriteAllText(Path.Combine(Home, "Proc", "Extension_Data.txt"),
-            "dtExtension_Entry   ,1" & vbCrLf & "dtExtension_Status  ,A" & vbCrLf & "dtExtension_Mode    ,P" & vbCrLf &
-            "dtExtension_Kaku    ,*.log" & vbCrLf & "dtExtension_Program ,log_viewer.exe" & vbCrLf &
-            "dtExtension_Path    ," & Path.Combine(Home, "log_viewer.exe") & vbCrLf & "dtExtension_Operand ," & vbCrLf &
-            "dtExtension_Comment ," & vbCrLf &
-            "dtExtension_Entry   ,2" & vbCrLf & "dtExtension_Status  ,A" & vbCrLf & "dtExtension_Mode    ,P" & vbCrLf &
-            "dtExtension_Kaku    ,*.zip" & vbCrLf & "dtExtension_Program ,zip.exe" & vbCrLf &
-            "dtExtension_Path    ," & Path.Combine(Home, "zip.exe") & vbCrLf & "dtExtension_Operand ," & vbCrLf &
-            "dtExtension_Comment ," & vbCrLf & "dtExtension_Ended   ,2" & vbCrLf)
+        Write_Extension_Data(Home, ("*.log", "log_viewer.exe"), ("*.zip", "zip.exe"))
         Directory.CreateDirectory(Path.Combine(Home, "History"))
         File.WriteAllText(Path.Combine(Home, "History", "History_Master.Master"),
             "12/01/2026 10:00:00,F,A,<Created>," & Kept & vbCrLf &
