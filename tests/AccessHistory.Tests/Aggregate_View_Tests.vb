@@ -1,5 +1,4 @@
 Imports System.IO
-Imports Microsoft.Win32
 Imports Access_History_Aggregate_View
 Imports Access_History_Aggregate_View.History_Module_Table
 
@@ -10,16 +9,13 @@ Imports Access_History_Aggregate_View.History_Module_Table
 Public Class Aggregate_View_Started
     Implements IDisposable
 
-    Public ReadOnly Home As String = Path.GetDirectoryName(Path.GetFullPath(Environment.GetCommandLineArgs()(0)))
+    Public ReadOnly Home As String = Test_Host_Home
     Public ReadOnly Master As String
     Public ReadOnly Form As History_Aggregate_View_Form
     Public ReadOnly Shown_Rows As Integer
 
     Public Sub New()
-        Application.DoEvents()
-        Remove_Data_Folders(Home)
-        Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
-        Save_Registered_State(1, Home, 0)
+        Start_In_A_Clean_Home(Home)
         Directory.CreateDirectory(Path.Combine(Home, "History"))
         Directory.CreateDirectory(Path.Combine(Home, "Proc"))
         File.WriteAllText(Path.Combine(Home, "History", "kept.txt"), "")

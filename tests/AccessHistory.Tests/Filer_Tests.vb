@@ -1,5 +1,4 @@
 Imports System.IO
-Imports Microsoft.Win32
 Imports Access_History_Index
 Imports Access_History_Index.History_Module_Table
 
@@ -10,7 +9,7 @@ Imports Access_History_Index.History_Module_Table
 Public Class Filer_Started
     Implements IDisposable
 
-    Public ReadOnly Home As String = Path.GetDirectoryName(Path.GetFullPath(Environment.GetCommandLineArgs()(0)))
+    Public ReadOnly Home As String = Test_Host_Home
     Public ReadOnly Kept As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "kept.txt")
     Public ReadOnly Gone As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "gone.txt")
     Public ReadOnly Form As History_Menu_Form
@@ -26,10 +25,7 @@ Public Class Filer_Started
     ''' before the start.
     ''' </summary>
     Protected Sub New(wkMore As Integer, Optional wkPrepare As Action(Of String) = Nothing)
-        Application.DoEvents()
-        Remove_Data_Folders(Home)
-        Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
-        Save_Registered_State(1, Home, 0)
+        Start_In_A_Clean_Home(Home)
         File.WriteAllText(Kept, "")
         Directory.CreateDirectory(Path.Combine(Home, "History"))
         File.WriteAllText(Path.Combine(Home, "History", "History_Master.Master"),

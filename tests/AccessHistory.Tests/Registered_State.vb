@@ -23,6 +23,23 @@ Friend Module Registered_State
         History_Module_Registry_Sub_Registry_Color_Save()
     End Sub
 
+    ''' <summary>
+    ''' The home of the viewers and the filer when a test runs them: the folder of the program that
+    ''' runs them (Application.StartupPath), here the test host's folder.
+    ''' </summary>
+    ReadOnly Property Test_Host_Home As String = IO.Path.GetDirectoryName(IO.Path.GetFullPath(Environment.GetCommandLineArgs()(0)))
+
+    ''' <summary>
+    ''' Readies a program's new start: drains the quit message an earlier closed program left, removes
+    ''' the data folders and writes the registered state afresh.
+    ''' </summary>
+    Sub Start_In_A_Clean_Home(wkHome As String)
+        Application.DoEvents()
+        Remove_Data_Folders(wkHome)
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
+        Save_Registered_State(1, wkHome, 0)
+    End Sub
+
     ''' <summary>Writes the extension table Proc\Extension_Data.txt: each extension opens with the named program in the home.</summary>
     Sub Write_Extension_Data(wkHome As String, ParamArray wkPrograms As (Kaku As String, Program As String)())
         IO.Directory.CreateDirectory(IO.Path.Combine(wkHome, "Proc"))

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports Microsoft.Win32
 Imports Access_History_View
 Imports Access_History_View.History_Module_Table
 
@@ -11,7 +10,7 @@ Imports Access_History_View.History_Module_Table
 Public Class View_Started
     Implements IDisposable
 
-    Public ReadOnly Home As String = Path.GetDirectoryName(Path.GetFullPath(Environment.GetCommandLineArgs()(0)))
+    Public ReadOnly Home As String = Test_Host_Home
     Public ReadOnly Kept As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "kept.txt")
     Public ReadOnly Gone As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "gone.txt")
     Public ReadOnly Form As History_View_Form
@@ -20,10 +19,7 @@ Public Class View_Started
     Public ReadOnly Shown_Status As New Dictionary(Of String, Char)
 
     Public Sub New()
-        Application.DoEvents()
-        Remove_Data_Folders(Home)
-        Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
-        Save_Registered_State(1, Home, 0)
+        Start_In_A_Clean_Home(Home)
         File.WriteAllText(Kept, "")
         File.WriteAllText(Path.Combine(Home, "notes.log"), "")
         ' The extension table names the programs that open .log and .zip files.
