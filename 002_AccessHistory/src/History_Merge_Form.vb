@@ -440,7 +440,7 @@ Partial Public Class History_Merge_Form
         '   Access_History_Aggregate の起動
         If dtHistory_Folder_Use_Entry > 0 Then
             Try
-                System.Diagnostics.Process.Start(dcProgram_Home_Dir & "\" & dcProgram_Histry_Aggregate, """" & "Aggregate" & """")
+                System.Diagnostics.Process.Start(IO.Path.Combine(dcProgram_Home_Dir, dcProgram_Histry_Aggregate), """" & "Aggregate" & """")
                 History_Merge_Menu_Button.Text = "*I " & "アクセス履歴集計を起動"
 
             Catch ex As Exception

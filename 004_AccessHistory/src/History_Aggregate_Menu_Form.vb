@@ -212,7 +212,7 @@ Retry:
             Call History_Module_Log_Data_Save()
 
             '　ＶＢプロセスの起動
-            Process.Start(dcProgram_Home_Dir & "\" & dcProgram_Histry_Aggregate_View)
+            Process.Start(IO.Path.Combine(dcProgram_Home_Dir, dcProgram_Histry_Aggregate_View))
 
             ' Ksy_Mode ends as "Aggregate" after a launch, "Error" after a failed one and "Skip"
             ' when the close button is used.

@@ -634,7 +634,7 @@ Reg_Set_End:
             ' Starts the merge program with the single argument "Merge"; the doubled quotes put
             ' literal quotes around it. Process.Start returns without waiting, so the caller goes
             ' on while the merge runs, and only a failure to start is reported.
-            Process.Start(dcProgram_Home_Dir & "\" & dcProgram_Histry_Merge, """Merge""")
+            Process.Start(IO.Path.Combine(dcProgram_Home_Dir, dcProgram_Histry_Merge), """Merge""")
 
         Catch ex As Exception
             Select Case Me.Visible
@@ -1379,10 +1379,10 @@ Reg_Set_End:
         Select Case dtOption_Select_27
 
             Case 0
-                MyProsses.StartInfo.FileName = dcProgram_Home_Dir & "\" & dcProgram_Histry_Menu
+                MyProsses.StartInfo.FileName = IO.Path.Combine(dcProgram_Home_Dir, dcProgram_Histry_Menu)
 
             Case 1
-                MyProsses.StartInfo.FileName = dcProgram_Home_Dir & "\" & dcProgram_Histry_View
+                MyProsses.StartInfo.FileName = IO.Path.Combine(dcProgram_Home_Dir, dcProgram_Histry_View)
 
         End Select
 
@@ -1923,27 +1923,27 @@ Reg_Set_End:
 
         End Select
 
-        ' Help paths are appended to the home folder with no separator, so each dcProgram_Help_*
-        ' value must begin with its own "\". A missing file or failed start gives a short warning.
+        ' Each dcProgram_Help_* value begins with "\": that is dropped and the name joined to the home
+        ' folder with the platform's separator. A missing file or failed start gives a short warning.
         Try
 
             Select Case dtHistory_Form_Help_Mode
 
                 Case "App"
 
-                    Process.Start(dcProgram_Home_Dir & dcProgram_Help_Program)
+                    Process.Start(IO.Path.Combine(dcProgram_Home_Dir, dcProgram_Help_Program.TrimStart("\"c)))
 
                 Case "Filer"
 
-                    Process.Start(dcProgram_Home_Dir & dcProgram_Help_Index)
+                    Process.Start(IO.Path.Combine(dcProgram_Home_Dir, dcProgram_Help_Index.TrimStart("\"c)))
 
                 Case "View"
 
-                    Process.Start(dcProgram_Home_Dir & dcProgram_Help_View)
+                    Process.Start(IO.Path.Combine(dcProgram_Home_Dir, dcProgram_Help_View.TrimStart("\"c)))
 
                 Case "Key"
 
-                    Process.Start(dcProgram_Home_Dir & dcProgram_Help_Key)
+                    Process.Start(IO.Path.Combine(dcProgram_Home_Dir, dcProgram_Help_Key.TrimStart("\"c)))
 
                 Case "Aggregate"
 

@@ -28,14 +28,20 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     End Class
 
     ''' <summary>
-    ''' The folder Path (index -1) followed by its subfolders (indexes 0, 1, ...); a double click opens
-    ''' the chosen folder. DirListIndex is the chosen entry, -1 when it is Path itself.
+    ''' The folders from the root down to Path (indexes -n .. -1, Path itself -1) followed by Path's
+    ''' subfolders (indexes 0, 1, ...); a double click opens the chosen folder. It starts at the
+    ''' current folder. DirListIndex is the chosen entry, -1 when none is chosen.
     ''' </summary>
     Public Class DirListBox
         Inherits System.Windows.Forms.ListBox
 
-        Private wkPath As String = Directory.GetCurrentDirectory()
+        Private wkPath As String
+        Private ReadOnly wkUp_Dirs As New List(Of String)
         Private wkSub_Dirs As String() = {}
+
+        Public Sub New()
+            Path = Directory.GetCurrentDirectory()
+        End Sub
 
         Public Property Path As String
             Get
@@ -43,31 +49,35 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End Get
             Set(value As String)
                 wkPath = System.IO.Path.GetFullPath(value)
+                wkUp_Dirs.Clear()
+                Dim wkDir = New DirectoryInfo(wkPath)
+                While wkDir IsNot Nothing
+                    wkUp_Dirs.Insert(0, wkDir.FullName)
+                    wkDir = wkDir.Parent
+                End While
                 wkSub_Dirs = Directory.GetDirectories(wkPath)
                 Array.Sort(wkSub_Dirs, StringComparer.OrdinalIgnoreCase)
                 Items.Clear()
-                Items.Add(wkPath)
-                For Each wkDir In wkSub_Dirs
-                    Items.Add("  " & System.IO.Path.GetFileName(wkDir))
+                For wkDepth = 0 To wkUp_Dirs.Count - 1
+                    Items.Add(Space(2 * wkDepth) & If(wkDepth = 0, wkUp_Dirs(0), System.IO.Path.GetFileName(wkUp_Dirs(wkDepth))))
+                Next
+                For Each wkSub In wkSub_Dirs
+                    Items.Add(Space(2 * wkUp_Dirs.Count) & System.IO.Path.GetFileName(wkSub))
                 Next
             End Set
         End Property
 
         Public ReadOnly Property DirListIndex As Integer
             Get
-                Return Math.Max(SelectedIndex, 0) - 1
+                Return If(SelectedIndex < 0, -1, SelectedIndex - wkUp_Dirs.Count)
             End Get
         End Property
 
-        ''' <summary>Index 0 and up: a subfolder; -1: Path; -2: its parent, and so on up.</summary>
+        ''' <summary>Index 0 and up: a subfolder; -1: Path; -2: its parent, and so on up to the root.</summary>
         Public ReadOnly Property DirList(wkIndex As Integer) As String
             Get
                 If wkIndex >= 0 Then Return wkSub_Dirs(wkIndex)
-                Dim wkDir = New DirectoryInfo(wkPath)
-                For wkUp = 2 To -wkIndex
-                    If wkDir.Parent IsNot Nothing Then wkDir = wkDir.Parent
-                Next
-                Return wkDir.FullName
+                Return wkUp_Dirs(Math.Max(wkUp_Dirs.Count + wkIndex, 0))
             End Get
         End Property
 
@@ -83,6 +93,10 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Private wkPath As String = Directory.GetCurrentDirectory()
         Private wkPattern As String = "*.*"
+
+        Public Sub New()
+            Refresh_Files()
+        End Sub
 
         Public Property Path As String
             Get

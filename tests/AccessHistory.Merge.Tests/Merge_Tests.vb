@@ -69,12 +69,19 @@ Public Class Merge_Tests
     End Sub
 
     <Fact>
-    Public Sub Option_16_Moves_The_Inputs_Aside_For_The_Aggregate()
+    Public Sub Option_16_Hands_The_Inputs_To_The_Aggregate()
         Save_Registered_State(1, dcHome, 1)
         Write_History("History_Master_20261201_100000_01_001.history", "12/01/2026 10:00:00,F,A,<Created>," & dcKept)
         Run_Merge()
         Assert.Empty(Directory.GetFiles(dcHistory, "*.history"))
-        Assert.Single(Directory.GetFiles(dcHistory, "*.History_Aggregate"))
+        ' The aggregate program the merge started totals the file moved aside into the month's master.
+        Dim wkMaster = Path.Combine(dcHistory, "History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate")
+        Dim wkEnd = Now.AddSeconds(60)
+        While (Not File.Exists(wkMaster) OrElse Directory.GetFiles(dcHistory, "*.History_Aggregate").Length > 0) AndAlso Now < wkEnd
+            Threading.Thread.Sleep(200)
+        End While
+        Assert.Contains(File.ReadAllLines(wkMaster), Function(l) l.Contains("," & dcKept & ","))
+        Assert.Empty(Directory.GetFiles(dcHistory, "*.History_Aggregate"))
     End Sub
 
     <Fact>

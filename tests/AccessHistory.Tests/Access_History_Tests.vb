@@ -7,12 +7,14 @@ Imports Access_History.History_Module_Registry_Process
 
 ''' <summary>
 ''' Starts Access_History (004) once, as its own default instance, behind the registered state
-''' written into the scratch registry; its home folder is the stored one (option 129).
+''' written into the scratch registry; its home folder is the stored one (option 129), where the
+''' programs it starts lie.
 ''' </summary>
 Public Class Access_History_Started
     Implements IDisposable
 
-    Public ReadOnly Home As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "access_history_home")
+    ' Away from the tests' own folder, whose DLLs a program started from the wrong folder would find.
+    Public ReadOnly Home As String = Path.Combine(Path.GetTempPath(), "AccessHistory.Tests.programs")
     Public ReadOnly Watched As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "watched")
     Public ReadOnly Start_Message_Seen As Boolean
     Public ReadOnly Form As History_Form
@@ -23,6 +25,10 @@ Public Class Access_History_Started
         For Each wkDir In {Home, Watched}
             If Directory.Exists(wkDir) Then Directory.Delete(wkDir, True)
             Directory.CreateDirectory(wkDir)
+        Next
+        ' The home holds the programs as they are built, with all that lies beside them, as a user has them.
+        For Each wkFile In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "bin"))
+            File.Copy(wkFile, Path.Combine(Home, Path.GetFileName(wkFile)))
         Next
         Save_Registered_State(1, Home, 0)
         Directory.CreateDirectory(Path.Combine(Home, "Watcher"))
@@ -136,30 +142,33 @@ Public Class Access_History_Tests
 
     <Fact>
     Public Sub Help_Menu_Starts_The_Key_Help_Program()
-        Dim wkExe = Path.Combine(wkApp.Home, "Access_History_Key_Help.exe")
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Access_History_Key_Help.exe"), wkExe, True)
-        Dim wkBefore = Process.GetProcesses().Select(Function(p) p.Id).ToList()
         Using answers As New Dialog_Answers()
             answers.Answer(Of History_Left_Menu_Form)(Sub(f) f.History_Menu_Button_004.PerformClick())
-            wkApp.Key(Keys.Shift Or Keys.H)
+            Assert.NotNull(Running_After_Start(Sub() wkApp.Key(Keys.Shift Or Keys.H), "Access_History_Key_Help.exe"))
             Assert.Equal(0, answers.Pending)
         End Using
-        Dim wkStarted As Process = Nothing
-        Access_History_Started.Pump(Function()
-                                        wkStarted = Process.GetProcesses().FirstOrDefault(Function(p) Not wkBefore.Contains(p.Id) AndAlso Command_Line(p).Contains("Access_History_Key_Help.exe"))
-                                        Return wkStarted IsNot Nothing
-                                    End Function)
-        Assert.NotNull(wkStarted)
-        wkStarted.Kill()
     End Sub
 
-    ''' <summary>Puts a program in the home folder under the given name, runs the key, and returns the command line it started.</summary>
-    Private Function Started_By(wkKeys As Keys, wkExe As String) As String
-        Return Started_By(Sub() wkApp.Key(wkKeys), wkExe)
-    End Function
-
-    Private Function Started_By(wkAction As Action, wkExe As String) As String
-        Return Command_Of_Started(Path.Combine(wkApp.Home, wkExe), wkAction)
+    ''' <summary>
+    ''' Runs the action and returns the command line of the program it started from the home, once
+    ''' that program is still running a few seconds later (a start that fails ends it within one);
+    ''' the program is then ended. Nothing when none started or it ended.
+    ''' </summary>
+    Private Function Running_After_Start(wkAction As Action, wkExe As String) As String
+        Dim wkBefore = Process.GetProcesses().Select(Function(p) p.Id).ToList()
+        wkAction()
+        Dim wkStarted As Process = Nothing
+        Access_History_Started.Pump(Function()
+                                        wkStarted = Process.GetProcesses().FirstOrDefault(Function(p) Not wkBefore.Contains(p.Id) AndAlso Command_Line(p).Contains(wkExe))
+                                        Return wkStarted IsNot Nothing
+                                    End Function)
+        If wkStarted Is Nothing Then Return Nothing
+        Dim wkLine = Command_Line(wkStarted)
+        Access_History_Started.Pump(Function() wkStarted.HasExited, 4)
+        If wkStarted.HasExited Then Return Nothing
+        wkStarted.Kill()
+        wkStarted.WaitForExit()
+        Return wkLine
     End Function
 
     ''' <summary>
@@ -185,28 +194,41 @@ Public Class Access_History_Tests
     <Fact>
     Public Sub Alt_3_Shows_The_History_In_The_Filer_Or_The_Viewer_As_Option_27_Says()
         dtOption_Select_27 = 0
-        Assert.Contains("Master", Started_By(Keys.Alt Or Keys.D3, "Access_History_Filer.exe"))
+        Assert.Contains("Master", Running_After_Start(Sub() wkApp.Key(Keys.Alt Or Keys.D3), "Access_History_Filer.exe"))
         dtOption_Select_27 = 1
-        Assert.Contains("Sum_Master", Started_By(Keys.Alt Or Keys.D4, "Access_History_View.exe"))
+        Assert.Contains("Sum_Master", Running_After_Start(Sub() wkApp.Key(Keys.Alt Or Keys.D4), "Access_History_View.exe"))
     End Sub
 
+    ''' <summary>
+    ''' Writes history files as the watcher does, each of one row of the path, runs the action that
+    ''' starts the merge and returns the master's rows once the files are merged.
+    ''' </summary>
+    Private Function Merged_By(wkAction As Action, wkRow_Path As String, ParamArray wkNames As String()) As String()
+        Dim wkFiles = wkNames.Select(Function(n) Path.Combine(wkApp.Home, "History", n)).ToArray()
+        For Each wkFile In wkFiles
+            File.WriteAllText(wkFile, "12/14/2026 10:00:00,F,A,<Created>," & wkRow_Path & vbCrLf & "dtHistory_Ended : 1,0" & vbCrLf)
+        Next
+        Dim wkMaster = Path.Combine(wkApp.Home, "History", "History_Master.Master")
+        wkAction()
+        Access_History_Started.Pump(Function() Not wkFiles.Any(Function(f) File.Exists(f)) AndAlso File.Exists(wkMaster) AndAlso File.ReadAllText(wkMaster).Contains(wkRow_Path), 60)
+        Assert.DoesNotContain(wkFiles, Function(f) File.Exists(f))
+        Return File.ReadAllLines(wkMaster)
+    End Function
+
     <Fact>
-    Public Sub Alt_M_Starts_The_Merge()
-        Assert.Contains("Merge", Started_By(Keys.Alt Or Keys.M, "Access_History_Merge.exe"))
+    Public Sub Alt_M_Merges_The_History_Files_Into_The_Master()
+        Dim wkRow_Path = Path.Combine(wkApp.Watched, "merged.txt")
+        Assert.Contains("12/14/2026 10:00:00,F,H,<Created>," & wkRow_Path, Merged_By(Sub() wkApp.Key(Keys.Alt Or Keys.M), wkRow_Path, "History_Master_20261214_100000_01_001.history"))
     End Sub
 
     <Fact>
     Public Sub Process_Timer_Starts_The_Merge_Once_Option_12_History_Files_Wait()
-        Dim wkHistory = Path.Combine(wkApp.Home, "History")
         Dim wkTick = GetType(History_Form).GetMethod("History_Proc_Timer_Tick", BindingFlags.Instance Or BindingFlags.NonPublic)
-        For wkNo = 1 To dtOption_Select_12
-            File.WriteAllText(Path.Combine(wkHistory, "History_Master_20260101_000000_01_" & wkNo.ToString("000") & ".history"), "")
-        Next
+        Dim wkRow_Path = Path.Combine(wkApp.Watched, "timed.txt")
         dtHistory_Form_Proc_Mode = "File"
-        Assert.Contains("Merge", Started_By(Sub() wkTick.Invoke(wkApp.Form, {wkApp.Form, EventArgs.Empty}), "Access_History_Merge.exe"))
-        For Each wkFile In Directory.GetFiles(wkHistory, "History_Master_20260101_*")
-            File.Delete(wkFile)
-        Next
+        Dim wkRows = Merged_By(Sub() wkTick.Invoke(wkApp.Form, {wkApp.Form, EventArgs.Empty}), wkRow_Path,
+                               Enumerable.Range(1, dtOption_Select_12).Select(Function(n) "History_Master_20260101_000000_01_" & n.ToString("000") & ".history").ToArray())
+        Assert.Equal(dtOption_Select_12, wkRows.Count(Function(l) l.EndsWith(wkRow_Path)))
     End Sub
 
     <Fact>
@@ -246,7 +268,8 @@ Public Class Access_History_Tests
 
     <Fact>
     Public Sub Watched_Folders_Are_Added_Moved_Saved_Watched_And_Deleted()
-        Dim wkNew = Path.Combine(wkApp.Home, "more")
+        ' A folder outside the program's folder, reached from the root.
+        Dim wkNew = Path.Combine(Path.GetTempPath(), "AccessHistory.Tests.more")
         Directory.CreateDirectory(wkNew)
         Dim wkWatch = Path.Combine(wkApp.Home, "Watcher", "History_Watcher_Master.watch")
         Using answers As New Dialog_Answers()
@@ -254,8 +277,7 @@ Public Class Access_History_Tests
                    .Answer(Of History_Watcher_Folder_Form)(Sub(f) f.History_Watcher_Folder_Add_Button.PerformClick()) _
                    .Answer(Of History_Watcher_Add_Folder_Form)(Sub(f)
                                                                    f.History_Watcher_Folder_Add_Sub_CheckBox.Checked = True
-                                                                   f.History_Watcher_Folder_Add_DirListBox.Path = wkApp.Home
-                                                                   f.History_Watcher_Folder_Add_DirListBox.SelectedIndex = f.History_Watcher_Folder_Add_DirListBox.Items.IndexOf("  more")
+                                                                   Open_Folder(f.History_Watcher_Folder_Add_DirListBox, wkNew)
                                                                    f.History_Watcher_Folder_Add_Button.PerformClick()
                                                                    f.History_Watcher_Folder_Add_Close_Button.PerformClick()
                                                                End Sub) _
@@ -289,6 +311,7 @@ Public Class Access_History_Tests
             wkApp.Key(Keys.Alt Or Keys.D2)
         End Using
         Assert.DoesNotContain(wkNew, File.ReadAllText(wkWatch))
+        Directory.Delete(wkNew, True)
     End Sub
 
     <Fact>
@@ -331,8 +354,7 @@ Public Class Access_History_Tests
                                                                  f.History_Ext_Add_Kaku_Button.PerformClick()
                                                                  f.History_Ext_ListBox.SelectedIndex = dtExtension_Data_Use_Entry - 1
                                                                  f.History_Ext_App_Add_Button.PerformClick()
-                                                                 f.History_Search_DirListBox.Path = wkApp.Home
-                                                                 f.History_Search_DirListBox.SelectedIndex = f.History_Search_DirListBox.Items.IndexOf("  apps")
+                                                                 Open_Folder(f.History_Search_DirListBox, wkApps)
                                                                  f.History_Menu_Exe_FileListBox.SelectedIndex = f.History_Menu_Exe_FileListBox.Items.IndexOf("viewer.exe")
                                                                  f.History_Exe_Update_Button.PerformClick()
                                                                  f.History_Menu_Exe_Term_Button.PerformClick()
@@ -386,7 +408,7 @@ Public Class Access_History_Tests
                                                                f.dtHistory_Aggregate_ComboBox.SelectedIndex = 1
                                                                f.dtHistory_Aggregate_Proc_Button.PerformClick()
                                                            End Sub)
-            wkLine = Started_By(Keys.Alt Or Keys.X, "Access_History_Aggregate_View.exe")
+            wkLine = Running_After_Start(Sub() wkApp.Key(Keys.Alt Or Keys.X), "Access_History_Aggregate_View.exe")
         End Using
         Assert.NotNull(wkLine)
         Assert.Matches("dtAggregate_Path    ,.*History_Aggregate_Master_202612\.Master_Aggregate", File.ReadAllText(Path.Combine(wkApp.Home, "Proc", "Access_History_Aggregate_Proc.Param")))
