@@ -274,7 +274,7 @@ Partial Public Class History_View_Form
             '
             History_DataGridView.Rows.Add()
             '
-            History_DataGridView.Rows(dtHistory_Data_View_Entry - 1).Cells("viColumn_No").Value = dtHistory_Data_Edit.Entry
+            History_DataGridView.Rows(dtHistory_Data_View_Entry - 1).Cells("viColumn_No").Value = dtHistory_Data_Entry
             ' Date and time are formatted separately and joined by one space, giving "yyyy/MM/dd
             ' HH:mm:ss".
             dcStr_Date = Format(dtHistory_Data_Edit.Access_Date, "yyyy/MM/dd") + " " + Format(dtHistory_Data_Edit.Access_Date, "HH:mm:ss")

@@ -84,7 +84,6 @@ Partial Public Class History_View_Form
         ' Runs after the record number read above, which refreshes the record number array and the
         ' entry counts.
         History_View_Module_History.History_View_Module_dtHistory_Data_Csv_Write()
-        History_View_Module_History.History_View_Module_History_View_Initilaize()
         Select Case dtHistory_View_Form_Menu
             Case Is = "Master", "Sum_Master", "Save_Master"
                 '書き込み後Log登録
@@ -157,7 +156,7 @@ Partial Public Class History_View_Form
                 dtHistory_Data_View(dtHistory_Data_View_Entry - 1) = wkHistory_Column_No
             Next
             '表示中の記録件数を記録件数として取得
-            dtHistory_Data_Use_Entry = dtHistory_Data_View_Entry
+            dtHistory_Data_Use_Entry = dtHistory_Data_View_Use_Entry
         Else
             ' With no rows both counters are reset to 0, and the record number array is left as it
             ' is.

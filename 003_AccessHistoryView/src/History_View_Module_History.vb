@@ -235,15 +235,15 @@ READ_RETRY:
                                 Case "F"
                                     Select Case dtFolder_View_Sub_File
                                         Case "S"
-                                            ' The backslash is appended so that sibling folders
+                                            ' The separator ("\" on Windows) is appended so that sibling folders
                                             ' sharing the prefix are left out. For folder
                                             ' "C:\Data" the first 8 characters are compared with
                                             ' "C:\Data\", so "C:\Data\a.txt" and
                                             ' "C:\Data\Sub\b.txt" match and "C:\Database\c.txt"
                                             ' does not.
-                                            wsSub_File_Meg = Len(dtFolder_View_File_Path & "\")
+                                            wsSub_File_Meg = Len(dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar)
                                             wsSub_File_Name = Left(dtHistory_Data_Read.Path, wsSub_File_Meg)
-                                            If dtFolder_View_File_Path & "\" = wsSub_File_Name Then
+                                            If dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar = wsSub_File_Name Then
                                                 dtHistory_Data_Use_Entry = dtHistory_Data_Use_Entry + 1
                                                 dtHistory_Data_Read.Entry = dtHistory_Data_Use_Entry
                                                 dtHistory_Data_View(dtHistory_Data_Use_Entry - 1) = dtHistory_Data_Use_Entry
@@ -274,9 +274,9 @@ READ_RETRY:
                                     Else
                                         Select Case dtFolder_View_Sub_File
                                             Case "S"
-                                                wsSub_File_Meg = Len(dtFolder_View_File_Path & "\")
+                                                wsSub_File_Meg = Len(dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar)
                                                 wsSub_File_Name = Left(dtHistory_Data_Read.Path, wsSub_File_Meg)
-                                                If dtFolder_View_File_Path & "\" = wsSub_File_Name Then
+                                                If dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar = wsSub_File_Name Then
                                                     dtHistory_Data_Use_Entry = dtHistory_Data_Use_Entry + 1
                                                     dtHistory_Data_Read.Entry = dtHistory_Data_Use_Entry
                                                     dtHistory_Data_View(dtHistory_Data_Use_Entry - 1) = dtHistory_Data_Use_Entry
@@ -446,9 +446,9 @@ READ_RETRY:
                                     Case "F"
                                         Select Case dtFolder_View_Sub_File
                                             Case "S"
-                                                wsSub_File_Meg = Len(dtFolder_View_File_Path & "\")
+                                                wsSub_File_Meg = Len(dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar)
                                                 wsSub_File_Name = Left(dtHistory_Data_Read.Path, wsSub_File_Meg)
-                                                If dtFolder_View_File_Path & "\" = wsSub_File_Name Then
+                                                If dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar = wsSub_File_Name Then
                                                     dtHistory_Data_Use_Entry = dtHistory_Data_Use_Entry + 1
                                                     dtHistory_Data_Read.Entry = dtHistory_Data_Use_Entry
                                                     dtHistory_Data_View(dtHistory_Data_Use_Entry - 1) = dtHistory_Data_Use_Entry
@@ -473,9 +473,9 @@ READ_RETRY:
                                         Else
                                             Select Case dtFolder_View_Sub_File
                                                 Case "S"
-                                                    wsSub_File_Meg = Len(dtFolder_View_File_Path & "\")
+                                                    wsSub_File_Meg = Len(dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar)
                                                     wsSub_File_Name = Left(dtHistory_Data_Read.Path, wsSub_File_Meg)
-                                                    If dtFolder_View_File_Path & "\" = wsSub_File_Name Then
+                                                    If dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar = wsSub_File_Name Then
                                                         dtHistory_Data_Use_Entry = dtHistory_Data_Use_Entry + 1
                                                         dtHistory_Data_Read.Entry = dtHistory_Data_Use_Entry
                                                         dtHistory_Data_View(dtHistory_Data_Use_Entry - 1) = dtHistory_Data_Use_Entry
@@ -818,6 +818,7 @@ READ_RETRY:
             End Using
 
             dtHistory_Data_View_Use_Entry = dtHistory_Data_Use_Entry
+            dtHistory_View_Form_View_Entry = dtHistory_Data_View_Use_Entry
 
         Catch ex As Exception
             dcProgram_File_Error = ex.Message

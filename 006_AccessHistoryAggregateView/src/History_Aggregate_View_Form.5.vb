@@ -275,12 +275,12 @@ Partial Public Class History_Aggregate_View_Form
                             Case "F"
                                 Select Case dtFolder_View_Sub_File
                                     Case "S"
-                                        ' The trailing "\" keeps a sibling such as C:\Data2\a.txt
+                                        ' The trailing separator keeps a sibling such as C:\Data2\a.txt
                                         ' from matching the folder C:\Data. With "S",
                                         ' C:\Data\Sub\a.txt matches through its "C:\Data\" prefix.
-                                        len_from_name = CShort(Len(dtFolder_View_File_Path & "\"))
+                                        len_from_name = CShort(Len(dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar))
                                         file_from_name = Strings.Left(dtHistory_Aggregate_Data_Read.Path, len_from_name)
-                                        If dtFolder_View_File_Path & "\" = file_from_name Then
+                                        If dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar = file_from_name Then
                                             select_flag = "F"
                                         End If
                                     Case Else
@@ -310,11 +310,11 @@ Partial Public Class History_Aggregate_View_Form
                                 Else
                                     Select Case dtFolder_View_Sub_File
                                         Case "S"
-                                            len_from_name = CShort(Len(dtFolder_View_File_Path & "\"))
+                                            len_from_name = CShort(Len(dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar))
                                             file_from_name = Strings.Left(dtHistory_Aggregate_Data_Read.Path, len_from_name)
-                                            If dtFolder_View_File_Path & "\" = file_from_name Then
+                                            If dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar = file_from_name Then
                                                 select_flag = "F"
-                                            ElseIf dtFolder_View_File_Path & "\" < file_from_name Then
+                                            ElseIf dtFolder_View_File_Path & IO.Path.DirectorySeparatorChar < file_from_name Then
                                                 ' This is the same early stop for the subfolder
                                                 ' case. Once the row's leading part sorts after
                                                 ' "folder\", the remaining rows are treated as

@@ -530,7 +530,7 @@ Partial Public Class History_Aggregate_View_Form
                 ' With status "N" there is no current master to protect, so deletion proceeds.
                 Case "N"c
                 Case "F"c
-                    If dtHistory_Aggregate_Master_Path = dtHistory_Folder_Master.Path Then
+                    If dtHistory_Aggregate_Master_Path.Replace("\"c, IO.Path.DirectorySeparatorChar) = dtHistory_Folder_Master.Path.Replace("\"c, IO.Path.DirectorySeparatorChar) Then
                         dtShort_Mag_Top = dtHistory_Aggregate_Form_Msg_Top
                         dtShort_Msg_Left = dtHistory_Aggregate_Form_Msg_Left
                         dtShort_Msg_Width = 350

@@ -206,7 +206,7 @@ Partial Public Class History_Aggregate_View_Form
 
             Case Is = "F"
 
-                If dtHistory_Folder_Master.Path = dtHistory_Aggregate_Master_Path Then
+                If dtHistory_Folder_Master.Path.Replace("\"c, IO.Path.DirectorySeparatorChar) = dtHistory_Aggregate_Master_Path.Replace("\"c, IO.Path.DirectorySeparatorChar) Then
 
                     dtHistory_Aggregate_Master_Mode = "Master"
 

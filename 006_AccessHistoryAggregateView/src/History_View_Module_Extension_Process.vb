@@ -175,8 +175,8 @@ Module History_View_Module_Extension_Process
     End Sub
     Public Sub History_Module_Extension_Data_Sort()
         '
-        If dtExtension_Data_Use_Entry <= 1 Then
-            ' With zero or one entry no index is built, so Search scans no block and returns "N".
+        If dtExtension_Data_Use_Entry < 1 Then
+            ' With no entry no index is built, so Search scans no block and returns "N".
             dtExtension_Index_Use_Entry = 0
         Else
             '

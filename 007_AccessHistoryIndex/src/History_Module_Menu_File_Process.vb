@@ -281,11 +281,11 @@ READ_RETRY:
                                         ' C:\Data\a\b.txt matches but C:\Data2\b.txt does not.
                                         Case "S"c
                                             '
-                                            Wsentry1 = Len(History_Module_Table.dtHistory_Menu_Form_Path & "\")
+                                            Wsentry1 = Len(History_Module_Table.dtHistory_Menu_Form_Path & IO.Path.DirectorySeparatorChar)
                                             '
                                             Wssave_dir = Left(History_Module_Table.dtHistory_Data_Read.Path, Wsentry1)
                                             '
-                                            If History_Module_Table.dtHistory_Menu_Form_Path & "\" <> Wssave_dir Then
+                                            If History_Module_Table.dtHistory_Menu_Form_Path & IO.Path.DirectorySeparatorChar <> Wssave_dir Then
                                                 Continue Do
                                             End If
                                             '
@@ -335,11 +335,11 @@ READ_RETRY:
                                     Select Case History_Module_Table.dtHistory_Menu_Form_Sub_File
                                         Case "S"c
                                             '
-                                            Wsentry1 = Len(History_Module_Table.dtHistory_Menu_Form_Path & "\")
+                                            Wsentry1 = Len(History_Module_Table.dtHistory_Menu_Form_Path & IO.Path.DirectorySeparatorChar)
                                             '
                                             Wssave_dir = Left(History_Module_Table.dtHistory_Data_Read.Path, Wsentry1)
                                             '
-                                            If History_Module_Table.dtHistory_Menu_Form_Path & "\" <> Wssave_dir Then
+                                            If History_Module_Table.dtHistory_Menu_Form_Path & IO.Path.DirectorySeparatorChar <> Wssave_dir Then
                                                 Continue Do
                                             End If
                                             '
@@ -577,11 +577,11 @@ READ_RETRY:
                                             Select Case History_Module_Table.dtHistory_Menu_Form_Sub_File
                                                 Case "S"c
                                                     '
-                                                    Wsentry1 = Len(History_Module_Table.dtHistory_Menu_Form_Path & "\")
+                                                    Wsentry1 = Len(History_Module_Table.dtHistory_Menu_Form_Path & IO.Path.DirectorySeparatorChar)
                                                     '
                                                     Wssave_dir = Left(History_Module_Table.dtHistory_Data_Read.Path, Wsentry1)
                                                     '
-                                                    If History_Module_Table.dtHistory_Menu_Form_Path & "\" = Wssave_dir Then
+                                                    If History_Module_Table.dtHistory_Menu_Form_Path & IO.Path.DirectorySeparatorChar = Wssave_dir Then
                                                         '
                                                         History_Module_Table.dtHistory_Data_Use_Entry += 1
                                                         '
@@ -623,11 +623,11 @@ READ_RETRY:
                                                 Select Case History_Module_Table.dtHistory_Menu_Form_Sub_File
                                                     Case "S"c
                                                         '
-                                                        Wsentry1 = Len(History_Module_Table.dtHistory_Menu_Form_Path & "\")
+                                                        Wsentry1 = Len(History_Module_Table.dtHistory_Menu_Form_Path & IO.Path.DirectorySeparatorChar)
                                                         '
                                                         Wssave_dir = Left(History_Module_Table.dtHistory_Data_Read.Path, Wsentry1)
                                                         '
-                                                        If History_Module_Table.dtHistory_Menu_Form_Path & "\" = Wssave_dir Then
+                                                        If History_Module_Table.dtHistory_Menu_Form_Path & IO.Path.DirectorySeparatorChar = Wssave_dir Then
                                                             '
                                                             History_Module_Table.dtHistory_Data_Use_Entry += 1
                                                             '

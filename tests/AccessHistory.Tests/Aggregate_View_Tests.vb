@@ -1,6 +1,9 @@
 Imports System.IO
 Imports Access_History_Aggregate_View
 Imports Access_History_Aggregate_View.History_Module_Table
+Imports Access_History.History_Module_Dir_Process
+Imports Access_History.History_Module_Folder_Check
+Imports Access_History.History_Module_Aggregate_Param
 
 ''' <summary>
 ''' Starts the aggregate viewer (006) once, behind the registered state, on the month's aggregate
@@ -15,6 +18,11 @@ Public Class Aggregate_View_Started
     Public ReadOnly Shown_Rows As Integer
 
     Public Sub New()
+        Me.New(Nothing)
+    End Sub
+
+    ''' <summary>wkPrepare may write other rows into the master and another extension table before the start.</summary>
+    Protected Sub New(wkPrepare As Action(Of String))
         Start_In_A_Clean_Home(Home)
         Directory.CreateDirectory(Path.Combine(Home, "History"))
         Directory.CreateDirectory(Path.Combine(Home, "Proc"))
@@ -22,15 +30,21 @@ Public Class Aggregate_View_Started
         File.WriteAllText(Path.Combine(Home, "notes.log"), "")
         ' The extension table names the programs that open .log and .zip files.
         Write_Extension_Data(Home, ("*.log", "log_viewer.exe"), ("*.zip", "zip.exe"))
-        ' Written as the programs join it (folder, "\", name), so the viewer knows it as the month's master.
-        Master = Home & "\History\History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate"
+        Master = Path.Combine(Home, "History", "History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate")
         File.WriteAllText(Master,
             "0,0,12/01/2026 10:00:00,3,2,1,0,0,F,D,A, ,<Created>," & Path.Combine(Home, "History", "kept.txt") & ",,.txt" & vbCrLf &
             "0,0,12/01/2026 10:07:00,1,0,0,1,0,F,D,H, ,<Deleted>," & Path.Combine(Home, "gone.txt") & ",,.txt" & vbCrLf &
             "0,0,12/01/2026 10:08:00,1,1,0,0,0,F,D,H, ,<Changed>," & Path.Combine(Home, "notes.log") & ",,.log" & vbCrLf)
-        File.WriteAllText(Path.Combine(Home, "Proc", "Access_History_Aggregate_Proc.Param"),
-            "dtAggregate_Mode    ,Aggregate" & vbCrLf & "dtAggregate_Menu    ,Aggregate" & vbCrLf & "dtAggregate_Type    ,Menu" & vbCrLf &
-            "dtAggregate_Path    ," & Master & vbCrLf & "dtAggregate_Ended   ," & Now & vbCrLf)
+        wkPrepare?.Invoke(Home)
+        ' The Param is written by Access_History's own aggregate menu code, for the master its list finds.
+        Access_History.History_Module_Table.dcProgram_Home_Dir = Home
+        History_Module_Dir_Program_Dir_Proc()
+        History_Module_History_Folder_Aggregate_Master()
+        Access_History.History_Module_Table.dcProgram_Histry_Aggregate_Mode = "Aggregate"
+        Access_History.History_Module_Table.dcProgram_Histry_Aggregate_Menu = "Aggregate"
+        Access_History.History_Module_Table.dcProgram_Histry_Aggregate_Type = "Menu"
+        Access_History.History_Module_Table.dcProgram_Histry_Aggregate_Path = Access_History.History_Module_Table.dtAggregate_Folder(0).Path
+        History_Module_Aggregate_Param_Write()
         ' Each fixture starts a new viewer, as a new run of the program would.
         Global.Access_History_Aggregate_View.My.MyProject.Forms.History_Aggregate_View_Form = Nothing
         Form = Global.Access_History_Aggregate_View.My.MyProject.Forms.History_Aggregate_View_Form
@@ -63,7 +77,7 @@ Public Class Aggregate_View_Tests
     <Fact>
     Public Sub Start_Shows_The_Aggregate_The_Param_File_Names()
         Assert.Equal(3, wkView.Shown_Rows)
-        Assert.Equal(wkView.Master, dtHistory_Aggregate_Master_Path)
+        Assert.Equal(wkView.Master, dtHistory_Aggregate_Master_Path.Replace("\"c, Path.DirectorySeparatorChar))
     End Sub
 
     ''' <summary>The grid row that shows the path; the grid is rebuilt after each change.</summary>
@@ -195,8 +209,7 @@ Public Class Aggregate_View_Search_Tests
         Dim wkGrid = wkView.Form.History_Aggregate_DataGridView
         Using answers As New Dialog_Answers()
             answers.Answer(Of History_Select_Folder_Form)(Sub(f)
-                                                              f.History_Select_Folder_DirListBox.Path = wkView.Home
-                                                              f.History_Select_Folder_DirListBox.SelectedIndex = f.History_Select_Folder_DirListBox.Items.IndexOf("  History")
+                                                              Open_Folder(f.History_Select_Folder_DirListBox, Path.Combine(wkView.Home, "History"))
                                                               f.History_Folder_Select_Button.PerformClick()
                                                           End Sub)
             wkView.Key(Keys.Alt Or Keys.D4)
@@ -290,8 +303,7 @@ Public Class Aggregate_View_Find_Tests
         Dim wkKept = Path.Combine(wkView.Home, "History", "kept.txt")
         Using answers As New Dialog_Answers()
             answers.Answer(Of History_Select_Folder_Form)(Sub(f)
-                                                              f.History_Select_Folder_DirListBox.Path = wkView.Home
-                                                              f.History_Select_Folder_DirListBox.SelectedIndex = f.History_Select_Folder_DirListBox.Items.IndexOf("  History")
+                                                              Open_Folder(f.History_Select_Folder_DirListBox, Path.Combine(wkView.Home, "History"))
                                                               f.History_Select_Folder_ListBox.SelectedIndex = f.History_Select_Folder_ListBox.Items.IndexOf("F>kept.txt")
                                                               f.History_Folder_Select_Button.PerformClick()
                                                           End Sub)
@@ -299,5 +311,69 @@ Public Class Aggregate_View_Find_Tests
             Access_History_Started.Pump(Function() answers.Pending = 0 AndAlso Shown_Paths().Length = 1)
         End Using
         Assert.Equal({wkKept}, Shown_Paths())
+    End Sub
+End Class
+
+''' <summary>An aggregate viewer on the totals of the scratch tree, with an extension table of one entry: *.abc.</summary>
+Public Class Aggregate_View_Tree_Started
+    Inherits Aggregate_View_Started
+
+    Public Shared ReadOnly Tree As String() = Make_Tree()
+
+    Public Sub New()
+        MyBase.New(Sub(wkHome)
+                       File.WriteAllText(Path.Combine(wkHome, "History", "History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate"),
+                           String.Concat(Tree.Select(Function(p) "0,0,12/14/2026 10:00:00,1,1,0,0,0,F,D,A, ,<Changed>," & p & ",," & Path.GetExtension(p) & vbCrLf)))
+                       Write_Extension_Data(wkHome, ("*.abc", "abc_viewer.exe"))
+                   End Sub)
+    End Sub
+
+    Public Function Shown_Paths() As String()
+        Return Form.History_Aggregate_DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToArray()
+    End Function
+End Class
+
+Public Class Aggregate_View_Tree_Tests
+    Implements IClassFixture(Of Aggregate_View_Tree_Started)
+
+    Private ReadOnly wkView As Aggregate_View_Tree_Started
+
+    Public Sub New(wkStarted As Aggregate_View_Tree_Started)
+        wkView = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub A_One_Entry_Extension_Table_Opens_Its_Program()
+        Dim wkGrid = wkView.Form.History_Aggregate_DataGridView
+        Dim wkRow = Array.IndexOf(wkView.Shown_Paths(), Aggregate_View_Tree_Started.Tree(3))
+        Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(wkView.Home, "abc_viewer.exe"),
+            Sub() Run_Handler(wkView.Form, "History_Aggregate_DataGridView_CellContentClick", wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)))
+        Assert.Contains(Aggregate_View_Tree_Started.Tree(3), wkLine)
+    End Sub
+End Class
+
+''' <summary>The search replaces the rows shown, so it runs on a viewer of its own.</summary>
+Public Class Aggregate_View_Tree_Search_Tests
+    Implements IClassFixture(Of Aggregate_View_Tree_Started)
+
+    Private ReadOnly wkView As Aggregate_View_Tree_Started
+
+    Public Sub New(wkStarted As Aggregate_View_Tree_Started)
+        wkView = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub Searching_By_Folder_With_Its_Subfolders_Leaves_A_Sibling_Folder_Out()
+        Dim wkTree = Aggregate_View_Tree_Started.Tree
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Select_Folder_Form)(Sub(f)
+                                                              Open_Folder(f.History_Select_Folder_DirListBox, Path.GetDirectoryName(wkTree(0)))
+                                                              f.History_Select_Sub_Folder_CheckBox.Checked = True
+                                                              f.History_Folder_Select_Button.PerformClick()
+                                                          End Sub)
+            wkView.Key(Keys.Alt Or Keys.D4)
+            Access_History_Started.Pump(Function() answers.Pending = 0 AndAlso wkView.Shown_Paths().Length = 2)
+        End Using
+        Assert.Equal({wkTree(0), wkTree(1)}.OrderBy(Function(p) p), wkView.Shown_Paths().OrderBy(Function(p) p))
     End Sub
 End Class

@@ -34,15 +34,13 @@ Public Class Filer_History_Tests
         File.WriteAllText(Path.Combine(wkFiler.Home, "History", "History_Master.Master"),
             "12/01/2026 10:00:00,F,A,<Created>," & wkFiler.Kept & vbCrLf &
             "12/01/2026 09:00:00,F,A,<Created>," & wkFiler.Gone & vbCrLf &
-            "12/01/2026 08:00:00,F,A,<Created>," & Path.GetDirectoryName(wkFiler.Kept) & "\sub\deep.txt" & vbCrLf &
+            "12/01/2026 08:00:00,F,A,<Created>," & Path.Combine(Path.GetDirectoryName(wkFiler.Kept), "sub", "deep.txt") & vbCrLf &
             "12/01/2026 07:00:00,F,A,<Created>," & Path.Combine(wkFiler.Home, "elsewhere.txt") & vbCrLf &
             "12/01/2026 06:00:00,F,A,<Created>," & Path.Combine(wkFiler.Home, "notes.log") & vbCrLf & "dtHistory_Ended : 5" & vbCrLf)
     End Sub
 
     Private Sub Choose_Folder(wkDialog As History_Menu_Select_Folder_Form)
-        Dim wkFolder = Path.GetDirectoryName(wkFiler.Kept)
-        wkDialog.History_Select_Folder_DirListBox.Path = Path.GetDirectoryName(wkFolder)
-        wkDialog.History_Select_Folder_DirListBox.SelectedIndex = wkDialog.History_Select_Folder_DirListBox.Items.IndexOf("  " & Path.GetFileName(wkFolder))
+        Open_Folder(wkDialog.History_Select_Folder_DirListBox, Path.GetDirectoryName(wkFiler.Kept))
     End Sub
 
     <Fact>
@@ -83,21 +81,21 @@ Public Class Filer_History_Tests
 
     <Fact>
     Public Sub Searching_By_Folder_Keeps_The_Rows_In_It_And_In_Its_Subfolders_When_Asked()
-        Write_Search_Master()
-        Dim wkDeep = Path.GetDirectoryName(wkFiler.Kept) & "\sub\deep.txt"
+        Dim wkTree = Make_Tree()
+        File.WriteAllText(Path.Combine(wkFiler.Home, "History", "History_Master.Master"),
+            String.Concat(wkTree.Select(Function(p) "12/14/2026 10:00:00,F,A,<Changed>," & p & vbCrLf)) & "dtHistory_Ended : 4" & vbCrLf)
         For Each wkSub_Folders In {False, True}
             Search(Of History_Menu_Select_Folder_Form)("History_Menu_Button_001", Sub(f)
+                Open_Folder(f.History_Select_Folder_DirListBox, Path.GetDirectoryName(wkTree(0)))
                 f.History_Watcher_Sub_Folder_CheckBox.Checked = wkSub_Folders
-                Choose_Folder(f)
+                ' Ticking the box clears the choice: the folder is clicked again, after its subfolder.
+                Dim wkDocs_Item = f.History_Select_Folder_DirListBox.SelectedIndex
+                f.History_Select_Folder_DirListBox.SelectedIndex = wkDocs_Item + 1
+                f.History_Select_Folder_DirListBox.SelectedIndex = wkDocs_Item
                 f.History_Select_Folder_Button.PerformClick()
             End Sub)
-            If wkSub_Folders Then
-                ' The subfolder test matches the folder and a "\" on the row's path, as Windows writes it.
-                Assert.Contains(wkDeep, Shown_Paths())
-                Assert.All(Shown_Paths(), Sub(p) Assert.StartsWith(Path.GetDirectoryName(wkFiler.Kept), p))
-            Else
-                Assert.Equal(New HashSet(Of String)({wkFiler.Kept, wkFiler.Gone}), New HashSet(Of String)(Shown_Paths()))
-            End If
+            ' docs2 shares the prefix of docs and stays out.
+            Assert.Equal(New HashSet(Of String)(If(wkSub_Folders, {wkTree(0), wkTree(1)}, {wkTree(0)})), New HashSet(Of String)(Shown_Paths()))
         Next
     End Sub
 

@@ -56,4 +56,19 @@ Friend Module Registered_State
             If IO.Directory.Exists(IO.Path.Combine(wkHome, wkName)) Then IO.Directory.Delete(IO.Path.Combine(wkHome, wkName), True)
         Next
     End Sub
+
+    ''' <summary>
+    ''' Makes a scratch tree of files as the watcher sees them: docs/a.txt, docs/sub/b.txt,
+    ''' docs2/c.txt (a sibling folder sharing the prefix) and data/t.abc; returns their paths in that order.
+    ''' </summary>
+    Function Make_Tree() As String()
+        Dim wkRoot = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "tree")
+        Dim wkFiles = {IO.Path.Combine(wkRoot, "docs", "a.txt"), IO.Path.Combine(wkRoot, "docs", "sub", "b.txt"),
+                       IO.Path.Combine(wkRoot, "docs2", "c.txt"), IO.Path.Combine(wkRoot, "data", "t.abc")}
+        For Each wkFile In wkFiles
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(wkFile))
+            IO.File.WriteAllText(wkFile, "")
+        Next
+        Return wkFiles
+    End Function
 End Module

@@ -19,6 +19,11 @@ Public Class View_Started
     Public ReadOnly Shown_Status As New Dictionary(Of String, Char)
 
     Public Sub New()
+        Me.New(Nothing)
+    End Sub
+
+    ''' <summary>wkPrepare may write another master and extension table into the home before the start.</summary>
+    Protected Sub New(wkPrepare As Action(Of String))
         Start_In_A_Clean_Home(Home)
         File.WriteAllText(Kept, "")
         File.WriteAllText(Path.Combine(Home, "notes.log"), "")
@@ -31,6 +36,7 @@ Public Class View_Started
             "12/01/2026 08:00:00,F,A,<Created>," & Kept & vbCrLf &
             "12/01/2026 07:00:00,F,A,<Created>," & Path.Combine(Home, "elsewhere.txt") & vbCrLf &
             "12/01/2026 06:00:00,F,A,<Created>," & Path.Combine(Home, "notes.log") & vbCrLf & "dtHistory_Ended : 5" & vbCrLf)
+        wkPrepare?.Invoke(Home)
         ' Each fixture starts a new viewer, as a new run of the program would.
         Global.Access_History_View.My.MyProject.Forms.History_View_Form = Nothing
         Form = Global.Access_History_View.My.MyProject.Forms.History_View_Form
@@ -181,8 +187,7 @@ Public Class View_Search_Tests
         Using answers As New Dialog_Answers()
             answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick()) _
                    .Answer(Of History_Select_Folder_Form)(Sub(f)
-                                                              f.History_Select_Folder_DirListBox.Path = Path.GetDirectoryName(wkFolder)
-                                                              f.History_Select_Folder_DirListBox.SelectedIndex = f.History_Select_Folder_DirListBox.Items.IndexOf("  " & Path.GetFileName(wkFolder))
+                                                              Open_Folder(f.History_Select_Folder_DirListBox, wkFolder)
                                                               f.History_Folder_Select_Button.PerformClick()
                                                           End Sub)
             wkView.Key(Keys.Alt Or Keys.D5)
@@ -223,8 +228,7 @@ Public Class View_Search_Tests
         Using answers As New Dialog_Answers()
             answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_002.PerformClick()) _
                    .Answer(Of History_Select_Folder_Form)(Sub(f)
-                                                              f.History_Select_Folder_DirListBox.Path = Path.GetDirectoryName(wkFolder)
-                                                              f.History_Select_Folder_DirListBox.SelectedIndex = f.History_Select_Folder_DirListBox.Items.IndexOf("  " & Path.GetFileName(wkFolder))
+                                                              Open_Folder(f.History_Select_Folder_DirListBox, wkFolder)
                                                               f.History_Select_Folder_ListBox.SelectedIndex = f.History_Select_Folder_ListBox.Items.IndexOf("F>kept.txt")
                                                               f.History_Folder_Select_Button.PerformClick()
                                                           End Sub)
@@ -307,5 +311,131 @@ Public Class View_Edit_Tests
         Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(wkView.Home, "log_viewer.exe"),
             Sub() Run_Handler(wkView.Form, "History_DataGridView_CellContentClick", wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)))
         Assert.Contains(wkLog, wkLine)
+    End Sub
+End Class
+
+''' <summary>
+''' A viewer on the history of the scratch tree as the watcher writes it, with two rows of files
+''' since gone, and an extension table of one entry: *.abc opens with abc_viewer.exe.
+''' </summary>
+Public Class View_Tree_Started
+    Inherits View_Started
+
+    Public Shared ReadOnly Tree As String() = Make_Tree()
+    Public Shared ReadOnly Gone_Rows As String() = {Path.Combine(Path.GetDirectoryName(Tree(0)), "gone.txt"), Path.Combine(Path.GetDirectoryName(Tree(2)), "gone2.txt")}
+
+    Public Sub New()
+        MyBase.New(Sub(wkHome)
+                       File.WriteAllText(Path.Combine(wkHome, "History", "History_Master.Master"),
+                           "12/14/2026 10:06:00,F,A,<Changed>," & Tree(0) & vbCrLf & "12/14/2026 10:05:00,F,A,<Created>," & Tree(2) & vbCrLf &
+                           "12/14/2026 10:04:00,F,A,<Changed>," & Tree(1) & vbCrLf & "12/14/2026 10:03:00,F,A,<Deleted>," & Gone_Rows(0) & vbCrLf &
+                           "12/14/2026 10:02:00,F,A,<Created>," & Tree(3) & vbCrLf & "12/14/2026 10:01:00,F,A,<Deleted>," & Gone_Rows(1) & vbCrLf &
+                           "dtHistory_Ended : 6" & vbCrLf)
+                       Write_Extension_Data(wkHome, ("*.abc", "abc_viewer.exe"))
+                   End Sub)
+    End Sub
+
+    ''' <summary>The paths in the grid, as the user sees them.</summary>
+    Public Function Shown_Paths() As String()
+        Return Form.History_DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToArray()
+    End Function
+
+    Public Sub Sort_By_Path()
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick())
+            Key(Keys.Alt Or Keys.S)
+        End Using
+    End Sub
+End Class
+
+''' <summary>Sorting, saving, marking and re-reading the rows shown, on the tree's history.</summary>
+Public Class View_Tree_Tests
+    Implements IClassFixture(Of View_Tree_Started)
+
+    Private ReadOnly wkView As View_Tree_Started
+
+    Public Sub New(wkStarted As View_Tree_Started)
+        wkView = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub After_A_Sort_Save_As_Writes_The_Rows_Shown_And_Another_Sort_Follows()
+        wkView.Sort_By_Path()
+        Dim wkShown = wkView.Shown_Paths()
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick())
+            wkView.Key(Keys.Alt Or Keys.B)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Dim wkSaved = Directory.GetFiles(Path.Combine(wkView.Home, "Save"), "*.Save_Master").Single()
+        Assert.Equal(wkShown, File.ReadAllLines(wkSaved).Where(Function(l) Not l.StartsWith("dtHistory_Ended")).Select(Function(l) l.Split(","c)(4)))
+        wkView.Sort_By_Path()
+        Assert.Equal(wkShown.OrderBy(Function(p) p), wkView.Shown_Paths().OrderBy(Function(p) p))
+    End Sub
+
+    <Fact>
+    Public Sub After_A_Sort_The_Selected_Row_Is_Marked_Deleted()
+        wkView.Sort_By_Path()
+        Dim wkGrid = wkView.Form.History_DataGridView
+        wkGrid.ClearSelection()
+        wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("viColumn_Path").Value) = View_Tree_Started.Tree(1)).Selected = True
+        wkView.Key(Keys.Shift Or Keys.D)
+        Assert.Equal({View_Tree_Started.Tree(1)}, Enumerable.Range(0, dtHistory_Data_Use_Entry).Where(Function(i) dtHistory_Data(i).Status = "D"c).Select(Function(i) dtHistory_Data(i).Path))
+    End Sub
+
+    <Fact>
+    Public Sub After_Held_Rows_Are_Erased_A_Re_Read_Shows_Every_Row_Again()
+        wkView.Key(Keys.Shift Or Keys.H)
+        wkView.Key(Keys.Shift Or Keys.E)
+        Assert.DoesNotContain(View_Tree_Started.Gone_Rows(0), wkView.Shown_Paths())
+        wkView.Key(Keys.Shift Or Keys.U)
+        Assert.Equal(6, wkView.Shown_Paths().Length)
+    End Sub
+End Class
+
+''' <summary>The search replaces the rows shown, so it runs on a viewer of its own.</summary>
+Public Class View_Tree_Search_Tests
+    Implements IClassFixture(Of View_Tree_Started)
+
+    Private ReadOnly wkView As View_Tree_Started
+
+    Public Sub New(wkStarted As View_Tree_Started)
+        wkView = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub Searching_By_Folder_With_Its_Subfolders_Leaves_A_Sibling_Folder_Out()
+        Dim wkDocs = Path.GetDirectoryName(View_Tree_Started.Tree(0))
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick()) _
+                   .Answer(Of History_Select_Folder_Form)(Sub(f)
+                                                              Open_Folder(f.History_Select_Folder_DirListBox, wkDocs)
+                                                              f.History_Select_Sub_Folder_CheckBox.Checked = True
+                                                              f.History_Folder_Select_Button.PerformClick()
+                                                          End Sub)
+            wkView.Key(Keys.Alt Or Keys.D5)
+            Assert.Equal(0, answers.Pending)
+        End Using
+        Assert.Equal({View_Tree_Started.Tree(0), View_Tree_Started.Gone_Rows(0), View_Tree_Started.Tree(1)}.OrderBy(Function(p) p), wkView.Shown_Paths().OrderBy(Function(p) p))
+    End Sub
+End Class
+
+''' <summary>A re-read or a search leaves the rows without their program, so the open runs on a viewer of its own.</summary>
+Public Class View_Tree_Open_Tests
+    Implements IClassFixture(Of View_Tree_Started)
+
+    Private ReadOnly wkView As View_Tree_Started
+
+    Public Sub New(wkStarted As View_Tree_Started)
+        wkView = wkStarted
+    End Sub
+
+    <Fact>
+    Public Sub A_One_Entry_Extension_Table_Opens_Its_Program()
+        Dim wkGrid = wkView.Form.History_DataGridView
+        Dim wkRow = Array.IndexOf(wkView.Shown_Paths(), View_Tree_Started.Tree(3))
+        Dim wkLine = Access_History_Tests.Command_Of_Started(Path.Combine(wkView.Home, "abc_viewer.exe"),
+            Sub() Run_Handler(wkView.Form, "History_DataGridView_CellContentClick", wkGrid, New DataGridViewCellEventArgs(wkGrid.Columns("viColumn_Button").Index, wkRow)))
+        Assert.Contains(View_Tree_Started.Tree(3), wkLine)
     End Sub
 End Class
