@@ -35,7 +35,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     Public Class DirListBox
         Inherits System.Windows.Forms.ListBox
 
-        Private wkPath As String
         Private ReadOnly wkUp_Dirs As New List(Of String)
         Private wkSub_Dirs As String() = {}
 
@@ -45,17 +44,16 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Public Property Path As String
             Get
-                Return wkPath
+                Return wkUp_Dirs(wkUp_Dirs.Count - 1)
             End Get
             Set(value As String)
-                wkPath = System.IO.Path.GetFullPath(value)
                 wkUp_Dirs.Clear()
-                Dim wkDir = New DirectoryInfo(wkPath)
+                Dim wkDir = New DirectoryInfo(System.IO.Path.GetFullPath(value))
                 While wkDir IsNot Nothing
                     wkUp_Dirs.Insert(0, wkDir.FullName)
                     wkDir = wkDir.Parent
                 End While
-                wkSub_Dirs = Directory.GetDirectories(wkPath)
+                wkSub_Dirs = Directory.GetDirectories(Path)
                 Array.Sort(wkSub_Dirs, StringComparer.OrdinalIgnoreCase)
                 Items.Clear()
                 For wkDepth = 0 To wkUp_Dirs.Count - 1

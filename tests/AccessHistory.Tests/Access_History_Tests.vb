@@ -149,12 +149,8 @@ Public Class Access_History_Tests
         End Using
     End Sub
 
-    ''' <summary>
-    ''' Runs the action and returns the command line of the program it started from the home, once
-    ''' that program is still running a few seconds later (a start that fails ends it within one);
-    ''' the program is then ended. Nothing when none started or it ended.
-    ''' </summary>
-    Private Function Running_After_Start(wkAction As Action, wkExe As String) As String
+    ''' <summary>Runs the action and returns the program it started whose command line names wkExe; Nothing when none started.</summary>
+    Private Shared Function Started_By(wkAction As Action, wkExe As String) As Process
         Dim wkBefore = Process.GetProcesses().Select(Function(p) p.Id).ToList()
         wkAction()
         Dim wkStarted As Process = Nothing
@@ -162,6 +158,16 @@ Public Class Access_History_Tests
                                         wkStarted = Process.GetProcesses().FirstOrDefault(Function(p) Not wkBefore.Contains(p.Id) AndAlso Command_Line(p).Contains(wkExe))
                                         Return wkStarted IsNot Nothing
                                     End Function)
+        Return wkStarted
+    End Function
+
+    ''' <summary>
+    ''' Runs the action and returns the command line of the program it started from the home, once
+    ''' that program is still running a few seconds later (a start that fails ends it within one);
+    ''' the program is then ended. Nothing when none started or it ended.
+    ''' </summary>
+    Private Function Running_After_Start(wkAction As Action, wkExe As String) As String
+        Dim wkStarted = Started_By(wkAction, wkExe)
         If wkStarted Is Nothing Then Return Nothing
         Dim wkLine = Command_Line(wkStarted)
         Access_History_Started.Pump(Function() wkStarted.HasExited, 4)
@@ -177,17 +183,10 @@ Public Class Access_History_Tests
     ''' </summary>
     Friend Shared Function Command_Of_Started(wkExe_Path As String, wkAction As Action) As String
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Access_History_Key_Help.exe"), wkExe_Path, True)
-        Dim wkExe = Path.GetFileName(wkExe_Path)
-        Dim wkBefore = Process.GetProcesses().Select(Function(p) p.Id).ToList()
-        wkAction()
-        Dim wkLine As String = Nothing
-        Access_History_Started.Pump(Function()
-                                        For Each p In Process.GetProcesses().Where(Function(q) Not wkBefore.Contains(q.Id))
-                                            Dim wkCmd = Command_Line(p)
-                                            If wkCmd.Contains(wkExe) Then wkLine = wkCmd : p.Kill() : Return True
-                                        Next
-                                        Return False
-                                    End Function)
+        Dim wkStarted = Started_By(wkAction, Path.GetFileName(wkExe_Path))
+        If wkStarted Is Nothing Then Return Nothing
+        Dim wkLine = Command_Line(wkStarted)
+        wkStarted.Kill()
         Return wkLine
     End Function
 

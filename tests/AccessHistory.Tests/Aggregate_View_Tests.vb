@@ -21,7 +21,7 @@ Public Class Aggregate_View_Started
         Me.New(Nothing)
     End Sub
 
-    ''' <summary>wkPrepare may write other rows into the master and another extension table before the start.</summary>
+    ''' <summary>wkPrepare, given the master's path, may write other rows into it and another extension table before the start.</summary>
     Protected Sub New(wkPrepare As Action(Of String))
         Start_In_A_Clean_Home(Home)
         Directory.CreateDirectory(Path.Combine(Home, "History"))
@@ -35,7 +35,7 @@ Public Class Aggregate_View_Started
             "0,0,12/01/2026 10:00:00,3,2,1,0,0,F,D,A, ,<Created>," & Path.Combine(Home, "History", "kept.txt") & ",,.txt" & vbCrLf &
             "0,0,12/01/2026 10:07:00,1,0,0,1,0,F,D,H, ,<Deleted>," & Path.Combine(Home, "gone.txt") & ",,.txt" & vbCrLf &
             "0,0,12/01/2026 10:08:00,1,1,0,0,0,F,D,H, ,<Changed>," & Path.Combine(Home, "notes.log") & ",,.log" & vbCrLf)
-        wkPrepare?.Invoke(Home)
+        wkPrepare?.Invoke(Master)
         ' The Param is written by Access_History's own aggregate menu code, for the master its list finds.
         Access_History.History_Module_Table.dcProgram_Home_Dir = Home
         History_Module_Dir_Program_Dir_Proc()
@@ -57,6 +57,11 @@ Public Class Aggregate_View_Started
     Public Sub Key(wkKeys As Keys)
         Run_Handler(Form, "History_Form_KeyDown", Form, New KeyEventArgs(wkKeys))
     End Sub
+
+    ''' <summary>The paths in the grid, as the user sees them.</summary>
+    Public Function Shown_Paths() As String()
+        Return Form.History_Aggregate_DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToArray()
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Hide()
@@ -215,7 +220,7 @@ Public Class Aggregate_View_Search_Tests
             wkView.Key(Keys.Alt Or Keys.D4)
             Access_History_Started.Pump(Function() answers.Pending = 0 AndAlso wkGrid.Rows.Count = 1)
         End Using
-        Assert.Equal({Path.Combine(wkFolder, "kept.txt")}, wkGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToArray())
+        Assert.Equal({Path.Combine(wkFolder, "kept.txt")}, wkView.Shown_Paths())
     End Sub
     <Fact>
     Public Sub An_Aggregate_Chosen_From_The_List_Is_Shown()
@@ -280,10 +285,6 @@ Public Class Aggregate_View_Find_Tests
         wkView = wkStarted
     End Sub
 
-    Private Function Shown_Paths() As String()
-        Return wkView.Form.History_Aggregate_DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToArray()
-    End Function
-
     <Fact>
     Public Sub Searching_By_Extension_And_By_File_Keep_Only_Their_Rows()
         Dim wkLog = Path.Combine(wkView.Home, "notes.log")
@@ -294,12 +295,12 @@ Public Class Aggregate_View_Find_Tests
                                                                  f.History_Select_Extension_Button.PerformClick()
                                                              End Sub)
             wkView.Key(Keys.Alt Or Keys.D6)
-            Access_History_Started.Pump(Function() answers.Pending = 0 AndAlso Shown_Paths().Length = 1)
+            Access_History_Started.Pump(Function() answers.Pending = 0 AndAlso wkView.Shown_Paths().Length = 1)
         End Using
-        Assert.Equal({wkLog}, Shown_Paths())
+        Assert.Equal({wkLog}, wkView.Shown_Paths())
         ' Each search works on the rows shown: read the file again first.
         wkView.Key(Keys.Shift Or Keys.N)
-        Access_History_Started.Pump(Function() Shown_Paths().Length = 3)
+        Access_History_Started.Pump(Function() wkView.Shown_Paths().Length = 3)
         Dim wkKept = Path.Combine(wkView.Home, "History", "kept.txt")
         Using answers As New Dialog_Answers()
             answers.Answer(Of History_Select_Folder_Form)(Sub(f)
@@ -308,9 +309,9 @@ Public Class Aggregate_View_Find_Tests
                                                               f.History_Folder_Select_Button.PerformClick()
                                                           End Sub)
             wkView.Key(Keys.Alt Or Keys.D5)
-            Access_History_Started.Pump(Function() answers.Pending = 0 AndAlso Shown_Paths().Length = 1)
+            Access_History_Started.Pump(Function() answers.Pending = 0 AndAlso wkView.Shown_Paths().Length = 1)
         End Using
-        Assert.Equal({wkKept}, Shown_Paths())
+        Assert.Equal({wkKept}, wkView.Shown_Paths())
     End Sub
 End Class
 
@@ -321,16 +322,11 @@ Public Class Aggregate_View_Tree_Started
     Public Shared ReadOnly Tree As String() = Make_Tree()
 
     Public Sub New()
-        MyBase.New(Sub(wkHome)
-                       File.WriteAllText(Path.Combine(wkHome, "History", "History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate"),
-                           String.Concat(Tree.Select(Function(p) "0,0,12/14/2026 10:00:00,1,1,0,0,0,F,D,A, ,<Changed>," & p & ",," & Path.GetExtension(p) & vbCrLf)))
-                       Write_Extension_Data(wkHome, ("*.abc", "abc_viewer.exe"))
+        MyBase.New(Sub(wkMaster)
+                       File.WriteAllText(wkMaster, String.Concat(Tree.Select(Function(p) "0,0,12/14/2026 10:00:00,1,1,0,0,0,F,D,A, ,<Changed>," & p & ",," & Path.GetExtension(p) & vbCrLf)))
+                       Write_Extension_Data(Test_Host_Home, ("*.abc", "abc_viewer.exe"))
                    End Sub)
     End Sub
-
-    Public Function Shown_Paths() As String()
-        Return Form.History_Aggregate_DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToArray()
-    End Function
 End Class
 
 Public Class Aggregate_View_Tree_Tests

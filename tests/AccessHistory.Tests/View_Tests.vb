@@ -51,6 +51,19 @@ Public Class View_Started
         Run_Handler(Form, "History_Form_KeyDown", Form, New KeyEventArgs(wkKeys))
     End Sub
 
+    ''' <summary>The paths in the grid, as the user sees them.</summary>
+    Public Function Shown_Paths() As String()
+        Return Form.History_DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToArray()
+    End Function
+
+    ''' <summary>Sorts by the entry of the sort menu that the button names.</summary>
+    Public Sub Sort(wkButton As String)
+        Using answers As New Dialog_Answers()
+            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) DirectCast(f.Controls.Find(wkButton, True)(0), Button).PerformClick())
+            Key(Keys.Alt Or Keys.S)
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Hide()
         Form.History_NotifyIcon.Visible = False
@@ -176,11 +189,6 @@ Public Class View_Search_Tests
         wkView = wkStarted
     End Sub
 
-    ''' <summary>The paths in the grid, as the user sees them.</summary>
-    Private Function Shown_Paths() As List(Of String)
-        Return wkView.Form.History_DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToList()
-    End Function
-
     <Fact>
     Public Sub Searching_By_Folder_Keeps_Only_The_Rows_Under_It()
         Dim wkFolder = Path.GetDirectoryName(wkView.Kept)
@@ -193,7 +201,7 @@ Public Class View_Search_Tests
             wkView.Key(Keys.Alt Or Keys.D5)
             Assert.Equal(0, answers.Pending)
         End Using
-        Dim wkShown = Shown_Paths()
+        Dim wkShown = wkView.Shown_Paths()
         Assert.Contains(wkView.Kept, wkShown)
         Assert.All(wkShown, Sub(p) Assert.StartsWith(wkFolder, p))
     End Sub
@@ -235,7 +243,7 @@ Public Class View_Search_Tests
             wkView.Key(Keys.Alt Or Keys.D5)
             Assert.Equal(0, answers.Pending)
         End Using
-        Dim wkShown = Shown_Paths()
+        Dim wkShown = wkView.Shown_Paths()
         Assert.NotEmpty(wkShown)
         Assert.All(wkShown, Sub(p) Assert.Equal(wkView.Kept, p))
     End Sub
@@ -251,7 +259,7 @@ Public Class View_Search_Tests
             wkView.Key(Keys.Alt Or Keys.D5)
             Assert.Equal(0, answers.Pending)
         End Using
-        Dim wkShown = Shown_Paths()
+        Dim wkShown = wkView.Shown_Paths()
         Assert.Equal({Path.Combine(wkView.Home, "notes.log")}, wkShown)
     End Sub
 End Class
@@ -270,23 +278,16 @@ Public Class View_Edit_Tests
         Return Enumerable.Range(0, dtHistory_Data_Use_Entry).Select(wkOf).ToArray()
     End Function
 
-    Private Sub Sort(wkButton As String)
-        Using answers As New Dialog_Answers()
-            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) DirectCast(f.Controls.Find(wkButton, True)(0), Button).PerformClick())
-            wkView.Key(Keys.Alt Or Keys.S)
-        End Using
-    End Sub
-
     <Fact>
     Public Sub Sorting_By_Path_And_Status_And_Back_To_The_File_Order()
         Dim wkOriginal = Column(Function(i) dtHistory_Data(i).Entry)
-        Sort("History_Menu_Button_001")
+        wkView.Sort("History_Menu_Button_001")
         Dim wkPaths = Column(Function(i) LCase(dtHistory_Data(i).Path))
         Assert.True(wkPaths.SequenceEqual(wkPaths.OrderBy(Function(p) p, StringComparer.Ordinal)) OrElse wkPaths.SequenceEqual(wkPaths.OrderByDescending(Function(p) p, StringComparer.Ordinal)))
-        Sort("History_Menu_Button_004")
+        wkView.Sort("History_Menu_Button_004")
         Dim wkStatus = Column(Function(i) dtHistory_Data(i).Status)
         Assert.True(wkStatus.SequenceEqual(wkStatus.OrderBy(Function(c) c)) OrElse wkStatus.SequenceEqual(wkStatus.OrderByDescending(Function(c) c)))
-        Sort("History_Menu_Button_005")
+        wkView.Sort("History_Menu_Button_005")
         Assert.Equal(wkOriginal.OrderBy(Function(e) e), Column(Function(i) dtHistory_Data(i).Entry))
     End Sub
 
@@ -335,17 +336,6 @@ Public Class View_Tree_Started
                    End Sub)
     End Sub
 
-    ''' <summary>The paths in the grid, as the user sees them.</summary>
-    Public Function Shown_Paths() As String()
-        Return Form.History_DataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("viColumn_Path").Value)).ToArray()
-    End Function
-
-    Public Sub Sort_By_Path()
-        Using answers As New Dialog_Answers()
-            answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick())
-            Key(Keys.Alt Or Keys.S)
-        End Using
-    End Sub
 End Class
 
 ''' <summary>Sorting, saving, marking and re-reading the rows shown, on the tree's history.</summary>
@@ -360,7 +350,7 @@ Public Class View_Tree_Tests
 
     <Fact>
     Public Sub After_A_Sort_Save_As_Writes_The_Rows_Shown_And_Another_Sort_Follows()
-        wkView.Sort_By_Path()
+        wkView.Sort("History_Menu_Button_001")
         Dim wkShown = wkView.Shown_Paths()
         Using answers As New Dialog_Answers()
             answers.Answer(Of History_Aggregate_Left_Menu_Form)(Sub(f) f.History_Menu_Button_001.PerformClick())
@@ -369,13 +359,13 @@ Public Class View_Tree_Tests
         End Using
         Dim wkSaved = Directory.GetFiles(Path.Combine(wkView.Home, "Save"), "*.Save_Master").Single()
         Assert.Equal(wkShown, File.ReadAllLines(wkSaved).Where(Function(l) Not l.StartsWith("dtHistory_Ended")).Select(Function(l) l.Split(","c)(4)))
-        wkView.Sort_By_Path()
+        wkView.Sort("History_Menu_Button_001")
         Assert.Equal(wkShown.OrderBy(Function(p) p), wkView.Shown_Paths().OrderBy(Function(p) p))
     End Sub
 
     <Fact>
     Public Sub After_A_Sort_The_Selected_Row_Is_Marked_Deleted()
-        wkView.Sort_By_Path()
+        wkView.Sort("History_Menu_Button_001")
         Dim wkGrid = wkView.Form.History_DataGridView
         wkGrid.ClearSelection()
         wkGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("viColumn_Path").Value) = View_Tree_Started.Tree(1)).Selected = True
