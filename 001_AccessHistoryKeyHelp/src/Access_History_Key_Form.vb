@@ -52,6 +52,7 @@ Public Class Access_History_Key_Form
         Dim dtProcess() As Process = System.Diagnostics.Process.GetProcessesByName(current.ProcessName)
         If dtProcess.Length > 1 Then
             Application.Exit()
+            Exit Sub
         End If
 
         '現在のプライマリー・モニタのサイズ値の取得を行っています。
