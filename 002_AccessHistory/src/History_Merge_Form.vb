@@ -30,7 +30,7 @@ Partial Public Class History_Merge_Form
             End If
             Threading.Thread.Sleep(dtProgram_Process_Sleep_Time)
             dtProgram_Process_Check = dtProgram_Process_Check - 1
-            If dtProgram_Process_Check <= 0 Then
+            If dtProgram_Process_Check <= 0 AndAlso Process.GetProcessesByName(strProc_Name).Length >= 2 Then
                 Application.Exit()
                 Exit Sub
             End If
