@@ -338,6 +338,7 @@ Module History_Module_Master_Marge
                     dtHistory_Data(dtHistory_Data_Use_Entry - 1) = dtHistory_Data_Save(dtHistory_Data_Save_Entry - 1)
                 'v1.5 add
                 dtHistory_Data(dtHistory_Data_Use_Entry - 1).Entry = dtHistory_Data_Use_Entry
+                dtHistory_Data_BackUp_Start_Entry = dtHistory_Data_Save_Entry + 1
                 Next dtHistory_Data_Save_Entry
 
             Else
@@ -441,10 +442,11 @@ Module History_Module_Master_Marge
             dtOption_Old_Master_File_No = 0
         End If
 
-        ' The overflow file is written only when dtHistory_Data_BackUp_Start_Entry is below the
-        ' master row count. When every master row fits, the start entry ends on the last row, so
-        ' no file is made. The file sequence number is taken only when a file is written.
-        If dtHistory_Data_BackUp_Start_Entry < dtHistory_Data_Save_Use_Entry Then
+        ' The overflow file is written only when there are master rows and
+        ' dtHistory_Data_BackUp_Start_Entry is at most their count. When every master row fits, the
+        ' start entry ends one past the last row, so no file is made. The file sequence number is
+        ' taken only when a file is written.
+        If dtHistory_Data_Save_Use_Entry > 0 AndAlso dtHistory_Data_BackUp_Start_Entry <= dtHistory_Data_Save_Use_Entry Then
             dtOption_Old_Master_File_No = dtOption_Old_Master_File_No + 1
 
             Dim dtdata As String = Format(dtOption_Merge_Proc_Count, "#00") & "_" & Format(dtOption_Old_Master_File_No, "000")
@@ -575,7 +577,7 @@ Module History_Module_Master_Marge
         ' The last summary file from the previous run is read back into the save table. That file
         ' is deleted, so the next flush rewrites it with the new rows added. A summary with more
         ' rows than dtHistory_Data_Use_Max_Entry was dropped from reuse above.
-        If dtOption_Sum_Master_Use_Entry > 0 Then
+        If dtOption_Sum_Master_Use_Entry > 0 AndAlso dtHistory_Folder_Use_Entry > 0 Then
             Call History_Module_Master_Data_Summarize_Read()
 
             dtOption_Sum_Master_Use_Entry = 0
@@ -856,6 +858,7 @@ Module History_Module_Master_Marge
             Do
                 dcProgram_File_Error_Return = "Normal"
                 Try
+                    dtHistory_Data_Save_Use_Entry = 0
                     'v1.1.0 add
                     'teigi CSVの項目を取り出すための変数の型を定義
                     Dim dt() As String
