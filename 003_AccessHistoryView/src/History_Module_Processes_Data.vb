@@ -15,7 +15,7 @@ Module History_Module_Processes_Data
         ' With dtOption_Select_13 = 3, snapshots 1 to 3 are written and the fourth call resets
         ' mode, path and counter instead of writing, so the next run starts at snapshot 1 with a
         ' fresh path.
-        If dcProgram_History_Process_File_NO > dtOption_Select_13 Then
+        If dcProgram_History_Process_File_NO >= dtOption_Select_13 Then
             dtProcess_Data_Mode = "None"
             dcProgram_History_Process_Path = ""
             dcProgram_History_Process_File_NO = 0
@@ -30,6 +30,9 @@ Module History_Module_Processes_Data
             dtShort_Mag = "*I 実行プロセス情報の取得" & vbCrLf &
                             "実行ロセス情報の取得を終了しました。 " & dtProcess_Data_Entry
             My.Forms.History_Short_Msg_Form.History_Short_Msg_Control()
+            For Each oStopProcess As Process In oAfterProcesses
+                oStopProcess.Dispose()
+            Next
             Exit Sub
         End If
 
@@ -88,6 +91,8 @@ Module History_Module_Processes_Data
                     sw.Write(dtProcess_Data_Print)
                     sw.Write(vbCrLf)
                 Catch ex As Exception
+                Finally
+                    oProcess.Dispose()
                 End Try
             Next
         End Using
@@ -147,13 +152,13 @@ Module History_Module_Processes_Data
         Dim dtProcess_Data_Print As String
         d_file_local_date = Format(Now, "yyyyMMdd")
         dtProcess_Data_Print = Format(Now, "HHmmss")
-        dcProgram_History_Process_Path = dcProgram_History_File_Dir & "\" & dcProgram_History_Accesss_Process_File & d_file_local_date & ".Proc_Master"
+        Dim dcAccess_Process_Path As String = dcProgram_History_File_Dir & "\" & dcProgram_History_Accesss_Process_File & d_file_local_date & ".Proc_Master"
         ' Any failure to open or write the file only raises the status message; the line is not
         ' retried.
         Try
             'Create a new file
             Dim AB As Boolean = True
-            Using sw As New StreamWriter(dcProgram_History_Process_Path, AB, System.Text.Encoding.Default)
+            Using sw As New StreamWriter(dcAccess_Process_Path, AB, System.Text.Encoding.Default)
                 ' Add some text To the file.
                 d_edit_line = dtProcess_Data_Edit.Time & ","
                 d_edit_line = d_edit_line & dtProcess_Data_Edit.Base_Priority & ","
