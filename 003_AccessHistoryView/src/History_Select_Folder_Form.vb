@@ -96,7 +96,8 @@ Public Class History_Select_Folder_Form
             ' Rebuilds the list for the new drive's current directory. The handler ignores e, so
             ' Nothing is passed.
             History_Select_Folder_DirListBox_SelectedValueChanged(sender, Nothing)
-        Catch
+        Catch ex As Exception
+            History_Select_Folder_Msg_TextBox.Text = "*E ドライブを読み込めません。" & ex.Message
         End Try
     End Sub
 
@@ -228,7 +229,12 @@ Public Class History_Select_Folder_Form
             Case Else
                 dtFolder_View_Sub_File = "N"
         End Select
-        History_Select_Folder_File_List_Make()
+        Try
+            History_Select_Folder_File_List_Make()
+        Catch ex As Exception
+            History_Select_Folder_Msg_TextBox.Text = "*E フォルダを読み込めません。" & ex.Message
+            Exit Sub
+        End Try
         Select Case dtHistory_View_Form_Mode
             Case "Folder"
                 History_Select_Folder_Msg_TextBox.Text = "検索するフォルダをディレクトリから選択します。"
