@@ -232,8 +232,8 @@ Partial Public Class History_View_Form
 
                 ' Rows that fit in full screen: screen height minus the header panel, 28 and 5,
                 ' divided by a 21-pixel row. With a 1080 screen and a 40 header, (1080 - 73) / 21
-                ' = 47.95, and CShort rounds this to 48 rather than truncating.
-                dtHistory_View_Fome_Max_Line = CShort((dcWindows_Max_Height - (History_View_HDR_Panel.Height + 28 + 5)) / 21)
+                ' = 47.95, which is truncated to 47.
+                dtHistory_View_Fome_Max_Line = CShort(Math.Floor((dcWindows_Max_Height - (History_View_HDR_Panel.Height + 28 + 5)) / 21))
 
                 dtHistory_View_Form_Msg_Top = Me.Top + History_Icon_Button.Height
                 dtHistory_View_Form_Msg_Left = Me.Left + History_Icon_Button.Width
@@ -254,8 +254,8 @@ Partial Public Class History_View_Form
                 History_View_Shrink_Button.Text = "標準"
 
                 ' Same row count for the mini size, without the extra 5. With a mini height of 400
-                ' and a 40 header, (400 - 68) / 21 = 15.8, which rounds to 16.
-                dtHistory_View_Fome_Shrink_Line = CShort((dtHistory_View_Form_Mini_Height - (History_View_HDR_Panel.Height + 28)) / 21)
+                ' and a 40 header, (400 - 68) / 21 = 15.8, which is truncated to 15.
+                dtHistory_View_Fome_Shrink_Line = CShort(Math.Floor((dtHistory_View_Form_Mini_Height - (History_View_HDR_Panel.Height + 28)) / 21))
                 dtHistory_View_Form_Msg_Top = Me.Top + History_Icon_Button.Height
                 dtHistory_View_Form_Msg_Left = Me.Left + History_Icon_Button.Width
 
