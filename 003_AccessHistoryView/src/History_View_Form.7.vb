@@ -449,26 +449,28 @@ Partial Public Class History_View_Form
         Next
 
         ' The count shrinks to the kept rows before the copy loops, so they touch only those.
-        dtHistory_Data_View_Use_Entry = View_Entry
-        ' The kept records are copied out first because they are written back in view order. With
-        ' records 3 then 1 kept, writing record 3 straight into slot 0 would overwrite record 1
-        ' before it was copied.
-        For dtHistory_Data_View_Entry = 1 To dtHistory_Data_View_Use_Entry
-            Column_No = View_Index(dtHistory_Data_View_Entry - 1)
-            Dummy_Data(dtHistory_Data_View_Entry - 1) = dtHistory_Data(Column_No - 1)
-        Next
-        For dtHistory_Data_View_Entry = 1 To dtHistory_Data_View_Use_Entry
-            dtHistory_Data(dtHistory_Data_View_Entry - 1) = Dummy_Data(dtHistory_Data_View_Entry - 1)
-            ' Entry is renumbered 1..n, so later Column_No - 1 lookups match the new positions.
-            dtHistory_Data(dtHistory_Data_View_Entry - 1).Entry = dtHistory_Data_View_Entry
-            ' After the compaction, view row n shows record n.
-            dtHistory_Data_View(dtHistory_Data_View_Entry - 1) = dtHistory_Data(dtHistory_Data_View_Entry - 1).Entry
-        Next dtHistory_Data_View_Entry
+        If dtDelete_Entry > 0 Then
+            dtHistory_Data_View_Use_Entry = View_Entry
+            ' The kept records are copied out first because they are written back in view order. With
+            ' records 3 then 1 kept, writing record 3 straight into slot 0 would overwrite record 1
+            ' before it was copied.
+            For dtHistory_Data_View_Entry = 1 To dtHistory_Data_View_Use_Entry
+                Column_No = View_Index(dtHistory_Data_View_Entry - 1)
+                Dummy_Data(dtHistory_Data_View_Entry - 1) = dtHistory_Data(Column_No - 1)
+            Next
+            For dtHistory_Data_View_Entry = 1 To dtHistory_Data_View_Use_Entry
+                dtHistory_Data(dtHistory_Data_View_Entry - 1) = Dummy_Data(dtHistory_Data_View_Entry - 1)
+                ' Entry is renumbered 1..n, so later Column_No - 1 lookups match the new positions.
+                dtHistory_Data(dtHistory_Data_View_Entry - 1).Entry = dtHistory_Data_View_Entry
+                ' After the compaction, view row n shows record n.
+                dtHistory_Data_View(dtHistory_Data_View_Entry - 1) = dtHistory_Data(dtHistory_Data_View_Entry - 1).Entry
+            Next dtHistory_Data_View_Entry
 
-        ' Only rows in the current view survive. The master count becomes the view count, so
-        ' records outside a filtered view are dropped from the table.
-        dtHistory_Data_Use_Entry = dtHistory_Data_View_Use_Entry
-        dtHistory_View_Form_View_Entry = dtHistory_Data_View_Use_Entry
+            ' Only rows in the current view survive. The master count becomes the view count, so
+            ' records outside a filtered view are dropped from the table.
+            dtHistory_Data_Use_Entry = dtHistory_Data_View_Use_Entry
+            dtHistory_View_Form_View_Entry = dtHistory_Data_View_Use_Entry
+        End If
 
         If dtDelete_Entry > 0 Then
             ' When nothing is left, the grid is cleared instead of rebuilt.
@@ -598,7 +600,7 @@ Partial Public Class History_View_Form
     Private Sub History_View_Save_Button_Click(sender As Object, e As EventArgs) Handles History_View_Save_Button.Click
 
         ' Save 処理
-        If dtHistory_Data_Use_Entry <= 0 Then
+        If dtHistory_Data_Use_Entry <= 0 AndAlso dtHistory_View_Form_Menu <> "Sum_Master" AndAlso dtHistory_View_Form_Menu <> "Save_Master" Then
             dtShort_Mag_Top = dtHistory_View_Form_Msg_Top
             dtShort_Msg_Left = dtHistory_View_Form_Msg_Left
             dtShort_Msg_Width = 350
