@@ -121,7 +121,7 @@ Module History_Module_Master_Marge
                             dtHistory_Data_Read.Type = CChar((dt(1).Trim(""""c)))
                             dtHistory_Data_Read.Status = CChar((dt(2).Trim(""""c)))
                             dtHistory_Data_Read.Access_Mode = dt(3).Trim(""""c)
-                            dtHistory_Data_Read.Path = dt(4).Trim(""""c)
+                            dtHistory_Data_Read.Path = String.Join(",", dt, 4, dt.Length - 4).Trim(""""c)
                             Select Case dtHistory_Data_Read.Type
                                 Case "P"c
 
@@ -275,7 +275,7 @@ Module History_Module_Master_Marge
                                 dtHistory_Data_Read.Type = CChar((dt(1).Trim(""""c)))
                                 dtHistory_Data_Read.Status = CChar((dt(2).Trim(""""c)))
                                 dtHistory_Data_Read.Access_Mode = dt(3).Trim(""""c)
-                                dtHistory_Data_Read.Path = dt(4).Trim(""""c)
+                                dtHistory_Data_Read.Path = String.Join(",", dt, 4, dt.Length - 4).Trim(""""c)
                                 Select Case dtHistory_Data_Read.Type
                                     Case "P"c
 
@@ -620,7 +620,7 @@ Module History_Module_Master_Marge
                                     dtHistory_Data_Read.Type = CChar((dt(1).Trim(""""c)))
                                     dtHistory_Data_Read.Status = CChar((dt(2).Trim(""""c)))
                                     dtHistory_Data_Read.Access_Mode = dt(3).Trim(""""c)
-                                    dtHistory_Data_Read.Path = dt(4).Trim(""""c)
+                                    dtHistory_Data_Read.Path = String.Join(",", dt, 4, dt.Length - 4).Trim(""""c)
                                     'v33.18↓追加
 
                                         dtHistory_Data_Use_Entry = dtHistory_Data_Use_Entry + 1
@@ -877,7 +877,7 @@ Module History_Module_Master_Marge
                                 dtHistory_Data_Read.Type = CChar((dt(1).Trim(""""c)))
                                 dtHistory_Data_Read.Status = CChar((dt(2).Trim(""""c)))
                                 dtHistory_Data_Read.Access_Mode = dt(3).Trim(""""c)
-                                dtHistory_Data_Read.Path = dt(4).Trim(""""c)
+                                dtHistory_Data_Read.Path = String.Join(",", dt, 4, dt.Length - 4).Trim(""""c)
                                 Dim dtpath As String
                                 Select Case dtHistory_Data_Read.Type
                                     Case "P"c

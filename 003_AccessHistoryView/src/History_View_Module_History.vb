@@ -61,6 +61,7 @@ Module History_View_Module_History
 ' other answer leaves the list as far as it was read.
 READ_RETRY:
         dcProgram_File_Error_Return = "Normal"
+        dtHistory_Data_Use_Entry = 0
 
         Try
             Dim wsHistory_Data As String()
@@ -88,7 +89,7 @@ READ_RETRY:
                     dtHistory_Data_Read.Type = wsHistory_Data(1).Trim("""")
                     dtHistory_Data_Read.Status = wsHistory_Data(2).Trim("""")
                     dtHistory_Data_Read.Access_Mode = wsHistory_Data(3).Trim("""")
-                    dtHistory_Data_Read.Path = wsHistory_Data(4).Trim("""")
+                    dtHistory_Data_Read.Path = String.Join(",", wsHistory_Data, 4, wsHistory_Data.Length - 4).Trim("""")
 
                     ' Only Type "F" and "P" lines are stored. Lines of any other type are skipped
                     ' and take no slot.
@@ -176,9 +177,11 @@ READ_RETRY:
     ''' </summary>
     Public Sub History_View_Module_History_Data_Select_Master_Read()
         dcProgram_History_Master_Path = dtHistory_Folder_Read.Path
+        Dim wsStart_Use_Entry As Integer = dtHistory_Data_Use_Entry
 
 READ_RETRY:
         dcProgram_File_Error_Return = "Normal"
+        dtHistory_Data_Use_Entry = wsStart_Use_Entry
 
         Try
             Dim wsHistory_Data As String()
@@ -200,7 +203,7 @@ READ_RETRY:
                     dtHistory_Data_Read.Type = wsHistory_Data(1).Trim("""")
                     dtHistory_Data_Read.Status = wsHistory_Data(2).Trim("""")
                     dtHistory_Data_Read.Access_Mode = wsHistory_Data(3).Trim("""")
-                    dtHistory_Data_Read.Path = wsHistory_Data(4).Trim("""")
+                    dtHistory_Data_Read.Path = String.Join(",", wsHistory_Data, 4, wsHistory_Data.Length - 4).Trim("""")
                     Select Case dtHistory_Data_Read.Type
                         Case "F"
                             ' Sub Folder
@@ -410,7 +413,7 @@ READ_RETRY:
                         dtHistory_Data_Read.Type = wsHistory_Data(1).Trim("""")
                         dtHistory_Data_Read.Status = wsHistory_Data(2).Trim("""")
                         dtHistory_Data_Read.Access_Mode = wsHistory_Data(3).Trim("""")
-                        dtHistory_Data_Read.Path = wsHistory_Data(4).Trim("""")
+                        dtHistory_Data_Read.Path = String.Join(",", wsHistory_Data, 4, wsHistory_Data.Length - 4).Trim("""")
                         Select Case dtHistory_Data_Read.Type
                             Case "F"
                                 ' Sub Folder
@@ -777,7 +780,7 @@ READ_RETRY:
                     dtHistory_Data_Read.Type = wsHistory_Data(1).Trim("""")
                     dtHistory_Data_Read.Status = wsHistory_Data(2).Trim("""")
                     dtHistory_Data_Read.Access_Mode = wsHistory_Data(3).Trim("""")
-                    dtHistory_Data_Read.Path = wsHistory_Data(4).Trim("""")
+                    dtHistory_Data_Read.Path = String.Join(",", wsHistory_Data, 4, wsHistory_Data.Length - 4).Trim("""")
                     Select Case dtHistory_Data_Read.Type
                         Case "F"
                             ' Sub Folder

@@ -128,7 +128,7 @@ Partial Module History_View_Module_History
                             dtHistory_Data_Read.Type = CChar(line(1).Trim(""""))
                             dtHistory_Data_Read.Status = CChar(line(2).Trim(""""))
                             dtHistory_Data_Read.Access_Mode = line(3).Trim("""")
-                            dtHistory_Data_Read.Path = line(4).Trim("""")
+                            dtHistory_Data_Read.Path = String.Join(",", line, 4, line.Length - 4).Trim("""")
 
                             ' Only types "P" and "F" are stored. Rows of any other type are parsed
                             ' and then discarded.

@@ -80,7 +80,7 @@ READ_RETRY:
                         History_Module_Table.dtHistory_Data_Read.Access_Mode = Wsfield(3).Trim(""""c)
                         ' Surrounding double quotes are trimmed from each field, so a field reads
                         ' the same whether or not it was written quoted.
-                        History_Module_Table.dtHistory_Data_Read.Path = Wsfield(4).Trim(""""c)
+                        History_Module_Table.dtHistory_Data_Read.Path = String.Join(",", Wsfield, 4, Wsfield.Length - 4).Trim(""""c)
                         '
                         Select Case History_Module_Table.dtHistory_Data_Read.Type
                             ' F rows are checked with File.Exists and P rows with
@@ -216,7 +216,7 @@ READ_RETRY:
                     History_Module_Table.dtHistory_Data_Read.Type = CChar(Wsfield(1).Trim(""""c))
                     History_Module_Table.dtHistory_Data_Read.Status = CChar(Wsfield(2).Trim(""""c))
                     History_Module_Table.dtHistory_Data_Read.Access_Mode = Wsfield(3).Trim(""""c)
-                    History_Module_Table.dtHistory_Data_Read.Path = Wsfield(4).Trim(""""c)
+                    History_Module_Table.dtHistory_Data_Read.Path = String.Join(",", Wsfield, 4, Wsfield.Length - 4).Trim(""""c)
                     '
                     Select Case History_Module_Table.dtHistory_Data_Read.Type
                         Case "F"c
@@ -516,7 +516,7 @@ READ_RETRY:
                             History_Module_Table.dtHistory_Data_Read.Type = CChar(Wsfield(1).Trim(""""c))
                             History_Module_Table.dtHistory_Data_Read.Status = CChar(Wsfield(2).Trim(""""c))
                             History_Module_Table.dtHistory_Data_Read.Access_Mode = Wsfield(3).Trim(""""c)
-                            History_Module_Table.dtHistory_Data_Read.Path = Wsfield(4).Trim(""""c)
+                            History_Module_Table.dtHistory_Data_Read.Path = String.Join(",", Wsfield, 4, Wsfield.Length - 4).Trim(""""c)
                             '
                             Select Case History_Module_Table.dtHistory_Data_Read.Type
                                 Case "F"c
@@ -994,7 +994,7 @@ READ_RETRY:
                         History_Module_Table.dtHistory_Data_Read.Type = CChar(Wsfield(1).Trim(""""c))
                         History_Module_Table.dtHistory_Data_Read.Status = CChar(Wsfield(2).Trim(""""c))
                         History_Module_Table.dtHistory_Data_Read.Access_Mode = Wsfield(3).Trim(""""c)
-                        History_Module_Table.dtHistory_Data_Read.Path = Wsfield(4).Trim(""""c)
+                        History_Module_Table.dtHistory_Data_Read.Path = String.Join(",", Wsfield, 4, Wsfield.Length - 4).Trim(""""c)
                         '
                         Select Case History_Module_Table.dtHistory_Data_Read.Type
                             Case "F"c

@@ -14,12 +14,14 @@ Public Class Merge_Tests
     Private Shared ReadOnly dcHistory As String = Path.Combine(dcHome, "History")
     Private Shared ReadOnly dcMaster As String = Path.Combine(dcHistory, "History_Master.Master")
     Private Shared ReadOnly dcKept As String = Path.Combine(dcHome, "kept.txt")
+    Private Shared ReadOnly dcKept_Comma As String = Path.Combine(dcHome, "kept,2.txt")
 
     Public Sub New()
         Registry.CurrentUser.DeleteSubKeyTree("Software\Access_History", False)
         If Directory.Exists(dcHistory) Then Directory.Delete(dcHistory, True)
         Directory.CreateDirectory(dcHistory)
         File.WriteAllText(dcKept, "")
+        File.WriteAllText(dcKept_Comma, "")
     End Sub
 
     Private Shared Sub Write_History(wkName As String, ParamArray wkRows As String())
@@ -42,12 +44,15 @@ Public Class Merge_Tests
         Save_Registered_State(1, dcHome, 0)
         Write_History("History_Master_20261201_100000_01_001.history",
                       "12/01/2026 10:00:00,F,A,<Created>," & dcKept,
-                      "12/01/2026 10:00:01,F,A,<Deleted>," & Path.Combine(dcHome, "gone.txt"))
+                      "12/01/2026 10:00:01,F,A,<Deleted>," & Path.Combine(dcHome, "gone.txt"),
+                      "12/01/2026 10:00:02,F,A,<Created>," & dcKept_Comma)
         Run_Merge()
         Dim wkRows = Master_Rows()
         Assert.Contains("12/01/2026 10:00:00,F,A,<Created>," & dcKept, wkRows)
         Assert.Contains("12/01/2026 10:00:01,F,H,<Deleted>," & Path.Combine(dcHome, "gone.txt"), wkRows)
-        Assert.Equal("dtHistory_Ended : 2", wkRows.Last())
+        ' A comma in a path stays part of it.
+        Assert.Contains("12/01/2026 10:00:02,F,A,<Created>," & dcKept_Comma, wkRows)
+        Assert.Equal("dtHistory_Ended : 3", wkRows.Last())
         Assert.Empty(Directory.GetFiles(dcHistory, "*.history"))
         Using wkKey = Registry.CurrentUser.OpenSubKey("Software\Access_History\Access_History_0200\Option_Section")
             Assert.Equal(Format(Now, "yyyyMMdd"), wkKey.GetValue("dtOption_Merge_Date"))
