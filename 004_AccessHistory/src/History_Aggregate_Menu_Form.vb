@@ -189,6 +189,7 @@ Public Class History_Aggregate_Menu_Form
         '月次集計Viewの起動
         '
 Retry:
+        dcProgram_File_Error_Return = ""
         Try
             ' パラメータのセット
             '
