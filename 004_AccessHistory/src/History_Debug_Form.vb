@@ -204,7 +204,7 @@ Public Class History_Debug_Form
 
         Select Case History_Option_116_CheckBox.Checked
             Case True
-                dtOption_Select_116 = 0
+                dtOption_Select_116 = 1
             Case Else
                 dtOption_Select_116 = 0
         End Select
