@@ -1679,7 +1679,7 @@ Reg_Set_End:
         Me.ForeColor = dtOption_Color_Form_Font
         Me.BackColor = dtOption_Color_Form_Color
 
-        History_Left_Menu_Button.BackColor = dtOption_Color_Form_Color
+        History_Left_Menu_Button.BackColor = dtOption_Color_Menu_Button
 
         dtHistory_Form_Top = 0
         dtHistory_Form_Width = Me.Width
@@ -1916,6 +1916,10 @@ Reg_Set_End:
             Case 4
 
                 dtHistory_Form_Help_Mode = "Key"
+
+            Case 5
+
+                dtHistory_Form_Help_Mode = "Aggregate"
 
             ' Cancel returns with no help opened.
             Case 0
