@@ -114,9 +114,9 @@ Public Class History_Left_Menu_Form
         ' height in the loop.
         dtLeft_Form_Height = History_Left_Title_Button.Top + Friend_Left_Title_Panel.Height
 
-        ' The loop counter is the shared dtLeft_Form_Entry, so the value it holds after the loop
-        ' is what the Alt-key checks in KeyDown compare against. The cases must stay in ascending
-        ' order, because each button's Top is taken from the button before it.
+        ' The loop counter is the shared dtLeft_Form_Entry. After the loop it is set to the
+        ' requested entry count, which the Alt-key checks in KeyDown compare against. The cases must
+        ' stay in ascending order, because each button's Top is taken from the button before it.
         For dtLeft_Form_Entry = 1 To dtLeft_Form_Max_Entry
             Select Case dtLeft_Form_Entry
                 Case 1
@@ -301,6 +301,7 @@ Public Class History_Left_Menu_Form
             End Select
 
         Next
+        dtLeft_Form_Entry = dtLeft_Form_Req_Menu_Entry
 
         ' Height is the 20-pixel title strip, plus 26 pixels for each shown entry, plus a 2-pixel
         ' margin. Five entries give 20 + 5 × 26 + 2 = 152. With no entries only the strip and
