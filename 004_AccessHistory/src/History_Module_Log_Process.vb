@@ -107,12 +107,13 @@ Module History_Module_Log_Process
     Public Sub History_Module_Log_Data_Output()
         Dim Dsp_Log_Data As String
         Dim Loop_Entry As Integer
+        Dim Start_Entry As Integer = 1
 
         '   出力処理
         If (dcLog_Save_Entry > 0) Then
 
-            ' On Retry the For loop starts again at the first buffered entry, so entries written
-            ' before the error are appended a second time.
+            ' On Retry the For loop starts again at the first entry not yet written, so entries
+            ' written before the error are not appended a second time.
             Do
                 '***************************************************************************
                 '   戻り時は復帰として、そのまま出力処理を実施
@@ -128,7 +129,7 @@ Module History_Module_Log_Process
                     Using Log_StreamWriter As New System.IO.StreamWriter(dcProgram_Temp_Log_Path, True, System.Text.Encoding.Default)
 
                         '   出力処理
-                        For Loop_Entry = 1 To dcLog_Save_Entry
+                        For Loop_Entry = Start_Entry To dcLog_Save_Entry
                             '   行頭出力
                             Dsp_Log_Data = "#" _
                                         & Format(dcLog_Save_Data(Loop_Entry - 1).Entry, "00000") & " " _
@@ -145,12 +146,14 @@ Module History_Module_Log_Process
                             ' Count 12, Time 14:03:07.1234567 and Title "Start" give "#00012
                             ' 14:03:07.1234567,Start". Counts past 99999 print with more digits.
                             Log_StreamWriter.Write(Dsp_Log_Data)
+                            Log_StreamWriter.Flush()
 
                             '   ログ配列を初期化
                             dcLog_Save_Data(Loop_Entry - 1).Title = Nothing
                             ' Only Title and Log are cleared; Entry and Time stay until the next
                             ' Save reuses the slot.
                             dcLog_Save_Data(Loop_Entry - 1).Log = Nothing
+                            Start_Entry = Loop_Entry + 1
                         Next
 
                     End Using
