@@ -126,6 +126,10 @@ Module History_Module_Processes_Data
             History_Short_Msg_Form.History_Short_Msg_Control()
             ' Leaves here, so the success message below is never shown after a failed write.
             Exit Sub
+        Finally
+            For Each p As Process In processlist
+                p.Dispose()
+            Next
         End Try
 
         dtShort_Msg_Width = 400
@@ -401,7 +405,7 @@ Module History_Module_Processes_Data
         dtData = dtData & Format(dcProgram_Count.History_Deleted, "#00000") & ","
 
         dtData = dtData & ") H_Re(,"
-        dtData = dtData & Format(dcProgram_Count.History_Renamed, "#00000") & ")"
+        dtData = dtData & Format(dcProgram_Count.History_Renamed, "#00000") & ","
 
         dtData = dtData & ") W_Cn(,"
         dtData = dtData & Format(dtWatcher_Proc_Wait_Count, "#0000000000") & ")" & vbCrLf
