@@ -143,6 +143,7 @@ Module History_Module_Registry_Process
 
         Dim drSubKey As Microsoft.Win32.RegistryKey
         drSubKey = My.Computer.Registry.CurrentUser.OpenSubKey(drProgram_Version_OpenSubKey, True)
+        If drSubKey IsNot Nothing Then drSubKey.Close()
 
         drSubKey = My.Computer.Registry.CurrentUser.OpenSubKey(drProgram_Option_OpenSubKey, False)
 
@@ -553,6 +554,7 @@ Module History_Module_Registry_Process
                 dcProgram_Count.Buff_Skip = 0
 
                 dcProgram_Count_Sum = dcProgram_Count
+                drSubKey.Close()
             End If
 
         End If
