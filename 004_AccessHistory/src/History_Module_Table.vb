@@ -558,7 +558,7 @@ Module History_Module_Table
         Dim Class_Priority As Integer
         Dim Handle_Count As Int16
         Dim Process_Name As String
-        Dim Process_Id As Int16
+        Dim Process_Id As Integer
         Dim Start_Time As String
         Dim Cpu_Time As String
         Dim User_Time As String

@@ -195,7 +195,7 @@ Module History_Module_Table
         ''' <summary>
         ''' Process_Id is Short, so assigning an id above 32767 overflows instead of storing it.
         ''' </summary>
-        Dim Process_Id As Short
+        Dim Process_Id As Integer
         Dim Start_Time As String
         Dim Cpu_Time As String
         Dim User_Time As String

@@ -42,7 +42,7 @@ Module History_Module_Processes_Data
                     Try
                         dtProcess_Data_Read.Time = CStr(Start_Time)
                         dtProcess_Data_Read.Process_Name = proc.ProcessName
-                        dtProcess_Data_Read.Process_Id = CShort(proc.Id)
+                        dtProcess_Data_Read.Process_Id = proc.Id
                         dtProcess_Data_Read.Start_Time = CStr(proc.StartTime)
                         Proc_Time = proc.PrivilegedProcessorTime
                         dtProcess_Data_Read.Cpu_Time = CStr(Proc_Time.TotalSeconds)
@@ -112,7 +112,7 @@ Module History_Module_Processes_Data
         dtProcess_Data_Edit.Class_Priority = proc.PriorityClass
         dtProcess_Data_Edit.Handle_Count = CShort(proc.HandleCount)
         dtProcess_Data_Edit.Process_Name = proc.ProcessName
-        dtProcess_Data_Edit.Process_Id = CShort(proc.Id)
+        dtProcess_Data_Edit.Process_Id = proc.Id
         dtProcess_Data_Edit.Start_Time = CStr(proc.StartTime)
         '2
         Proc_Time = proc.PrivilegedProcessorTime

@@ -624,7 +624,7 @@ Module History_Module_Table
         Dim Class_Priority As Integer
         Dim Handle_Count As Short
         Dim Process_Name As String
-        Dim Process_Id As Short
+        Dim Process_Id As Integer
         Dim Start_Time As String
         Dim Cpu_Time As String
         Dim User_Time As String
