@@ -20,11 +20,11 @@ Module History_Module_Timer_Process
     Public Sub History_Module_Watcher_Skip_Time_Make()
 
         Dim wToday As DateTime
-        Dim wTomorrow As DateTime
+        Dim wYesterday As DateTime
         Dim wTodayDD As Short
-        Dim wTomorrowDD As Short
+        Dim wYesterdayDD As Short
         Dim wTodayDW As Integer
-        Dim wTomorrowDW As Integer
+        Dim wYesterdayDW As Integer
 
         '/ Watcher Time Table 
 
@@ -33,17 +33,18 @@ Module History_Module_Timer_Process
         '/ Get Now Date
 
         wToday = Now
-        wTomorrow = wToday.AddDays(1)
+        wYesterday = wToday.AddDays(-1)
 
         ' "%d" yields the day of month without a leading zero (the 5th gives 5); a bare "d" would
-        ' be the short-date pattern. On the last day of a month, wTomorrowDD is 1.
+        ' be the short-date pattern. On the first day of a month, wYesterdayDD is the last day of
+        ' the month before.
         wTodayDD = Format(wToday, "%d")
-        wTomorrowDD = Format(wTomorrow, "%d")
+        wYesterdayDD = Format(wYesterday, "%d")
 
         ' DayOfWeek counts Sunday as 0 through Saturday as 6; Day_Date must use the same
         ' numbering.
         wTodayDW = wToday.DayOfWeek
-        wTomorrowDW = wTomorrow.DayOfWeek
+        wYesterdayDW = wYesterday.DayOfWeek
 
         '/ Make watcher Time Table
 
@@ -104,9 +105,9 @@ Module History_Module_Timer_Process
                                     dtWatcher_Time(dtWatcher_Time_Use_Entry - 1).Time_From = Format$(dtWatcher_Skip_Edit.Time_From, "HHmmss")
                                     dtWatcher_Time(dtWatcher_Time_Use_Entry - 1).Time_To = "240000"
                                 Else
-                                    ' When the rule's day is tomorrow, only the part after
+                                    ' When the rule's day was yesterday, only the part after
                                     ' midnight is added.
-                                    If dtWatcher_Skip_Edit.Day_Date = wTomorrowDW Then
+                                    If dtWatcher_Skip_Edit.Day_Date = wYesterdayDW Then
                                         '1.Next Date
                                         dtWatcher_Time_Use_Entry += 1
                                         dtWatcher_Time(dtWatcher_Time_Use_Entry - 1).Time_From = "000000"
@@ -136,7 +137,7 @@ Module History_Module_Timer_Process
                                     dtWatcher_Time(dtWatcher_Time_Use_Entry - 1).Time_From = Format$(dtWatcher_Skip_Edit.Time_From, "HHmmss")
                                     dtWatcher_Time(dtWatcher_Time_Use_Entry - 1).Time_To = "240000"
                                 Else
-                                    If dtWatcher_Skip_Edit.Day_Date = wTomorrowDD Then
+                                    If dtWatcher_Skip_Edit.Day_Date = wYesterdayDD Then
                                         '1.Next Date
                                         dtWatcher_Time_Use_Entry += 1
                                         dtWatcher_Time(dtWatcher_Time_Use_Entry - 1).Time_From = "000000"

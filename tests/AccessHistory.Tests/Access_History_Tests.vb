@@ -384,17 +384,37 @@ Public Class Access_History_Tests
         Assert.Equal("Skip", dtWatcher_Time_Check)
         Assert.Equal("Ended", dtWatcher_Proc_Request)
 
+        Dim wkRemove_Rule = Sub()
+                                Using answers As New Dialog_Answers()
+                                    answers.Answer(Of History_Left_Menu_Form)(Sub(f) f.History_Menu_Button_004.PerformClick()) _
+                                           .Answer(Of History_Option_Deterrence_Form)(Sub(f)
+                                                                                          f.History_Deterrence_ListView.Items(0).Selected = True
+                                                                                          f.History_Deterrence_Delete_Button.PerformClick()
+                                                                                          f.History_Menu_Term_Button.PerformClick()
+                                                                                      End Sub)
+                                    wkApp.Key(Keys.Alt Or Keys.D2)
+                                End Using
+                            End Sub
+        wkRemove_Rule()
+        Assert.False(File.Exists(wkSkip))
+        Assert.Equal("Start", dtWatcher_Proc_Request)
+
+        ' A weekly rule that runs past midnight pauses the morning after its day.
         Using answers As New Dialog_Answers()
             answers.Answer(Of History_Left_Menu_Form)(Sub(f) f.History_Menu_Button_004.PerformClick()) _
                    .Answer(Of History_Option_Deterrence_Form)(Sub(f)
-                                                                  f.History_Deterrence_ListView.Items(0).Selected = True
-                                                                  f.History_Deterrence_Delete_Button.PerformClick()
+                                                                  f.History_Deterrence_Week_RadioButton.Checked = True
+                                                                  f.History_Deterrence_Week_ComboBox.SelectedIndex = Now.AddDays(-1).DayOfWeek
+                                                                  f.History_Deterrence_Form_DateTimePicker.Value = Today.AddSeconds(86399)
+                                                                  f.History_Deterrence_To_DateTimePicker.Value = Today.AddSeconds(86398)
+                                                                  f.History_Deterrence_Add_Button.PerformClick()
                                                                   f.History_Menu_Term_Button.PerformClick()
                                                               End Sub)
             wkApp.Key(Keys.Alt Or Keys.D2)
+            Assert.Equal(0, answers.Pending)
         End Using
-        Assert.False(File.Exists(wkSkip))
-        Assert.Equal("Start", dtWatcher_Proc_Request)
+        Assert.Equal("Skip", dtWatcher_Time_Check)
+        wkRemove_Rule()
     End Sub
 
     <Fact>
