@@ -20,13 +20,12 @@ Module History_Module_Watcher_Process
 
         End If
 
-        dtWatcher_Folder_Use_Entry = 0
-
 ' The error form sets dcProgram_File_Error_Return. "Retry" jumps back to this label, and any other
 ' value moves on. The value is reset to "Normal" here so that an earlier answer cannot repeat a
 ' retry.
 retry:
         dcProgram_File_Error_Return = "Normal"
+        dtWatcher_Folder_Use_Entry = 0
 
         Try
 
@@ -275,10 +274,9 @@ retry:
             Exit Sub
         End If
 
-        dtWatcher_Skip_Use_Entry = 0
-
 retry:
         dcProgram_File_Error_Return = "Normal"
+        dtWatcher_Skip_Use_Entry = 0
 
         Try
 
@@ -563,12 +561,13 @@ retry:
     Private Sub History_Module_Watcher_Data_Csv_Output()
 
         Dim wsData As String
+        Dim wsCounted As Integer = 0
 
 retry:
         dcProgram_File_Error_Return = "Normal"
 
         Try
-            Using sw As New System.IO.StreamWriter(dcProgram_History_Write_Path, True, System.Text.Encoding.Default)
+            Using sw As New System.IO.StreamWriter(dcProgram_History_Write_Path, False, System.Text.Encoding.Default)
 
                 For dtWatcher_List_Copy_Entry = 1 To dtWatcher_List_Copy_Use_Entry
                     dtWatcher_List_Edit = dtWatcher_List_Copy(dtWatcher_List_Copy_Entry - 1)
@@ -597,24 +596,25 @@ retry:
                     ' Combined modes increase both of their counters. For example,
                     ' "<Created+Changed>" adds one to Changed and one to Created. Any mode not
                     ' listed here is written out but not counted.
-                    Select Case dtWatcher_List_Edit.Access_Mode
-                        Case "<Changed>"
-                            dcProgram_Count.History_Changed += 1
-                        Case "<Created+Changed>"
-                            dcProgram_Count.History_Changed += 1
-                            dcProgram_Count.History_Created += 1
-                        Case "<Renamed+Changed>"
-                            dcProgram_Count.History_Changed += 1
-                            dcProgram_Count.History_Renamed += 1
-                        Case "<Created>"
-                            dcProgram_Count.History_Created += 1
-                        Case "<Deleted>"
-                            dcProgram_Count.History_Deleted += 1
-                        Case "<Renamed>"
-                            dcProgram_Count.History_Renamed += 1
-                    End Select
-
-                    dtWatcher_List_Copy(dtWatcher_List_Copy_Entry - 1) = dtWatcher_List_Init
+                    If dtWatcher_List_Copy_Entry > wsCounted Then
+                        wsCounted = dtWatcher_List_Copy_Entry
+                        Select Case dtWatcher_List_Edit.Access_Mode
+                            Case "<Changed>"
+                                dcProgram_Count.History_Changed += 1
+                            Case "<Created+Changed>"
+                                dcProgram_Count.History_Changed += 1
+                                dcProgram_Count.History_Created += 1
+                            Case "<Renamed+Changed>"
+                                dcProgram_Count.History_Changed += 1
+                                dcProgram_Count.History_Renamed += 1
+                            Case "<Created>"
+                                dcProgram_Count.History_Created += 1
+                            Case "<Deleted>"
+                                dcProgram_Count.History_Deleted += 1
+                            Case "<Renamed>"
+                                dcProgram_Count.History_Renamed += 1
+                        End Select
+                    End If
 
                 Next
                 ' The trailer line holds the number of rows and the wait count. The wait count is
@@ -624,6 +624,9 @@ retry:
                 wsData = EncloseDoubleQuotes(wsData)
                 sw.Write(wsData & vbCrLf)
             End Using
+            For dtWatcher_List_Copy_Entry = 1 To dtWatcher_List_Copy_Use_Entry
+                dtWatcher_List_Copy(dtWatcher_List_Copy_Entry - 1) = dtWatcher_List_Init
+            Next
 
         Catch ex As Exception
             dcProgram_File_Error = ex.Message
