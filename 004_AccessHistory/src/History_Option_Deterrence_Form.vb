@@ -124,9 +124,10 @@ Public Class History_Option_Deterrence_Form
                         Case "2"
                             .Items.Add("毎月", dtWatcher_Skip_Entry - 1)
                             .Items(dtWatcher_Skip_Entry - 1).SubItems.Add(dtWatcher_Skip(dtWatcher_Skip_Entry - 1).Day_Date)
-                        ' An entry whose Type is not "0", "1" or "2" gets no row.
+                        ' An entry whose Type is not "0", "1" or "2" gets a row showing its raw Type.
                         Case Else
-                            Continue For
+                            .Items.Add(dtWatcher_Skip_Edit.Type, dtWatcher_Skip_Entry - 1)
+                            .Items(dtWatcher_Skip_Entry - 1).SubItems.Add("-")
                     End Select
 
                     ptTime = dtWatcher_Skip_Edit.Time_From
