@@ -89,7 +89,7 @@ Public Class History_Option_Extension_Form
         '   アクセス履歴の対象とする拡張子リストセット
         '
         For dtExtension_Data_Entry = 1 To dtExtension_Data_Use_Entry
-            dtExtension_Data(dtExtension_Data_Entry).Check = "N"
+            dtExtension_Data(dtExtension_Data_Entry - 1).Check = "N"
             dtExtension_Data_Edit = dtExtension_Data(dtExtension_Data_Entry - 1)
             ' The entry number is padded to width 3. For example, 7 becomes "  7" and 12 becomes "
             ' 12". A row reads like " 12 (A) *.txt,(Not Set),comment".
@@ -294,11 +294,10 @@ Public Class History_Option_Extension_Form
         '
         '   選択されたエントリの下移動
         '
-        For dtExtension_Select_Entry = 1 To dtExtension_Data_Use_Entry
+        For dtExtension_Select_Entry = dtExtension_Data_Use_Entry To 1 Step -1
             If dtExtension_Data(dtExtension_Select_Entry - 1).Check = "S" Then
-                ' Check is cleared before the swap. The moved record lands on the index the next
-                ' pass examines, and without this it would be carried on down to the end of the
-                ' list.
+                ' Check is cleared before the swap so that the moved record is not processed
+                ' again.
                 dtExtension_Data(dtExtension_Select_Entry - 1).Check = "N"
                 dtExtension_Data_Dmy00 = dtExtension_Data(dtExtension_Select_Entry - 1)
                 dtExtension_Data_Dmy01 = dtExtension_Data(dtExtension_Select_Entry)
