@@ -68,12 +68,13 @@ Partial Public Class History_Option_Watcher_Form
 
         End If
 
-        Dim sf As New StringFormat
-        sf.Alignment = StringAlignment.Center
-        sf.LineAlignment = StringAlignment.Center
+        Using sf As New StringFormat
+            sf.Alignment = StringAlignment.Center
+            sf.LineAlignment = StringAlignment.Center
 
-        e.Graphics.FillRectangle(bf, e.Bounds)
-        e.Graphics.DrawString(s, e.Font, bs, e.Bounds, sf)
+            e.Graphics.FillRectangle(bf, e.Bounds)
+            e.Graphics.DrawString(s, e.Font, bs, e.Bounds, sf)
+        End Using
 
     End Sub
 
