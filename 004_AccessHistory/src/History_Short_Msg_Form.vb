@@ -53,8 +53,8 @@ Public Class History_Short_Msg_Form
         History_Msg_Button.ForeColor = dtOption_Color_Form_Font
         History_Short_Msg_Timer.Stop()
         History_Short_Msg_Timer.Enabled = False
-        ' With nothing queued, the new notice replaces the one on screen at once.
-        If dtShort_Mag_Entry = 0 Then
+        ' With nothing queued and nothing on screen, the new notice is shown at once.
+        If dtShort_Mag_Entry = 0 AndAlso History_Msg_Button.Text = " " Then
             Top = CInt(dtShort_Mag_Top)
             Left = CInt(dtShort_Msg_Left)
             ' The extra 50 pixels leave room for the 37-pixel icon; a 200-pixel text gives a
@@ -73,8 +73,8 @@ Public Class History_Short_Msg_Form
             dtShort_Data(dtShort_Mag_Entry - 1).Width = dtShort_Msg_Width
             dtShort_Data(dtShort_Mag_Entry - 1).Coll_Proc = dtShort_Msg_Call_Proc
             dtShort_Data(dtShort_Mag_Entry - 1).Msg = dtShort_Mag
-            ' A short interval lets the tick show the first queued notice almost at once.
-            History_Short_Msg_Timer.Interval = 100
+            ' The visible notice stays for a full interval before the tick shows the first queued one.
+            History_Short_Msg_Timer.Interval = dtShort_Mag_Time
         End If
         dtShort_Msg_Call_Proc = ""
         dtShort_Wait = "W"c
