@@ -106,13 +106,17 @@ Public Class History_Watcher_Add_Folder_Form
 
         If History_Module_Table.dtWatcher_Add_Form_Mode = "OPEN" Then
             Try
-                ' Any exception, such as a drive that is not ready, is swallowed and no message is
-                ' shown.
+                ' Any exception, such as a drive that is not ready, clears the path and preview and
+                ' shows a message.
                 Me.History_Watcher_Folder_Add_DirListBox.Path = Me.History_Watcher_Folder_Add_DriveListBox.Drive
                 ' Re-reads the folder selection so the path and preview follow the new drive.
                 Me.History_Watcher_DirListBox_SelectedValueChanged(sender, Nothing)
 
             Catch
+                Me.History_Watcher_Folder_Add_ListBox.Items.Clear()
+                History_Module_Table.dtWatcher_Add_Form_Add_Path = ""
+                Me.History_Watcher_Add_Folder_TextBox.Text = ""
+                Me.History_Wotcher_Folder_Add_Msg_TextBox.Text = "*W ドライブが使用できません。"
             End Try
         End If
     End Sub
@@ -173,9 +177,9 @@ Public Class History_Watcher_Add_Folder_Form
         Dim xsFiles() As String
 
         Me.History_Watcher_Folder_Add_ListBox.Items.Clear()
-        ' "C:\" gives "" and is shown as a root line. A name with a dot loses its last part, so
-        ' "C:\Work\a.b" shows as "\a".
-        csDir_Path = Path.GetFileNameWithoutExtension(History_Module_Table.dtWatcher_Add_Form_Add_Path)
+        ' "C:\" gives "" and is shown as a root line. A name with a dot is shown whole, so
+        ' "C:\Work\a.b" shows as "\a.b".
+        csDir_Path = Path.GetFileName(History_Module_Table.dtWatcher_Add_Form_Add_Path)
 
         If csDir_Path = "" Then
             csDir_Path = "監視:" & History_Module_Table.dtWatcher_Add_Form_Add_Path & "(Root)"
