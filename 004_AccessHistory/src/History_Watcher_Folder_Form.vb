@@ -128,6 +128,7 @@ Public Class History_Watcher_Folder_Form
                     If dtWatcher_Folder_Edit.Buffer <= 0 Then
                         dtWatcher_Folder_Edit.Buffer = 4096
                     End If
+                    dtWatcher_Folder(dtWatcher_Folder_Entry - 1) = dtWatcher_Folder_Edit
                     Dim pcBuff As Integer = dtWatcher_Folder_Edit.Buffer
                     ' Only Status "A", "H" and "S" produce a row.
                     Select Case dtWatcher_Folder_Edit.Status
@@ -194,7 +195,6 @@ Public Class History_Watcher_Folder_Form
                 ' Cleared only after every row has all five columns, so ItemChecked may now read
                 ' SubItems(1) to SubItems(4).
                 dtWatcher_Folder_Update_Mode = ""
-                dtWatcher_Folder(dtWatcher_Folder_Entry - 1) = dtWatcher_Folder_Edit
             End With
         End If
 
@@ -247,7 +247,7 @@ Public Class History_Watcher_Folder_Form
                                     Case Else
                                         .Items(dtWatcher_Folder_Entry - 1).SubItems(3).Text = "Ext"
                                 End Select
-                                .Items(dtWatcher_Folder_Entry - 1).SubItems(4).Text = "-"
+                                .Items(dtWatcher_Folder_Entry - 1).SubItems(4).Text = "Skip"
                             End If
 
                         ' A held entry ("H") cannot be switched on from its check box. The tick is
@@ -289,7 +289,7 @@ Public Class History_Watcher_Folder_Form
                                     Case Else
                                         .Items(dtWatcher_Folder_Entry - 1).SubItems(3).Text = "Ext"
                                 End Select
-                                .Items(dtWatcher_Folder_Entry - 1).SubItems(4).Text = "-"
+                                .Items(dtWatcher_Folder_Entry - 1).SubItems(4).Text = "Skip"
                             End If
                         Case Else
                     End Select
