@@ -409,6 +409,7 @@ Public Class History_Watcher_Form
                         '
                         ' ***** Watcher_List New
                         '
+                        ptHistory_Watcher_List(dtWatcher_Folder_Entry - 1).Dispose()
                         ptHistory_Watcher_List(dtWatcher_Folder_Entry - 1) = New System.IO.FileSystemWatcher
                         '
                         ' ***** FileSystemWatcher Path Set
