@@ -114,6 +114,9 @@ Module History_Aggregate_Module_Folder
         For Each wx_Str In Directory.GetFiles(dtHistory_Folder_Path,
                                               dtHistory_Folder_Extension)
             wx_Entry = wx_Entry + 1
+            If wx_Entry > wx_File.Length Then
+                ReDim Preserve wx_File(wx_File.Length * 2 - 1)
+            End If
             wx_File(wx_Entry - 1) = wx_Str
         Next
 
