@@ -76,9 +76,10 @@ Public Class History_Short_Msg_Form
         History_Msg_Button.ForeColor = History_Module_Color.dtOption_Color_Form_Font
         History_Short_Msg_Timer.Stop()
         History_Short_Msg_Timer.Enabled = False
-        ' With no queued entries the message is shown at once; otherwise it is appended to the
-        ' queue, or not stored at all when the queue already holds dtShort_Msg_Max_Entry items.
-        If History_Module_Table.dtShort_Mag_Entry = 0 Then
+        ' With no queued entries and no message on screen the message is shown at once; otherwise
+        ' it is appended to the queue, or not stored at all when the queue already holds
+        ' dtShort_Msg_Max_Entry items.
+        If History_Module_Table.dtShort_Mag_Entry = 0 And History_Msg_Button.Text = " " Then
             Me.Top = History_Module_Table.dtShort_Mag_Top
             Me.Left = History_Module_Table.dtShort_Msg_Left
             ' The form is 50 pixels wider than the message width, which leaves room for the
@@ -100,8 +101,8 @@ Public Class History_Short_Msg_Form
                     History_Module_Table.dtShort_Mag_Entry - 1).Coll_Proc = History_Module_Table.dtShort_Msg_Call_Proc
                 History_Module_Table.dtShort_Data(
                     History_Module_Table.dtShort_Mag_Entry - 1).Msg = History_Module_Table.dtShort_Mag
-                ' A 100 ms interval makes the tick show the next queued message almost at once.
-                History_Short_Msg_Timer.Interval = 100
+                ' The message on screen keeps its full display time before the tick shows the next one.
+                History_Short_Msg_Timer.Interval = History_Module_Table.dtShort_Mag_Time
             End If
         End If
         ' Cleared so the next message does not inherit this caller's procedure name.
