@@ -208,10 +208,11 @@ Module History_View_Module_History
 
                 Case "CHANGE"
                     wx_Change_Keta = 0
-                    ' Replaces every occurrence. Each pass rescans from the start of the
-                    ' already-changed text.
+                    Dim wx_Pos As Integer = 1
+                    ' Replaces every occurrence. Each pass searches from just after the
+                    ' previous replacement.
                     While wx_Find = True
-                        wx_Cal = InStr(wx_Tx, f_Select_Data)
+                        wx_Cal = InStr(wx_Pos, wx_Tx, f_Select_Data)
 
                         If wx_Cal <= 0 Then
                             wx_Find = False
@@ -221,6 +222,7 @@ Module History_View_Module_History
                             ' Mid past the end returns "".
                             wx_Tx = Mid(wx_Tx, 1, wx_Cal - 1) + History_Aggregate_Form.TextBox_Find_Change_String.Text +
                                     Mid(wx_Tx, wx_Cal + Len(f_Select_Data))
+                            wx_Pos = wx_Cal + History_Aggregate_Form.TextBox_Find_Change_String.Text.Length
 
                             ' Net length change over all replacements. In the example above this
                             ' is 2 × (1 − 2) = −2.
