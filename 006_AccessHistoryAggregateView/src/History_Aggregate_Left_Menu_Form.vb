@@ -79,7 +79,7 @@ Public Class History_Aggregate_Left_Menu_Form
         History_Menu_Button_013.TabStop = True
         History_Menu_Button_014.TabStop = True
 
-        History_Menu_Button_015.TabStop = False
+        History_Menu_Button_015.TabStop = True
 
         '   位置設定
         Dim intYoko As Integer
@@ -426,6 +426,7 @@ Public Class History_Aggregate_Left_Menu_Form
             End Select
 
         Next
+        dtLeft_Form_Entry = History_Module_Table.dtLeft_Form_Req_Menu_Entry
 
         '   高さ補正
 
@@ -641,9 +642,9 @@ Public Class History_Aggregate_Left_Menu_Form
         Select Case True
             Case e.KeyCode = Keys.D1 And e.Alt
 
-                ' dtLeft_Form_Entry is the counter shared with the Load loop. A completed loop
-                ' leaves it at dtLeft_Form_Max_Entry + 1, and at 1 when that maximum is below 1. A
-                ' shortcut above that value closes the menu with 0 instead of a choice.
+                ' dtLeft_Form_Entry is the counter shared with the Load loop, which leaves it at
+                ' the requested entry count. A shortcut above that value closes the menu with 0
+                ' instead of a choice.
                 If History_Module_Table.dtLeft_Form_Entry >= 1 Then
                     History_Module_Table.dtLeft_Form_Select = 1
                     Me.Close()
