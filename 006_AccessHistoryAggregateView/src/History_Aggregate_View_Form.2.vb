@@ -387,7 +387,7 @@ Partial Public Class History_Aggregate_View_Form
         Else
             dtShort_Msg_Width = 350
             dtShort_Mag_Top = dtHistory_Aggregate_Form_Msg_Top
-            dtShort_Msg_Left = dtHistory_Aggregate_Form_Msg_Top
+            dtShort_Msg_Left = dtHistory_Aggregate_Form_Msg_Left
             dtShort_Mag = "*W アクセス履歴月次集計View(選択)" + vbNewLine + _
                 "表示するアクセス履歴月次集計が選択されてません。"
             Call History_Short_Msg()
@@ -407,7 +407,7 @@ Partial Public Class History_Aggregate_View_Form
             History_Aggregate_ComboBox_Button.Text = "アクセス履歴月次集計の展開後に検索して下さい。"
             dtShort_Msg_Width = 350
             dtShort_Mag_Top = dtHistory_Aggregate_Form_Msg_Top
-            dtShort_Msg_Left = dtHistory_Aggregate_Form_Msg_Top
+            dtShort_Msg_Left = dtHistory_Aggregate_Form_Msg_Left
             dtShort_Mag = "*W アクセス履歴月次集計View(検索)" + vbNewLine + _
                 "アクセス履歴月次集計が展開されてません。"
             Call History_Short_Msg()
@@ -417,13 +417,13 @@ Partial Public Class History_Aggregate_View_Form
         Select Case dtHistory_Aggregate_Form_Type      '検索区分
             Case "Folder", "File"     '(0) "フォルダー・ファイル"検索対象   
                 dtFolder_Select_Form_Top = dtHistory_Aggregate_Form_Msg_Top
-                dtFolder_Select_Form_Left = dtHistory_Aggregate_Form_Msg_Top
+                dtFolder_Select_Form_Left = dtHistory_Aggregate_Form_Msg_Left
                 History_Select_Folder_Form.ShowDialog()       '  検索対象フォルダーの選択処理                            
                 ' "U" means a folder or file was chosen. Any other return value aborts the search.
                 If dtFolder_Select_Form_Return <> "U" Then
                     dtShort_Msg_Width = 400
-                    dtFolder_Select_Form_Top = dtHistory_Aggregate_Form_Msg_Top
-                    dtFolder_Select_Form_Left = dtHistory_Aggregate_Form_Msg_Top
+                    dtShort_Mag_Top = dtHistory_Aggregate_Form_Msg_Top
+                    dtShort_Msg_Left = dtHistory_Aggregate_Form_Msg_Left
                     dtShort_Mag = "*W アクセス履歴集計View(検索)" + vbNewLine + _
                     "検索するフォルダ・ファイルが選択されませんでした。"
                     Call History_Short_Msg()
@@ -436,8 +436,8 @@ Partial Public Class History_Aggregate_View_Form
                 ' "U" means an extension was chosen. Any other return value aborts the search.
                 If dtHistory_Extension_Return <> "U" Then
                     dtShort_Msg_Width = 400
-                    dtFolder_Select_Form_Top = dtHistory_Aggregate_Form_Msg_Top
-                    dtFolder_Select_Form_Left = dtHistory_Aggregate_Form_Msg_Top
+                    dtShort_Mag_Top = dtHistory_Aggregate_Form_Msg_Top
+                    dtShort_Msg_Left = dtHistory_Aggregate_Form_Msg_Left
                     dtShort_Mag = "*W アクセス履歴集計View(検索)" + vbNewLine + _
                     "検索する拡張子が選択されませんでした。"
                     Call History_Short_Msg()
