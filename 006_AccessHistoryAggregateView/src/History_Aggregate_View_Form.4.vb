@@ -282,6 +282,7 @@ Partial Public Class History_Aggregate_View_Form
             ' record's own Entry value.
             History_Aggregate_DataGridView.Rows(dtHistory_Aggregate_Form_Entry - 1).HeaderCell.Value = dtHistory_Aggregate_Form_Entry.ToString
         Next
+        dtHistory_Aggregate_Form_Entry = dtHistory_Aggregate_Form_Entry - 1
 
         ' The fixed width set after this line replaces the auto-sized header width, so headers end
         ' up 64 wide either way.
