@@ -545,7 +545,7 @@ Partial Public Class History_View_Form
                                             '
                                             Try
                                                 '
-                                                System.Diagnostics.Process.Start(dtExtension_Data_Edit.Path, dtHistory_Data_Edit.Path)
+                                                System.Diagnostics.Process.Start(dtExtension_Data_Edit.Path, """" & dtHistory_Data_Edit.Path & """")
                                                 '
                                             Catch NoApp As Exception
                                                 '

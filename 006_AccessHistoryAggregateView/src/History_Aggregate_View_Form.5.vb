@@ -67,7 +67,7 @@ Partial Public Class History_Aggregate_View_Form
                                             ' dtExtension_Proc_Entry is 1-based, hence the - 1.
                                             dtExtension_Data_Edit = dtExtension_Data(dtExtension_Proc_Entry - 1)
                                             Try
-                                                Process.Start(dtExtension_Data_Edit.Path, dtHistory_Aggregate_Data_Edit.Path)
+                                                Process.Start(dtExtension_Data_Edit.Path, """" & dtHistory_Aggregate_Data_Edit.Path & """")
                                             Catch ex As Exception
                                                 ' Position, width and text must all be set before
                                                 ' History_Short_Msg is called, since it takes them

@@ -373,7 +373,7 @@ Public Class History_Index_011_Form
                                 '
                                 Try
                                     '
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                     '
                                 Catch ex As Exception

@@ -412,7 +412,7 @@ Quit_Terminate:
 
                                 '                   Program を開く
                                 Try
-                                    Call Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    Call Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
 
                                     '                       Control 関数に渡すAccess Event Path を設定する 
                                     History_Module_Table.dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path

@@ -404,7 +404,7 @@ Public Class History_Index_035_Form
                                 Try
                                     ' The extension entry's path is the program to start, and the
                                     ' item's path is passed as its argument.
-                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     ' Index Path
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception

@@ -344,7 +344,7 @@ Public Class History_Index_045_Form
                                 Try
                                     ' The extension's program is started with the history path as
                                     ' its argument string.
-                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     ' set Acccess History For File Access
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
