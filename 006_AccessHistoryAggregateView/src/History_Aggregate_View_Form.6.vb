@@ -373,7 +373,7 @@ Partial Public Class History_Aggregate_View_Form
             Width = dcWindows_Max_Width - Left
         End If
         If Top + Height > dcWindows_Max_Height Then
-            If dcWindows_Max_Height - Top > dtHistory_Aggregate_Form_Nomal_Height Then
+            If dcWindows_Max_Height - Top < dtHistory_Aggregate_Form_Nomal_Height Then
                 Height = dcWindows_Max_Height - Top
             End If
         End If
@@ -560,7 +560,7 @@ Open_Retry_T03:
                     dcProgram_File_Error_Path = dtHistory_Aggregate_Master_Path
                     History_Aggregate_Error_Form.ShowDialog()
                     History_Aggregate_Error_Form.Dispose()
-                    Exit Sub
+                    If dcProgram_File_Error_Return <> "Retry" Then Exit Sub
                 End Try
                 If dcProgram_File_Error_Return = "Retry" Then
                     GoTo Open_Retry_T03
