@@ -355,7 +355,7 @@ Partial Public Class History_Aggregate_View_Form
 
                     dcLog_Save_Title = "選択されたアクセス履歴月次集計の保存 Save Entry ： " & Format(dtHistory_View_Use_Entry, "#,##0")
 
-                    dcLog_Save_Log = "Original_File : " & dtHistory_Aggregate_Master_Save_Path & vbCrLf
+                    dcLog_Save_Log = "Original_File : " & dtHistory_Aggregate_Master_Path & vbCrLf
                     dcLog_Save_Log = dcLog_Save_Log & "Save_File      ： " & dtHistory_Aggregate_Master_Save_Path
 
                     Call History_Aggregate_Message_Process_Data_Get()
@@ -472,7 +472,9 @@ Retry:
                     dtHistory_Aggregate_Data_Edit.Status = History_Aggregate_DataGridView.Rows.Item(dtHistory_View_Entry - 1).Cells("viColumn_Status_Char").Value
                     dtHistory_Aggregate_Data_Edit.Status_Old = History_Aggregate_DataGridView.Rows.Item(dtHistory_View_Entry - 1).Cells("viColumn_Status_Old").Value
 
-                    dtHistory_Aggregate_Data_Edit.Status_Old = dtHistory_Aggregate_Data_Edit.Status
+                    If dtHistory_Aggregate_Data_Edit.Status <> "D" Then
+                        dtHistory_Aggregate_Data_Edit.Status_Old = dtHistory_Aggregate_Data_Edit.Status
+                    End If
 
                     dtHistory_Aggregate_Data_Edit.Access_Mode = History_Aggregate_DataGridView.Rows.Item(dtHistory_View_Entry - 1).Cells("viColumn_History").Value
                     dtHistory_Aggregate_Data_Edit.Path = History_Aggregate_DataGridView.Rows.Item(dtHistory_View_Entry - 1).Cells("viColumn_Path").Value
