@@ -121,8 +121,10 @@ Partial Public Class History_Aggregate_View_Form
     Private Sub History_Aggregate_Select_Data_Delete()
         Dim Select_Entry As Int16 = 0
         For Each row As DataGridViewRow In History_Aggregate_DataGridView.SelectedRows
-            ' Skip the grid's new-row placeholder. It has no stored status.
-            If row.IsNewRow = False Then
+            ' Skip the grid's new-row placeholder. It has no stored status. Rows already marked D
+            ' are skipped too, so their saved old status is kept.
+            If row.IsNewRow = False AndAlso
+               History_Aggregate_DataGridView.Item("viColumn_Status_Char", row.Index).Value <> "D" Then
                 ' Save the current status before overwriting it with "D". The select and all-rows
                 ' resets copy this value back.
                 History_Aggregate_DataGridView.Item("viColumn_Status_Old", row.Index) _
