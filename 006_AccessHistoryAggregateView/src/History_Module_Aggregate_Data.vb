@@ -35,19 +35,26 @@ Module History_Module_Aggregate_Data
     ''' throws on indexing and the rest of the file goes to the error dialog.
     ''' </summary>
     Sub History_Module_Aggregate_History_Data_Master()
-        ' On "Retry" the read starts again from the first line, so rows from batches already sent
-        ' before the failure are passed to History_Make again.
+        ' On "Retry" the read starts again from the first line; lines from batches already sent
+        ' before the failure are skipped so they are not passed to History_Make again.
+        Dim wsSent As Integer = 0
+        Dim wsLine As Integer
         Do
 
             'Master STREAM READ 
             History_Module_Table.dtHistory_Aggregate_Master_Use_Entry = 0
+            wsLine = 0
+            History_Module_Table.dcProgram_File_Error_Return = "Normal"
             Try
                 ' Encoding.Default is the system ANSI code page, so the file must be written in
                 ' that code page; the temp writer below uses the same one.
                 Using reader As New System.IO.StreamReader(History_Module_Table.dtHistory_Aggregate_Master_Path, System.Text.Encoding.Default)
                     Do While reader.Peek() <> -1
                         'アクセス履歴ファイルは　分割([1]=0)  or 一括([1]>0) 処理の[1]を上限として繰り返し処理：Start []中は変数
-                        Dim allWords As String() = Split(reader.ReadLine(), ",")
+                        Dim wsText As String = reader.ReadLine()
+                        wsLine = wsLine + 1
+                        If wsLine <= wsSent Then Continue Do
+                        Dim allWords As String() = Split(wsText, ",")
 
                         allWords(0).Trim(CType("""", Char))
                         ' Trim removes quotes only at the ends: "C:\x" becomes C:\x, and a quote
@@ -107,6 +114,7 @@ Module History_Module_Aggregate_Data
                         ' last 500 go out after the loop.
                         If History_Module_Table.dtHistory_Aggregate_Master_Use_Entry >= History_Module_Table.dtHistory_Aggregate_Master_Max_Entry Then
                             My.Forms.History_Aggregate_View_Form.History_View_DataGridView_DataGridView_History_Make()
+                            wsSent = wsLine
                             History_View_Module_History.History_Aggregate_Module_Aggregat_Master_Initilaize()
                         End If
                     Loop
@@ -115,6 +123,7 @@ Module History_Module_Aggregate_Data
                     If History_Module_Table.dtHistory_Aggregate_Master_Use_Entry > 0 Then
                         ' Sends the partial last batch. An empty file never reaches this call.
                         My.Forms.History_Aggregate_View_Form.History_View_DataGridView_DataGridView_History_Make()
+                        wsSent = wsLine
                         History_View_Module_History.History_Aggregate_Module_Aggregat_Master_Initilaize()
                     End If
 
@@ -148,6 +157,7 @@ Module History_Module_Aggregate_Data
 
             'Master STREAM READ 
             History_Module_Table.dtHistory_Aggregate_Master_Use_Entry = 0
+            History_Module_Table.dcProgram_File_Error_Return = "Normal"
             Try
                 Using reader As New System.IO.StreamReader(History_Module_Table.dtHistory_Aggregate_Master_Temp_Path, System.Text.Encoding.Default)
                     Do While reader.Peek() <> -1
