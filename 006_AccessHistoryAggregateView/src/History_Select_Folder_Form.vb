@@ -125,7 +125,7 @@ Public Class History_Select_Folder_Form
     End Sub
     ''' <summary>
     ''' Acts only once the mode is not "Init". DirList(DirListIndex) is the full path of the current
-    ''' directory. Any error leaves the previous listing in place.
+    ''' directory. Any error clears the choice, so the Select button asks for another directory.
     ''' </summary>
     Private Sub History_Select_Folder_DirListBox_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Select_Folder_DirListBox.SelectedValueChanged
         '
@@ -135,6 +135,8 @@ Public Class History_Select_Folder_Form
                 dtFolder_View_DriveList = Me.History_Select_Folder_DirListBox.DirList(Me.History_Select_Folder_DirListBox.DirListIndex)
                 Call History_Select_Folder_File_List_Make()
             Catch
+                dtFolder_Select_Form_Return = "N"
+                dtFolder_View_File_Path = ""
             End Try
         End If
     End Sub
@@ -244,7 +246,8 @@ Public Class History_Select_Folder_Form
         End If
     End Sub
     ''' <summary>
-    ''' Records the choice as "S" or "N" and rebuilds the list. This also replaces any warning with
+    ''' Records the choice as "S" or "N" and rebuilds the list, in folder mode only once a directory
+    ''' has been listed. This also replaces any warning with
     ''' the prompt.
     ''' </summary>
     Private Sub History_Select_Sub_Folder_CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles History_Select_Sub_Folder_CheckBox.CheckedChanged
@@ -259,7 +262,9 @@ Public Class History_Select_Folder_Form
         '
         Select Case dtHistory_Aggregate_Form_Type
             Case "Folder"
-                Call History_Select_Folder_File_List_Make()
+                If dtFolder_View_File_Path <> "" Then
+                    Call History_Select_Folder_File_List_Make()
+                End If
                 Me.History_Select_Folder_Msg_TextBox.Text = "検索するフォルダをディレクトリから選択します。"
             Case "File"
                 Call History_Select_Folder_File_List_Make()
