@@ -196,7 +196,7 @@ Module History_View_Module_Log_Process
         Do While dtExtension_Data_Entry <= dtExtension_Data_Use_Entry
             dtExtension_Data_Edit = dtExtension_Data(dtExtension_Data_Entry - 1)
             dcLog_Save_Title = "Access History dtExtension_Data : " & dtExtension_Data_Entry
-            dcLog_Save_Log = dtExtension_Data_Edit.Entry & "," & dtExtension_Data_Edit.Status & "," & dtExtension_Data_Edit.Mode & "," & dtExtension_Data_Edit.Operand_Mode & "," & dtExtension_Data_Edit.Kaku & "," & dtExtension_Data_Edit.Program & "," & dtExtension_Data_Edit.Path & "," & dtExtension_Data_Edit.Operand & dtExtension_Data_Edit.Image_ID & "," & dtExtension_Data_Edit.Image_Entry & "," & dtExtension_Data_Edit.Comment
+            dcLog_Save_Log = dtExtension_Data_Edit.Entry & "," & dtExtension_Data_Edit.Status & "," & dtExtension_Data_Edit.Mode & "," & dtExtension_Data_Edit.Operand_Mode & "," & dtExtension_Data_Edit.Kaku & "," & dtExtension_Data_Edit.Program & "," & dtExtension_Data_Edit.Path & "," & dtExtension_Data_Edit.Operand & "," & dtExtension_Data_Edit.Image_ID & "," & dtExtension_Data_Edit.Image_Entry & "," & dtExtension_Data_Edit.Comment
             History_View_Module_Log_Data_Save()
             dtExtension_Data_Entry += 1
         Loop
