@@ -5,6 +5,7 @@ Public Class History_Index_002_Form
     Dim pvHistry_Data_Edit As Dummy_History_Data
     Dim pvExtension_Data_Entry As Short
     Dim pvExtension_Data_Edit As Dummy_dtExtension_Data
+    Dim pvFonts_Created As Boolean
 
     ''' <summary>
     ''' Takes the row number and request code from shared fields set by the list before this form is
@@ -82,6 +83,7 @@ Public Class History_Index_002_Form
     Private Sub History_Image_SetUP()
         Dim pvTitle_Font As Font = History_Date_Button.Font
         Dim picVersion_Button_Font = History_Index_Image_Button.Font
+        Dim pvOld_Fonts() As Font = {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
         ' Option 25 picks the text size: 0 is 9 pt, 1 is 9.5 pt, 2 is 10 pt.
         Select Case dtOption_Select_25
             Case 0
@@ -110,6 +112,14 @@ Public Class History_Index_002_Form
         End Select
         ' The icon button font is reduced to 7.25 pt in the same family as before.
         History_Index_Image_Button.Font = New Font(picVersion_Button_Font.FontFamily, 7.25)
+        ' Fonts made by an earlier call are released once replaced; the first call keeps the
+        ' designer or inherited fonts.
+        If pvFonts_Created Then
+            For Each pvOld_Font As Font In pvOld_Fonts
+                pvOld_Font.Dispose()
+            Next
+        End If
+        pvFonts_Created = True
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
         ' Combined access modes are split over two lines so both fit in the narrow change column.
