@@ -7,6 +7,8 @@ Public Class History_Index_003_Form
     Dim pvIndex_Entry As Integer
     Dim pvIndex_Mode As Char
 
+    Dim pvFont_Owned As Boolean
+
     Dim pvHistry_Data_Entry As Short
     Dim pvHistry_Data_Edit As Dummy_History_Data
 
@@ -123,6 +125,7 @@ Public Class History_Index_003_Form
         ' The fonts are read before they are replaced, so each new font keeps the existing family.
         pvF_Data_1 = History_Date_Button.Font
         pvF_Data_2 = History_Index_Image_Button.Font
+        Dim pvF_Old() As Font = {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
 
         ' Option values 0, 1 and 2 give 9, 9.5 and 10 point. Any other value is written back to
         ' the shared option as 0 and then uses 9 point.
@@ -154,6 +157,14 @@ Public Class History_Index_003_Form
         End Select
 
         History_Index_Image_Button.Font = New Font(pvF_Data_2.FontFamily, 7.25)
+
+        ' Fonts from an earlier call were created here, so they are released once replaced.
+        If pvFont_Owned Then
+            For Each pvF_Old_Data As Font In pvF_Old
+                pvF_Old_Data.Dispose()
+            Next
+        End If
+        pvFont_Owned = True
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
 
@@ -405,7 +416,7 @@ Public Class History_Index_003_Form
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)
 
                                 Try
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     'パラメータは、変数　dtShort_Mag_Top、dtShort_Msg_Left,dtShort_Msg_width,dtShort_Magをセットすること
