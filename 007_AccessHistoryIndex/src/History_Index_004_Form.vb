@@ -327,7 +327,7 @@ Public Class History_Index_004_Form
                                 Try
                                     ' Opens the file with the program registered for its
                                     ' extension, passing the file path as the argument.
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = Me.Top
