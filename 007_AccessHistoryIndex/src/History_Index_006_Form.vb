@@ -8,6 +8,8 @@ Public Class History_Index_006_Form
     Dim pvExtension_Data_Entry As Short
     Dim pvExtension_Data_Edit As Dummy_dtExtension_Data
 
+    Dim pvSet_Fonts As Font() = New Font() {}
+
     Private Sub History_Index_006_Form_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' The row number and request mode are read from shared globals at load. The caller must
         ' set both before the form is created.
@@ -118,6 +120,10 @@ Public Class History_Index_006_Form
                 History_File_Button.Font = New Font(pvSize_Dispaly_Font.FontFamily, 9, FontStyle.Bold)
         End Select
         History_Index_Image_Button.Font = New Font(pvSize_Dispaly_Image_Font.FontFamily, 7.25)
+        For Each pvOld_Font As Font In pvSet_Fonts
+            pvOld_Font.Dispose()
+        Next
+        pvSet_Fonts = New Font() {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
         Select Case pvHistry_Data_Edit.Access_Mode
@@ -302,7 +308,7 @@ Public Class History_Index_006_Form
                                 pvExtension_Data_Entry = pvHistry_Data_Edit.Ext_Entry
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)
                                 Try
-                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = Me.Top
