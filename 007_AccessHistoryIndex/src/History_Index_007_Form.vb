@@ -484,7 +484,7 @@ Public Class History_Index_007_Form
 
                                 ' The program path comes from the extension table, and the file
                                 ' path is passed as its argument.
-                                Call System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                Call System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                 dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
 
                             Catch ex As Exception
