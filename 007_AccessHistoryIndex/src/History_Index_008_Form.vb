@@ -91,6 +91,7 @@ Public Class History_Index_008_Form
         ' size: 0 gives 9 pt, 1 gives 9.5 pt, 2 gives 10 pt.
         Dim pvFont As Font = History_Date_Button.Font
         Dim pvImage_Font As Font = History_Index_Image_Button.Font
+        Dim pvOld_Fonts() As Font = {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, pvImage_Font}
 
         Select Case dtOption_Select_25
             Case Is = 0
@@ -120,6 +121,11 @@ Public Class History_Index_008_Form
 
         ' The icon button's font size is fixed and does not follow the size option.
         History_Index_Image_Button.Font = New Font(pvImage_Font.FontFamily, 7.25)
+        For Each pvOld_Font As Font In pvOld_Fonts
+            If pvOld_Font IsNot Me.Font Then
+                pvOld_Font.Dispose()
+            End If
+        Next
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
 
@@ -304,7 +310,7 @@ Public Class History_Index_008_Form
                                 pvExtension_Data_Entry = pvHistry_Data_Edit.Ext_Entry
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)
                                 Try
-                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = Me.Top
