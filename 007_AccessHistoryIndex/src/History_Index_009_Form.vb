@@ -13,6 +13,7 @@ Public Class History_Index_009_Form
     Private pvHistry_Data_Edit As Dummy_History_Data
     Private pvExtension_Data_Entry As Short
     Private pvExtension_Data_Edit As Dummy_dtExtension_Data
+    Private pvFont_Owned As Boolean
 
 
     ''' <summary>
@@ -114,6 +115,7 @@ Public Class History_Index_009_Form
         ' family at 7.25 pt.
         wkFont_Date = History_Date_Button.Font
         wkFont_File = History_Index_Image_Button.Font
+        Dim wkFont_Old() As Font = {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
 
         '//font size
         '//
@@ -154,6 +156,12 @@ Public Class History_Index_009_Form
         End Select
         '//
         History_Index_Image_Button.Font = New Font(wkFont_File.FontFamily, 7.25)
+        If pvFont_Owned Then
+            For Each wkFont_Item As Font In wkFont_Old
+                wkFont_Item.Dispose()
+            Next
+        End If
+        pvFont_Owned = True
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
         ' Combined access modes are split onto two lines. For example, "<Created+Changed>" becomes
@@ -379,7 +387,7 @@ Public Class History_Index_009_Form
                                     '//拡張子とプログラムの定義に基づき実行ファイルを実行する
                                     '//
                                     Call Process.Start(pvExtension_Data_Edit.Path,
-                                                   pvHistry_Data_Edit.Path)
+                                                   """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = Me.Top
