@@ -19,6 +19,11 @@ Public Class History_Index_012_Form
     Private pvExtension_Data_Edit As History_Module_Table.Dummy_dtExtension_Data
 
     ''' <summary>
+    ''' True once History_Image_SetUP has put its own fonts on the buttons.
+    ''' </summary>
+    Private pvFont_Created As Boolean
+
+    ''' <summary>
     ''' Index entries are 1-based, so each dtIndex and dtHistory_Data lookup subtracts one. The
     ''' strip takes its position and size from its index record.
     ''' </summary>
@@ -125,6 +130,9 @@ Public Class History_Index_012_Form
         ' keeps the designer's family.
         Dim F_Data_Button_Font As Font = Me.History_Date_Button.Font
         Dim F_Index_Image_Button_Font As Font = Me.History_Index_Image_Button.Font
+        Dim F_History_Button_Font As Font = Me.History_History_Button.Font
+        Dim F_Status_Button_Font As Font = Me.History_Status_Button.Font
+        Dim F_File_Button_Font As Font = Me.History_File_Button.Font
 
         ' Font size comes from option 25: 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt. Any
         ' other value is reset to 0 and uses 9 pt, so the option always ends in range.
@@ -157,6 +165,15 @@ Public Class History_Index_012_Form
         End Select
 
         History_Index_Image_Button.Font = New Font(F_Index_Image_Button_Font.FontFamily, 7.25)
+
+        If pvFont_Created Then
+            F_Data_Button_Font.Dispose()
+            F_History_Button_Font.Dispose()
+            F_Status_Button_Font.Dispose()
+            F_File_Button_Font.Dispose()
+            F_Index_Image_Button_Font.Dispose()
+        End If
+        pvFont_Created = True
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
 
