@@ -12,6 +12,7 @@ Public Class History_Index_013_Form
     Dim pvHistry_Data_Edit As History_Module_Table.Dummy_History_Data
     Dim pvExtension_Data_Entry As Short
     Dim pvExtension_Data_Edit As History_Module_Table.Dummy_dtExtension_Data
+    Dim pvSetUP_Fonts As Font()
 
     Private Sub History_Index_013_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         pvIndex_Entry = dtIndex_Form_013_Entry
@@ -126,6 +127,13 @@ Public Class History_Index_013_Form
                 History_File_Button.Font = New Font(pvFont.FontFamily, 9, FontStyle.Bold)
         End Select
         History_Index_Image_Button.Font = New Font(pvImage_Font.FontFamily, 7.25)
+        Dim pvOld_Fonts As Font() = pvSetUP_Fonts
+        pvSetUP_Fonts = {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
+        If pvOld_Fonts IsNot Nothing Then
+            For Each pvOld_Font As Font In pvOld_Fonts
+                pvOld_Font.Dispose()
+            Next
+        End If
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
         Select Case pvHistry_Data_Edit.Access_Mode
@@ -311,7 +319,7 @@ Public Class History_Index_013_Form
                                 pvExtension_Data_Entry = pvHistry_Data_Edit.Ext_Entry
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)
                                 Try
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    Process.Start(pvExtension_Data_Edit.Path, Chr(34) & pvHistry_Data_Edit.Path & Chr(34))
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = Top
