@@ -10,6 +10,7 @@ Public Class History_Index_014_Form
 #Region "Index データー"
     Private pvIndex_Entry As Integer
     Private pvIndex_Mode As Char
+    Private pvFont_Created As Boolean
 
 #End Region
 
@@ -151,6 +152,8 @@ Quit_Terminate:
         pvFont = History_Date_Button.Font
         pvFont_Bold = History_Index_Image_Button.Font
 
+        Dim pvOld_Fonts() As Font = {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
+
         ' Option 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt, all bold in the date button's
         ' font family.
         Select Case History_Module_Table.dtOption_Select_25
@@ -180,6 +183,14 @@ Quit_Terminate:
         End Select
         ' The icon button keeps its own family at 7.25 pt and is not bold.
         History_Index_Image_Button.Font = New Font(pvFont_Bold.FontFamily, 7.25)
+
+        '       前回このFormで作成したFontを解放する
+        If pvFont_Created Then
+            For Each pvOld_Font As Font In pvOld_Fonts
+                pvOld_Font.Dispose()
+            Next
+        End If
+        pvFont_Created = True
 
         '       Data の再設定
         History_File_Button.Text = pvHistry_Data_Edit.Button
