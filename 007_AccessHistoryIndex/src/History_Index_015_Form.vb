@@ -466,7 +466,7 @@ Public Class History_Index_015_Form
                         Try
                             ' The program from the extension table is started with the history
                             ' path as its argument string.
-                            System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path) 'ファイルパス指定
+                            System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, Chr(34) & pvHistry_Data_Edit.Path & Chr(34)) 'ファイルパス指定
 
                             dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path              'Memo_Path 退避
 
