@@ -12,6 +12,8 @@ Public Class History_Index_016_Form
     Private pvExtension_Data_Entry As Short
     Private pvExtension_Data_Edit As Dummy_dtExtension_Data
 
+    Private pvFont_Created As Boolean
+
     ''' <summary>
     ''' Load must run after the caller has set dtIndex_Form_016_Entry and dtIndex_Form_016_Mode.
     ''' When it finishes it marks the entry Mode as "O".
@@ -130,6 +132,7 @@ Public Class History_Index_016_Form
         ' designer set.
         fWk_Font1 = History_Date_Button.Font
         fWk_Font2 = History_Index_Image_Button.Font
+        Dim fWk_Old_Fonts As Font() = {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
 
         ' dtOption_Select_25 picks the size: 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt. Any
         ' other value is reset to 0 in the shared option and drawn at 9 pt.
@@ -159,6 +162,14 @@ Public Class History_Index_016_Form
 
         ' The image button keeps a fixed 7.25 pt font whatever the size option.
         History_Index_Image_Button.Font = New Font(fWk_Font2.FontFamily, 7.25)
+
+        ' Fonts made by an earlier call are released once replaced. The designer fonts are kept.
+        If pvFont_Created Then
+            For Each fWk_Old_Font As Font In fWk_Old_Fonts
+                fWk_Old_Font.Dispose()
+            Next
+        End If
+        pvFont_Created = True
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
         ' The two combined access modes are split over two lines so that both fit in the narrow
