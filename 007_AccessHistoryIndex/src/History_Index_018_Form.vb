@@ -90,11 +90,17 @@ Public Class History_Index_018_Form
     Private Sub History_Image_SetUP()
         Dim wkFontB As Font
         Dim wkFontY10_5 As Font
+        Dim wkFontH As Font
+        Dim wkFontS As Font
+        Dim wkFontF As Font
         Dim wkImage_No As Integer
         ' The family is taken from the date button's current font, so repeated calls keep the same
         ' family and only change the size.
         wkFontB = History_Date_Button.Font
         wkFontY10_5 = Me.History_Index_Image_Button.Font
+        wkFontH = History_History_Button.Font
+        wkFontS = History_Status_Button.Font
+        wkFontF = History_File_Button.Font
         ' 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt. Any other value resets the shared option
         ' to 0 and uses 9 pt.
         Select Case dtOption_Select_25
@@ -121,6 +127,11 @@ Public Class History_Index_018_Form
                 History_File_Button.Font = New Font(wkFontB.FontFamily, 9, FontStyle.Bold)
         End Select
         History_Index_Image_Button.Font = New Font(wkFontY10_5.FontFamily, 7.25)
+        pvFont_Release(wkFontB)
+        pvFont_Release(wkFontH)
+        pvFont_Release(wkFontS)
+        pvFont_Release(wkFontF)
+        pvFont_Release(wkFontY10_5)
 
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
@@ -302,7 +313,7 @@ Public Class History_Index_018_Form
                                 pvExtension_Data_Entry = pvHistry_Data_Edit.Ext_Entry
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)
                                 Try
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = Me.Top
@@ -395,6 +406,12 @@ Public Class History_Index_018_Form
 
     Private Sub History_Index_Image_Button_MouseDown_Proc()
         History_Menu_Form.History_Index_Menu_Request()
+    End Sub
+
+    Private Sub pvFont_Release(wkOld As Font)
+        If wkOld IsNot Nothing AndAlso wkOld IsNot Me.Font Then
+            wkOld.Dispose()
+        End If
     End Sub
 
 
