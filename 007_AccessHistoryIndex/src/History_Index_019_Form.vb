@@ -18,6 +18,7 @@ Public Class History_Index_019_Form
     Private pvHistry_Data_Edit As Dummy_History_Data
     Private pvExtension_Data_Entry As Short                     'データ拡張子登録データ
     Private pvExtension_Data_Edit As Dummy_dtExtension_Data
+    Private pvFont_SetUP_Done As Boolean                        'フォント作成済み
 
     ''' <summary>
     ''' The shared entry and mode must be set before the form loads. The row is placed and sized
@@ -107,6 +108,7 @@ Public Class History_Index_019_Form
 
             Dim pvFont As Font = History_Date_Button.Font
             Dim pvNum_Font As Font = History_Index_Image_Button.Font
+            Dim pvOld_Fonts() As Font = {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
         ' Option 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt, all bold, in the family of the
         ' date button's current font.
         Select Case dtOption_Select_25
@@ -140,6 +142,13 @@ Public Class History_Index_019_Form
         End Select
             ' The icon button font stays at 7.25 pt whatever the size option.
             History_Index_Image_Button.Font = New Font(pvNum_Font.FontFamily, 7.25)
+            ' Fonts made by an earlier call are released once replaced; the designer fonts are kept.
+            If pvFont_SetUP_Done Then
+                For Each pvOld_Font As Font In pvOld_Fonts
+                    pvOld_Font.Dispose()
+                Next
+            End If
+            pvFont_SetUP_Done = True
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
         ' Combined changes are split so each part gets its own line in the narrow kind button.
