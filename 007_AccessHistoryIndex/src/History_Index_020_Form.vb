@@ -142,6 +142,8 @@ Form_Close:
         wkDate_Font = History_Date_Button.Font
         ' Only the family is kept from the current fonts. Size and style come from the option.
         wkImage_Font = History_Index_Image_Button.Font
+        Dim wkOld_Fonts As Font() = {History_Date_Button.Font, History_History_Button.Font, _
+            History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
         '
         '
         Select Case dtOption_Select_25
@@ -191,6 +193,9 @@ Form_Close:
         '
         History_Index_Image_Button.Font = New Font _
         (wkImage_Font.FontFamily, 7.25)
+        For Each wkOld_Font As Font In wkOld_Fonts
+            If wkOld_Font IsNot Me.Font AndAlso wkOld_Font IsNot Control.DefaultFont Then wkOld_Font.Dispose()
+        Next
         '
         '       
         History_File_Button.Text = pvHistry_Data_Edit.Button
@@ -411,7 +416,7 @@ Form_Close:
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)
                                 Try
                                     Diagnostics.Process.Start _
-                                              (pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                              (pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = CShort(Me.Top)
