@@ -6,6 +6,7 @@ Public Class History_Index_021_Form
 
     Dim pvExtension_Data_Entry As Short
     Dim pvExtension_Data_Edit As Dummy_dtExtension_Data
+    Dim pvFont_Owned As Boolean
 
     ''' <summary>
     ''' The globals dtIndex_Form_021_Entry and dtIndex_Form_021_Mode must already name this strip's
@@ -111,6 +112,7 @@ Public Class History_Index_021_Form
 
         Dim pvFont1 As System.Drawing.Font = History_Date_Button.Font
         Dim pvFont2 As System.Drawing.Font = History_Index_Image_Button.Font
+        Dim pvOld_Fonts() As System.Drawing.Font = {pvFont1, pvFont2, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font}
         'Select_25の値によるフォントサイズの設定
 
         Select Case dtOption_Select_25
@@ -147,6 +149,12 @@ Public Class History_Index_021_Form
 
         ' The icon button's font size is fixed at 7.25 regardless of the option.
         History_Index_Image_Button.Font = New Font(pvFont2.FontFamily, 7.25)
+        If pvFont_Owned Then
+            For Each pvOld_Font As System.Drawing.Font In pvOld_Fonts
+                pvOld_Font.Dispose()
+            Next
+        End If
+        pvFont_Owned = True
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
 
@@ -322,7 +330,8 @@ Public Class History_Index_021_Form
                         'Using Process class
                         Try
                             ' 指定されたフォルダ（あるいはファイル）をエクスプローラーで開く
-                            System.Diagnostics.Process.Start("EXPLORER.EXE", pvHistry_Data_Edit.Path)
+                            Using pvProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("EXPLORER.EXE", pvHistry_Data_Edit.Path)
+                            End Using
                             'Shortcut or File name 
                             dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
 
@@ -344,7 +353,8 @@ Public Class History_Index_021_Form
                         Try
                             ' The shell opens the path with its associated handler;
                             ' dtHistory_Index_Access_Path is set only when Start does not throw.
-                            System.Diagnostics.Process.Start(pvHistry_Data_Edit.Path)
+                            Using pvProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(pvHistry_Data_Edit.Path)
+                            End Using
 
                             'Shortcut or File name 
                             dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
@@ -372,9 +382,9 @@ Public Class History_Index_021_Form
 
                                 Try
                                     ' The program path is the executable, and the item path is
-                                    ' passed as its argument string.
+                                    ' passed quoted as its argument string.
                                     System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path,
-                                                                     pvHistry_Data_Edit.Path)
+                                                                     Chr(34) & pvHistry_Data_Edit.Path & Chr(34))
                                     'Shortcut or File name
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
 
