@@ -10,6 +10,7 @@ Public Class History_Index_022_Form
     Dim pvHistry_Data_Edit As Dummy_History_Data
     Dim pvExtension_Data_Entry As Short
     Dim pvExtension_Data_Edit As Dummy_dtExtension_Data
+    Dim pvFont_Created As Boolean
 
     ''' <summary>
     ''' Position and size come from the index entry, so the strip covers exactly the slot the list
@@ -89,6 +90,9 @@ Public Class History_Index_022_Form
         Dim Wk_Font_1 As Font
         Dim Wk_Font_2 As Font
         Dim Wk_int As Integer
+        Dim Wk_Old_Fonts As Font() = {History_Date_Button.Font, History_History_Button.Font,
+                                      History_Status_Button.Font, History_File_Button.Font,
+                                      History_Index_Image_Button.Font}
 
         ' The font family is taken from the designer fonts before any font is replaced, so every
         ' size keeps the same family.
@@ -122,6 +126,13 @@ Public Class History_Index_022_Form
         End Select
         ' The icon button font does not follow the size option.
         History_Index_Image_Button.Font = New Font(Wk_Font_2.FontFamily, 7.25)
+        ' The designer fonts of the first call may be shared, so only fonts created here are released.
+        If pvFont_Created Then
+            For Each Wk_Old_Font As Font In Wk_Old_Fonts
+                Wk_Old_Font.Dispose()
+            Next
+        End If
+        pvFont_Created = True
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
         ' The combined modes are split over two lines, so "<Created+Changed>" shows as "<Created>"
@@ -304,7 +315,7 @@ Public Class History_Index_022_Form
                                 Try
                                     ' The program path is the executable and the file path is its
                                     ' argument.
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch exc As Exception
                                     dtShort_Mag_Top = Top
