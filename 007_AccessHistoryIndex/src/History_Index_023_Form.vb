@@ -9,6 +9,7 @@ Public Class History_Index_023_Form
     Dim pvHistry_Data_Edit As Dummy_History_Data
     Dim pvExtension_Data_Entry As Short
     Dim pvExtension_Data_Edit As Dummy_dtExtension_Data
+    Dim pvFont_Created As Boolean
 
     '========================================
     '  Private Sub History_Index_023_Form_Load
@@ -129,6 +130,9 @@ Public Class History_Index_023_Form
 
         pvFontFamily23 = History_Date_Button.Font
         pvFontFamily45 = History_Index_Image_Button.Font
+        Dim pvOldFont_History As System.Drawing.Font = History_History_Button.Font
+        Dim pvOldFont_Status As System.Drawing.Font = History_Status_Button.Font
+        Dim pvOldFont_File As System.Drawing.Font = History_File_Button.Font
 
         Dim pvX As Integer
 
@@ -166,6 +170,14 @@ Public Class History_Index_023_Form
 
         ' The image button's text size stays at 7.25 pt whatever size option is chosen.
         History_Index_Image_Button.Font = New System.Drawing.Font(pvFontFamily45.FontFamily, 7.25)       'Exec_No
+        If pvFont_Created Then
+            pvFontFamily23.Dispose()
+            pvOldFont_History.Dispose()
+            pvOldFont_Status.Dispose()
+            pvOldFont_File.Dispose()
+            pvFontFamily45.Dispose()
+        End If
+        pvFont_Created = True
 
         '** Move_File_Data
         History_File_Button.Text = pvHistry_Data_Edit.Button
@@ -400,7 +412,7 @@ Public Class History_Index_023_Form
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)
 
                                 Try
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)                       'ファイルを開く
+                                    Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")                       'ファイルを開く
                                     '* Save
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
