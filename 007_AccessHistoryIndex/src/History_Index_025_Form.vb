@@ -356,7 +356,7 @@ Public Class History_Index_025_Form
                                 pvExtension_Data_Entry = pvHistry_Data_Edit.Ext_Entry
                                 pvExtension_Data_Edit = History_Module_Table.dtExtension_Data(pvExtension_Data_Entry - 1)
                                 Try
-                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     History_Module_Table.dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     History_Module_Table.dtShort_Mag_Top = Me.Top
