@@ -16,6 +16,8 @@ Public Class History_Index_026_Form
 
     Dim pvExtension_Data_Edit As Dummy_dtExtension_Data
 
+    Dim pvFont_Created As Boolean
+
     ''' <summary>
     ''' The strip copies its bounds from its index entry so that the borderless form sits exactly
     ''' over that slot. Mode "O" is written only after drawing has succeeded.
@@ -124,6 +126,7 @@ Public Class History_Index_026_Form
 
         Dim pvButton_Font As Font = History_Date_Button.Font
         Dim pvButton_Font_A As Font = History_Index_Image_Button.Font
+        Dim pvOld_Fonts() As Font = {pvButton_Font, pvButton_Font_A, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font}
 
         Select Case dtOption_Select_25
 
@@ -161,6 +164,14 @@ Public Class History_Index_026_Form
 
         ' The icon button font is always 7.25 pt, whatever the size setting.
         History_Index_Image_Button.Font = New Font(pvButton_Font_A.FontFamily, 7.25!)
+
+        ' Fonts made by an earlier draw are no longer in use once replaced.
+        If pvFont_Created Then
+            For Each pvOld_Font As Font In pvOld_Fonts
+                pvOld_Font.Dispose()
+            Next
+        End If
+        pvFont_Created = True
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
 
