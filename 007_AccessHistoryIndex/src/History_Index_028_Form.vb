@@ -397,7 +397,7 @@ Public Class History_Index_028_Form
                                 pvExtension_Data_Entry = pvHistry_Data_Edit.Ext_Entry
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)
                                 Try
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)  'ファイルを開く
+                                    Process.Start(pvExtension_Data_Edit.Path, Chr(34) & pvHistry_Data_Edit.Path & Chr(34))  'ファイルを開く
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = Me.Top
