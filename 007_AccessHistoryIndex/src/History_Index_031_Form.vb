@@ -18,6 +18,7 @@ Public Class History_Index_031_Form
     ''' </summary>
     Private pvExtension_Data_Entry As Short
     Private pvExtension_Data_Edit As History_Module_Table.Dummy_dtExtension_Data
+    Private pvFont_SetUP_Done As Boolean
     '
     '   フォームのロード
     Private Sub History_Index_031_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -112,9 +113,15 @@ Public Class History_Index_031_Form
         '
         Dim wkHistory_Date_Button_Font As System.Drawing.Font
         Dim wkHistory_Index_Image_Button_Font As System.Drawing.Font
+        Dim wkHistory_History_Button_Font As System.Drawing.Font
+        Dim wkHistory_Status_Button_Font As System.Drawing.Font
+        Dim wkHistory_File_Button_Font As System.Drawing.Font
         '
         wkHistory_Date_Button_Font = History_Date_Button.Font
         wkHistory_Index_Image_Button_Font = History_Index_Image_Button.Font
+        wkHistory_History_Button_Font = History_History_Button.Font
+        wkHistory_Status_Button_Font = History_Status_Button.Font
+        wkHistory_File_Button_Font = History_File_Button.Font
         '
         Select Case History_Module_Table.dtOption_Select_25
             Case 0
@@ -143,6 +150,14 @@ Public Class History_Index_031_Form
         End Select
         ' The image button keeps its own family at a fixed 7.25 pt, whatever option 25 holds.
         History_Index_Image_Button.Font = New System.Drawing.Font(wkHistory_Index_Image_Button_Font.FontFamily, 7.25)
+        If pvFont_SetUP_Done Then
+            wkHistory_Date_Button_Font.Dispose()
+            wkHistory_History_Button_Font.Dispose()
+            wkHistory_Status_Button_Font.Dispose()
+            wkHistory_File_Button_Font.Dispose()
+            wkHistory_Index_Image_Button_Font.Dispose()
+        End If
+        pvFont_SetUP_Done = True
         '
         History_File_Button.Text = pvHistry_Data_Edit.Button
         ' The two combined access modes are shown on two lines, one mode per line; any other mode
