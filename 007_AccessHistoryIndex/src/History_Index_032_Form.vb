@@ -8,6 +8,7 @@ Public Class History_Index_032_Form
     Private pvHistry_Data_Edit As Dummy_History_Data
     Private pvExtension_Data_Entry As Short
     Private pvExtension_Data_Edit As Dummy_dtExtension_Data
+    Private pvFont_Created As Boolean
 
     ''' <summary>
     ''' The row number and mode come from shared values set by the caller before the form is shown.
@@ -94,6 +95,7 @@ Public Class History_Index_032_Form
         ' the designer font family.
         wrkFont = History_Date_Button.Font
         wrkMessageFont = History_Index_Image_Button.Font
+        Dim wrkOld_Fonts() As Font = {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
         ' Option 25 picks the text size: 0 gives 9 pt, 1 gives 9.5 pt, 2 gives 10 pt; any other
         ' value is written back to the shared option as 0, so the reset persists.
         Select Case dtOption_Select_25
@@ -120,6 +122,12 @@ Public Class History_Index_032_Form
                 History_File_Button.Font = New Font(wrkFont.FontFamily, 9.0, FontStyle.Bold)
         End Select
         History_Index_Image_Button.Font = New Font(wrkMessageFont.FontFamily, 7.25)
+        If pvFont_Created Then
+            For Each wrkOld_Font As Font In wrkOld_Fonts
+                wrkOld_Font.Dispose()
+            Next
+        End If
+        pvFont_Created = True
         'タイトル
         History_File_Button.Text = pvHistry_Data_Edit.Button
         'ファイル変更日時
@@ -309,7 +317,7 @@ Public Class History_Index_032_Form
                                 ' Ext_Entry is numbered from 1 into dtExtension_Data.
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)
                                 Try
-                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As System.Exception
                                     dtShort_Mag_Top = Me.Top
