@@ -16,6 +16,8 @@ Public Class History_Index_034_Form
     Dim pvExtension_Data_Entry As Short
     Dim pvExtension_Data_Edit As Dummy_dtExtension_Data
 
+    Dim pvFont_Made As Font()
+
 
     Private Sub History_Index_034_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         pvIndex_Entry = dtIndex_Form_034_Entry
@@ -151,6 +153,13 @@ Public Class History_Index_034_Form
         End Select
 
         History_Index_Image_Button.Font = New Font(wdFont_Pront_Small.FontFamily, 7.25)
+
+        If pvFont_Made IsNot Nothing Then
+            For Each wdFont_Old As Font In pvFont_Made
+                wdFont_Old.Dispose()
+            Next
+        End If
+        pvFont_Made = {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
         With pvHistry_Data_Edit.Access_Mode
