@@ -93,6 +93,9 @@ Public Class History_Index_036_Form
         Dim pvImage_Font_Size As Font
         pvFont_Size = History_Date_Button.Font
         pvImage_Font_Size = History_Index_Image_Button.Font
+        Dim pvOld_History_Font As Font = History_History_Button.Font
+        Dim pvOld_Status_Font As Font = History_Status_Button.Font
+        Dim pvOld_File_Font As Font = History_File_Button.Font
         ' 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt. Any other value is written back to the
         ' shared option as 0 and uses 9 pt.
         Select Case dtOption_Select_25
@@ -120,6 +123,11 @@ Public Class History_Index_036_Form
         End Select
         ' The icon font is always 7.25 pt, whatever the size option.
         History_Index_Image_Button.Font = New System.Drawing.Font(pvImage_Font_Size.FontFamily, 7.25)
+        Release_Old_Font(History_Date_Button, pvFont_Size)
+        Release_Old_Font(History_History_Button, pvOld_History_Font)
+        Release_Old_Font(History_Status_Button, pvOld_Status_Font)
+        Release_Old_Font(History_File_Button, pvOld_File_Font)
+        Release_Old_Font(History_Index_Image_Button, pvImage_Font_Size)
         '
         History_File_Button.Text = pvHistry_Data_Edit.Button
         ' Combined access modes are split over two lines so each part stays short in the narrow
@@ -252,6 +260,12 @@ Public Class History_Index_036_Form
         '
     End Sub
 
+    Private Sub Release_Old_Font(pvButton As Control, pvOld_Font As Font)
+        If pvOld_Font Is Nothing OrElse pvOld_Font Is pvButton.Font Then Exit Sub
+        If pvButton.Parent IsNot Nothing AndAlso pvOld_Font Is pvButton.Parent.Font Then Exit Sub
+        pvOld_Font.Dispose()
+    End Sub
+
     ''' <summary>
     ''' All four text buttons share one open action. The icon button toggles the check mark instead.
     ''' </summary>
@@ -305,7 +319,7 @@ Public Class History_Index_036_Form
                                 Try
                                     ' The registered program is started with the file path as its
                                     ' argument.
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = Me.Top
