@@ -328,7 +328,7 @@ Public Class History_Index_038_Form
                                 Try
                                     ' The registered program is started with the record's path as
                                     ' its argument.
-                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, ControlChars.Quote & pvHistry_Data_Edit.Path & ControlChars.Quote)
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = Me.Top
