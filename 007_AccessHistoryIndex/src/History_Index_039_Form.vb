@@ -16,6 +16,9 @@ Public Class History_Index_039_Form
     Dim pvExtension_Data_Entry As Short
     Dim pvExtension_Data_Edit As Dummy_dtExtension_Data
 
+    ' True once History_Image_SetUP has given the buttons fonts of its own.
+    Dim pvFont_Created As Boolean
+
     Private Sub History_Index_039_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         pvIndex_Entry = dtIndex_Form_039_Entry
@@ -117,6 +120,9 @@ Public Class History_Index_039_Form
 
         Dim pvWork_Font_History_Button As Font = History_Date_Button.Font
         Dim pvWork_Font_Data_Button As Font = History_Index_Image_Button.Font
+        Dim pvWork_Font_Old_History As Font = History_History_Button.Font
+        Dim pvWork_Font_Old_Status As Font = History_Status_Button.Font
+        Dim pvWork_Font_Old_File As Font = History_File_Button.Font
 
         ' Font size by option: 0 gives 9pt, 1 gives 9.5pt, 2 gives 10pt. Any other value resets
         ' the shared option to 0 and uses 9pt.
@@ -164,6 +170,16 @@ Public Class History_Index_039_Form
 
         ' The icon button keeps its own font family at 7.25pt regular.
         History_Index_Image_Button.Font = New Font(pvWork_Font_Data_Button.FontFamily, 7.25)
+
+        ' The replaced fonts are released only when they were made here on an earlier call.
+        If pvFont_Created Then
+            pvWork_Font_History_Button.Dispose()
+            pvWork_Font_Old_History.Dispose()
+            pvWork_Font_Old_Status.Dispose()
+            pvWork_Font_Old_File.Dispose()
+            pvWork_Font_Data_Button.Dispose()
+        End If
+        pvFont_Created = True
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
 
