@@ -436,7 +436,7 @@ Public Class History_Index_040_Form
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)    '取得出来たら、アプリを起動する
 
                                 Try
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    Process.Start(pvExtension_Data_Edit.Path, ControlChars.Quote & pvHistry_Data_Edit.Path & ControlChars.Quote)
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = Me.Top
