@@ -358,7 +358,7 @@ Public Class History_Index_042_Form
                                 Try
                                     ' The history path is passed as the only argument to the
                                     ' registered program.
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    Process.Start(pvExtension_Data_Edit.Path, Chr(34) & pvHistry_Data_Edit.Path & Chr(34))
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception     '   ***** File名：file の形式で設定されていた時
                                     dtShort_Mag_Top = Me.Top
