@@ -109,6 +109,9 @@ Public Class History_Index_047_Form
         wwFont_Org = History_Date_Button.Font
 
         Dim wwFont As Font = History_Index_Image_Button.Font
+        Dim wwFont_History_Old As Font = History_History_Button.Font
+        Dim wwFont_Status_Old As Font = History_Status_Button.Font
+        Dim wwFont_File_Old As Font = History_File_Button.Font
         ' Option 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt. Any other value is written back
         ' to the shared option as 0, and 9 pt is used.
         Select Case dtOption_Select_25
@@ -136,6 +139,12 @@ Public Class History_Index_047_Form
         End Select
 
         History_Index_Image_Button.Font = New Font(wwFont.FontFamily, 7.25)
+
+        Call Dispose_Replaced_Font(wwFont_Org)
+        Call Dispose_Replaced_Font(wwFont_History_Old)
+        Call Dispose_Replaced_Font(wwFont_Status_Old)
+        Call Dispose_Replaced_Font(wwFont_File_Old)
+        Call Dispose_Replaced_Font(wwFont)
 
         ' The file button shows the record's Button text as it is.
         History_File_Button.Text = pvHistry_Data_Edit.Button
@@ -352,7 +361,7 @@ Public Class History_Index_047_Form
 
                                 Try
                                     ' The file path is passed as the program's argument.
-                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     dtShort_Mag_Top = Me.Top
@@ -448,5 +457,11 @@ Public Class History_Index_047_Form
 
     Private Sub History_Index_Image_Button_MouseDown_Proc()
         History_Menu_Form.History_Index_Menu_Request()
+    End Sub
+
+    Private Sub Dispose_Replaced_Font(wwOld_Font As Font)
+        If wwOld_Font IsNot Nothing AndAlso wwOld_Font IsNot Me.Font Then
+            wwOld_Font.Dispose()
+        End If
     End Sub
 End Class
