@@ -11,6 +11,7 @@ Public Class History_Index_048_Form
     Dim pvHistry_Data_Edit As Dummy_History_Data
     Dim pvExtension_Data_Entry As Short
     Dim pvExtension_Data_Edit As Dummy_dtExtension_Data
+    Dim pvSetUp_Fonts As New System.Collections.Generic.List(Of Drawing.Font)
     Private Sub History_Index_048_Form_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         ' The caller must set dtIndex_Form_048_Entry and dtIndex_Form_048_Mode before the form
@@ -134,6 +135,12 @@ Public Class History_Index_048_Form
             End Select
             ' The icon button text uses a fixed 7.25 pt whatever the option is.
             History_Index_Image_Button.Font = New Font(pvHistoryIndex_Imahe_Font.FontFamily, 7.25)
+            ' Fonts made by the previous pass are released once the new ones are in place.
+            For Each pvOld_Font As Drawing.Font In pvSetUp_Fonts
+                pvOld_Font.Dispose()
+            Next
+            pvSetUp_Fonts.Clear()
+            pvSetUp_Fonts.AddRange({History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font})
 
             History_File_Button.Text = pvHistry_Data_Edit.Button
             ' Combined kinds are split over two lines so they fit the narrow two-line button.
