@@ -108,6 +108,7 @@ Public Class History_Index_049_Form
         ' data buttons.
         pvButton_Font = History_Date_Button.Font
         pvInx_Yo_Font = History_Index_Image_Button.Font
+        Dim pvOld_Fonts() As Font = {pvButton_Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, pvInx_Yo_Font}
 
         ' Font size comes from dtOption_Select_25: 0 gives 9 pt, 1 gives 9.5 pt and 2 gives 10 pt.
         ' Any other value is written back to the shared option as 0 and uses 9 pt.
@@ -136,6 +137,9 @@ Public Class History_Index_049_Form
         End Select
         ' The image button uses a regular 7.25 pt font with no bold style.
         History_Index_Image_Button.Font = New Font(pvInx_Yo_Font.FontFamily, 7.25)
+        For Each pvOld_Font As Font In pvOld_Fonts
+            If pvOld_Font IsNot Me.Font Then pvOld_Font.Dispose()
+        Next
 
         History_File_Button.Text = pvHistry_Data_Edit.Button
 
@@ -335,7 +339,7 @@ Public Class History_Index_049_Form
                                 pvExtension_Data_Entry = pvHistry_Data_Edit.Ext_Entry
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)
                                 Try
-                                    Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    Process.Start(pvExtension_Data_Edit.Path, """" & pvHistry_Data_Edit.Path & """")
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
 
