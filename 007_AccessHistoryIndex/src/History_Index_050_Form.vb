@@ -1,6 +1,7 @@
 Imports System.Data.SqlTypes
 Imports System.Drawing.Imaging
 Imports Microsoft.VisualBasic.ApplicationServices
+Imports System.Collections.Generic
 ''' <summary>
 ''' One strip per history index entry. Which entry it shows is taken from the shared values
 ''' dtIndex_Form_050_Entry and dtIndex_Form_050_Mode, so the caller must set both before the form
@@ -17,6 +18,7 @@ Public Class History_Index_050_Form
     Private pvHistry_Data_Edit As Dummy_History_Data
     Private pvExtension_Data_Entry As Short
     Private pvExtension_Data_Edit As Dummy_dtExtension_Data
+    Private pvOwned_Fonts As New List(Of Font)
     Private Sub History_Index_050_Form_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' The shared entry and mode are copied here, so a later strip that changes them does not
         ' move this one until Control is called again.
@@ -126,6 +128,10 @@ Public Class History_Index_050_Form
         ' The icon button keeps its own font family and always gets 7.25 pt, whatever option 25
         ' says.
         History_Index_Image_Button.Font = New Font(w_Hotkey_Font.FontFamily, 7.25)
+        For Each w_Old_Font As Font In pvOwned_Fonts
+            w_Old_Font.Dispose()
+        Next
+        pvOwned_Fonts = New List(Of Font) From {History_Date_Button.Font, History_History_Button.Font, History_Status_Button.Font, History_File_Button.Font, History_Index_Image_Button.Font}
         History_File_Button.Text = pvHistry_Data_Edit.Button
         ' Combined access modes are split over two lines to fit the narrow button; every other
         ' mode is shown as stored.
@@ -312,7 +318,7 @@ Public Class History_Index_050_Form
                                 pvExtension_Data_Entry = pvHistry_Data_Edit.Ext_Entry
                                 pvExtension_Data_Edit = dtExtension_Data(pvExtension_Data_Entry - 1)
                                 Try
-                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, pvHistry_Data_Edit.Path)
+                                    System.Diagnostics.Process.Start(pvExtension_Data_Edit.Path, ControlChars.Quote & pvHistry_Data_Edit.Path & ControlChars.Quote)
                                     dtHistory_Index_Access_Path = pvHistry_Data_Edit.Path
                                 Catch ex As Exception
                                     ' Each failure message is placed at the strip's top, 100
