@@ -39,10 +39,11 @@ Public Class History_Index_Page_Form
 
         ' The calling page must lie between 1 and dtPage_Proc_Use_Entry. Any other value goes to
         ' History_Page_Msg_Button.PerformClick, whose Click handler stores the return range and
-        ' closes and disposes the form. Load does not exit after this call.
+        ' closes and disposes the form. Load exits after this call.
         If dtPage_Form_Call_Page_Entry > 0 And dtPage_Form_Call_Page_Entry <= dtPage_Proc_Use_Entry Then
         Else
             History_Page_Msg_Button.PerformClick()
+            Exit Sub
         End If
 
         ' Every paging step below is bounded by the used-page count, not the maximum, so pages
