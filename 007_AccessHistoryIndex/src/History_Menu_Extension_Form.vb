@@ -32,7 +32,7 @@ Public Class History_Menu_Extension_Form
 
         ' Clearing the slots and the module-table arrays at load means a previous run's choices
         ' are not carried over.
-        History_Select_Extension_Clear_Button.PerformClick()
+        History_Select_Extension_Clear_Button_Click(History_Select_Extension_Clear_Button, EventArgs.Empty)
 
         History_Extension_Entry_Label.Text = "[" & History_Module_Table.dtHistory_Extension_Entry & "]"
 
@@ -78,6 +78,7 @@ Public Class History_Menu_Extension_Form
         dtExtension_Data_Entry = 1
         Do Until dtExtension_Data_Entry > Work_Disp_Count
             dtExtension_Data_Edit = dtExtension_Data(dtExtension_Data_Entry - 1)
+            Kaku_Work = ""
 
             Select Case dtExtension_Data_Edit.Status
                 Case "A"
