@@ -217,8 +217,9 @@ Partial Public Class History_Menu_Form
             Dim Save_Date As String
             Dim Save_Time As String
             ' Saved names end with the date, the time to the second and ".Save_Master".
-            Save_Date = Format(Now(), "yyyyMMdd") & "_"
-            Save_Time = Format(Now(), "HHmmss") & ".Save_Master"
+            Dim Save_Now As Date = Now()
+            Save_Date = Format(Save_Now, "yyyyMMdd") & "_"
+            Save_Time = Format(Save_Now, "HHmmss") & ".Save_Master"
             Select Case dtHistory_Menu_Form_Menu
                 Case "Master"
                     dcProgram_History_Master_Path = dcProgram_Save_File_Dir & "\" & dcProgram_History_Master_Save_Master & Save_Date &
