@@ -120,8 +120,8 @@ Public Class History_Menu_Left_Form
         ' the docked panel plus the panel height of 20. Each shown entry then adds its own height.
         History_Module_Table.dtLeft_Form_Height = History_Left_Title_Button.Top + History_Left_Title_Panel.Height
 
-        ' The loop counter is the module field dtLeft_Form_Entry, so when the loop finishes it is
-        ' left at dtLeft_Form_Max_Entry + 1, and that is the value the Alt shortcuts in KeyDown
+        ' The loop counter is the module field dtLeft_Form_Entry. After the loop it is set to the
+        ' requested entry count, and that is the value the Alt shortcuts in KeyDown
         ' compare against. Counts above 15 fall through the Select, which has no Case Else, so no
         ' more entries are shown.
         For History_Module_Table.dtLeft_Form_Entry = 1 To History_Module_Table.dtLeft_Form_Max_Entry
@@ -309,6 +309,7 @@ Public Class History_Menu_Left_Form
 
             End Select
         Next
+        History_Module_Table.dtLeft_Form_Entry = History_Module_Table.dtLeft_Form_Req_Menu_Entry
 
         ' The borderless form is sized to the title, plus the shown entries, plus a 2-pixel
         ' margin. For example, 3 entries of 26 give 20 + 78 + 2 = 100.
