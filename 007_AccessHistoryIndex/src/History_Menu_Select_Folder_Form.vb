@@ -231,6 +231,7 @@ Public Class History_Menu_Select_Folder_Form
 
         If dtHistory_Menu_Form_Type = "File" Then
             dtHistory_Select_Form_Type = "N"
+            dtHistory_Select_Form_Return = "N"
             ' Items.Clear raises this event with no selected item, and the type then stays "N".
             If History_Select_Folder_ListBox.SelectedItem Is Nothing = False Then
                 ' SelectedIndex plus one, then minus one on each read, so index 3 reads
