@@ -97,7 +97,7 @@ Module History_Module_Dir_Process
         End If
         ' .Temp_Master files are deleted whatever their age.
         If IO.Directory.Exists(dcProgram_Temp_File_Dir) Then
-            dfDir_Info = New IO.DirectoryInfo(dcProgram_History_File_Dir)
+            dfDir_Info = New IO.DirectoryInfo(dcProgram_Temp_File_Dir)
             For Each dfFile_Info In dfDir_Info.GetFiles
                 dcExt = dfFile_Info.Extension
                 If dcExt = ".Temp_Master" Then
