@@ -6,6 +6,7 @@ Module History_Module_Extension_Process
                             dcProgram_Extension_Data_Name
         If My.Computer.FileSystem.FileExists(History_Exce_File) Then
 Program_Extension_Data_File_Retry:
+            dtExtension_Data_Use_Entry = 0
             ' The error form sets dcProgram_File_Error_Return. Resetting it before each attempt
             ' means only a new "Retry" choice reads the file again from the start.
             dcProgram_File_Error_Return = "Normal"
@@ -174,6 +175,7 @@ Program_Extension_Data_File_Retry:
             Program_Icon_File = dcProgram_Proc_File_Dir & "\" & dcProgram_Icon_File_Name
             If My.Computer.FileSystem.FileExists(Program_Icon_File) Then
 Program_Icon_Information_File_Retry:
+                dtExe_Program_Use_Entry = 0
                 dcProgram_File_Error_Return = "Normal"
                 Try
                     Using sr As New System.IO.StreamReader(Program_Icon_File, System.Text.Encoding.Default)
@@ -321,13 +323,14 @@ Program_Icon_Information_File_Retry:
                 Next dtExt_Index_Entry
             End If
         End If
-        ' dtExe_Program_Add_Mode is not set in this loop, so each call uses whatever mode was set
-        ' last. Each "P" extension is re-linked through the add routine. That routine also marks
+        ' dtExe_Program_Add_Mode is set to "E" in this loop, as in the extension read. Each "P"
+        ' extension is re-linked through the add routine. That routine also marks
         ' the program "A" or "H" and can append it if it is missing.
         For dtExtension_Check_Entry = 1 To dtExtension_Data_Use_Entry
             If dtExtension_Data(dtExtension_Check_Entry - 1).Mode = "P" Then
                 dtExe_Program_Add_Path = _
                 dtExtension_Data(dtExtension_Check_Entry - 1).Path
+                dtExe_Program_Add_Mode = "E"
                 History_Module_Program_Ext_Param_Add()
                 If dtExe_Program_Add_Entry > 0 Then
                     dtExtension_Data(dtExtension_Check_Entry - 1).Image_ID = "P"
