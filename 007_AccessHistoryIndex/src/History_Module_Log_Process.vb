@@ -76,6 +76,7 @@ Module History_Module_Log_Process
                             wfbWriter.Write(dtLine)
                         Next
                     End Using
+                    dcProgram_File_Error_Return = ""
                 Catch ex As Exception
                     dcProgram_File_Error = ex.Message
                     dcProgram_File_Error_Name = "プログラム実行ファイル情報"
@@ -96,38 +97,38 @@ Module History_Module_Log_Process
     Public Sub History_Module_Log_Data_Option()
         ' Dumps option values 00 to 99 as five entries of twenty, then flushes them.
         dcLog_Save_Title = "Access History Optionr "
-        dcLog_Save_Log = "Option 00 ： " & dtOption_Select_00 & "," & dtOption_Select_01 & "," & dtOption_Select_02 & "," & dtOption_Select_03 &
-                         dtOption_Select_04 & "," & dtOption_Select_05 & "," & dtOption_Select_06 & "," & dtOption_Select_07 &
-                         dtOption_Select_08 & "," & dtOption_Select_09 & "," & dtOption_Select_10 & "," & dtOption_Select_11 &
-                         dtOption_Select_12 & "," & dtOption_Select_13 & "," & dtOption_Select_14 & "," & dtOption_Select_15 &
+        dcLog_Save_Log = "Option 00 ： " & dtOption_Select_00 & "," & dtOption_Select_01 & "," & dtOption_Select_02 & "," & dtOption_Select_03 & "," &
+                         dtOption_Select_04 & "," & dtOption_Select_05 & "," & dtOption_Select_06 & "," & dtOption_Select_07 & "," &
+                         dtOption_Select_08 & "," & dtOption_Select_09 & "," & dtOption_Select_10 & "," & dtOption_Select_11 & "," &
+                         dtOption_Select_12 & "," & dtOption_Select_13 & "," & dtOption_Select_14 & "," & dtOption_Select_15 & "," &
                          dtOption_Select_16 & "," & dtOption_Select_17 & "," & dtOption_Select_18 & "," & dtOption_Select_19
         History_Module_Log_Data_Save()
         dcLog_Save_Title = "Access History Optionr "
-        dcLog_Save_Log = "Option 20 ： " & dtOption_Select_20 & "," & dtOption_Select_21 & "," & dtOption_Select_22 & "," & dtOption_Select_23 &
-                         dtOption_Select_24 & "," & dtOption_Select_25 & "," & dtOption_Select_26 & "," & dtOption_Select_27 &
-                         dtOption_Select_28 & "," & dtOption_Select_29 & "," & dtOption_Select_30 & "," & dtOption_Select_31 &
-                         dtOption_Select_32 & "," & dtOption_Select_33 & "," & dtOption_Select_34 & "," & dtOption_Select_35 &
+        dcLog_Save_Log = "Option 20 ： " & dtOption_Select_20 & "," & dtOption_Select_21 & "," & dtOption_Select_22 & "," & dtOption_Select_23 & "," &
+                         dtOption_Select_24 & "," & dtOption_Select_25 & "," & dtOption_Select_26 & "," & dtOption_Select_27 & "," &
+                         dtOption_Select_28 & "," & dtOption_Select_29 & "," & dtOption_Select_30 & "," & dtOption_Select_31 & "," &
+                         dtOption_Select_32 & "," & dtOption_Select_33 & "," & dtOption_Select_34 & "," & dtOption_Select_35 & "," &
                          dtOption_Select_36 & "," & dtOption_Select_37 & "," & dtOption_Select_38 & "," & dtOption_Select_39
         History_Module_Log_Data_Save()
         dcLog_Save_Title = "Access History Optionr "
-        dcLog_Save_Log = "Option 40 ： " & dtOption_Select_40 & "," & dtOption_Select_41 & "," & dtOption_Select_42 & "," & dtOption_Select_43 &
-                         dtOption_Select_44 & "," & dtOption_Select_45 & "," & dtOption_Select_46 & "," & dtOption_Select_47 &
-                         dtOption_Select_48 & "," & dtOption_Select_49 & "," & dtOption_Select_50 & "," & dtOption_Select_51 &
-                         dtOption_Select_52 & "," & dtOption_Select_53 & "," & dtOption_Select_54 & "," & dtOption_Select_55 &
+        dcLog_Save_Log = "Option 40 ： " & dtOption_Select_40 & "," & dtOption_Select_41 & "," & dtOption_Select_42 & "," & dtOption_Select_43 & "," &
+                         dtOption_Select_44 & "," & dtOption_Select_45 & "," & dtOption_Select_46 & "," & dtOption_Select_47 & "," &
+                         dtOption_Select_48 & "," & dtOption_Select_49 & "," & dtOption_Select_50 & "," & dtOption_Select_51 & "," &
+                         dtOption_Select_52 & "," & dtOption_Select_53 & "," & dtOption_Select_54 & "," & dtOption_Select_55 & "," &
                          dtOption_Select_56 & "," & dtOption_Select_57 & "," & dtOption_Select_58 & "," & dtOption_Select_59
         History_Module_Log_Data_Save()
         dcLog_Save_Title = "Access History Optionr "
-        dcLog_Save_Log = "Option 60 ： " & dtOption_Select_60 & "," & dtOption_Select_61 & "," & dtOption_Select_62 & "," & dtOption_Select_63 &
-                         dtOption_Select_64 & "," & dtOption_Select_65 & "," & dtOption_Select_66 & "," & dtOption_Select_67 &
-                         dtOption_Select_68 & "," & dtOption_Select_69 & "," & dtOption_Select_70 & "," & dtOption_Select_71 &
-                         dtOption_Select_72 & "," & dtOption_Select_73 & "," & dtOption_Select_74 & "," & dtOption_Select_75 &
+        dcLog_Save_Log = "Option 60 ： " & dtOption_Select_60 & "," & dtOption_Select_61 & "," & dtOption_Select_62 & "," & dtOption_Select_63 & "," &
+                         dtOption_Select_64 & "," & dtOption_Select_65 & "," & dtOption_Select_66 & "," & dtOption_Select_67 & "," &
+                         dtOption_Select_68 & "," & dtOption_Select_69 & "," & dtOption_Select_70 & "," & dtOption_Select_71 & "," &
+                         dtOption_Select_72 & "," & dtOption_Select_73 & "," & dtOption_Select_74 & "," & dtOption_Select_75 & "," &
                          dtOption_Select_76 & "," & dtOption_Select_77 & "," & dtOption_Select_78 & "," & dtOption_Select_79
         History_Module_Log_Data_Save()
         dcLog_Save_Title = "Access History Optionr "
-        dcLog_Save_Log = "Option 80 ： " & dtOption_Select_80 & "," & dtOption_Select_81 & "," & dtOption_Select_82 & "," & dtOption_Select_83 &
-                         dtOption_Select_84 & "," & dtOption_Select_85 & "," & dtOption_Select_86 & "," & dtOption_Select_87 &
-                         dtOption_Select_88 & "," & dtOption_Select_89 & "," & dtOption_Select_90 & "," & dtOption_Select_91 &
-                         dtOption_Select_92 & "," & dtOption_Select_93 & "," & dtOption_Select_94 & "," & dtOption_Select_95 &
+        dcLog_Save_Log = "Option 80 ： " & dtOption_Select_80 & "," & dtOption_Select_81 & "," & dtOption_Select_82 & "," & dtOption_Select_83 & "," &
+                         dtOption_Select_84 & "," & dtOption_Select_85 & "," & dtOption_Select_86 & "," & dtOption_Select_87 & "," &
+                         dtOption_Select_88 & "," & dtOption_Select_89 & "," & dtOption_Select_90 & "," & dtOption_Select_91 & "," &
+                         dtOption_Select_92 & "," & dtOption_Select_93 & "," & dtOption_Select_94 & "," & dtOption_Select_95 & "," &
                          dtOption_Select_96 & "," & dtOption_Select_97 & "," & dtOption_Select_98 & "," & dtOption_Select_99
         History_Module_Log_Data_Save()
         History_Module_Log_Data_Output()
@@ -196,7 +197,7 @@ Module History_Module_Log_Process
             dtExtension_Data_Edit = dtExtension_Data(dtExtension_Data_Entry - 1)
             dcLog_Save_Title = "Access History dtExtension_Data : " & dtExtension_Data_Entry
             dcLog_Save_Log = dtExtension_Data_Edit.Entry & "," & dtExtension_Data_Edit.Status & "," & dtExtension_Data_Edit.Mode & "," &
-                dtExtension_Data_Edit.Operand_Mode & "," & dtExtension_Data_Edit.Kaku & "," & dtExtension_Data_Edit.Program & "," & dtExtension_Data_Edit.Path & "," & dtExtension_Data_Edit.Operand & dtExtension_Data_Edit.Image_ID & "," &
+                dtExtension_Data_Edit.Operand_Mode & "," & dtExtension_Data_Edit.Kaku & "," & dtExtension_Data_Edit.Program & "," & dtExtension_Data_Edit.Path & "," & dtExtension_Data_Edit.Operand & "," & dtExtension_Data_Edit.Image_ID & "," &
                 dtExtension_Data_Edit.Image_Entry & "," & dtExtension_Data_Edit.Comment
             History_Module_Log_Data_Save()
             dtExtension_Data_Entry = dtExtension_Data_Entry + 1
