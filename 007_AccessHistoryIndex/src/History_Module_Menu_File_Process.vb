@@ -57,9 +57,13 @@ READ_RETRY:
         '
         Try
             ' Loads every F and P row of the file named by dcProgram_History_Master_Path into
-            ' dtHistory_Data, starting after the current dtHistory_Data_Use_Entry. Rows of any
+            ' dtHistory_Data, starting from an empty table on each attempt. Rows of any
             ' other type are read but not kept. A row with fewer than five fields ends the pass
             ' through the error handler, and the rows stored before it stay in the table.
+            History_Module_Table.dtHistory_Data_Use_Entry = 0
+            '
+            History_Module_dtHistory_Data_Initilaize()
+            '
             Using Read_File As New System.IO.StreamReader(History_Module_Table.dcProgram_History_Master_Path, System.Text.Encoding.Default)
                 '
                 Do While Read_File.Peek <> -1
