@@ -80,8 +80,8 @@ Public Class History_Short_Msg_Form
         History_Short_Msg_Timer.Stop()
         History_Short_Msg_Timer.Enabled = False
 
-        ' With an empty queue the notice is shown directly and never enters dtShort_Data.
-        If History_Module_Table.dtShort_Mag_Entry = 0 Then
+        ' With an empty queue and nothing on screen the notice is shown directly and never enters dtShort_Data.
+        If History_Module_Table.dtShort_Mag_Entry = 0 AndAlso History_Msg_Button.Text = " " Then
             Me.Top = History_Module_Table.dtShort_Mag_Top
             Me.Left = History_Module_Table.dtShort_Msg_Left
             ' The extra 50 covers the 30-pixel picture box beside the button plus a margin, e.g. a
@@ -109,8 +109,10 @@ Public Class History_Short_Msg_Form
                 History_Module_Table.dtShort_Data(History_Module_Table.dtShort_Mag_Entry - 1).Type = History_Module_Table.dtShort_Wait_Type
                 History_Module_Table.dtShort_Data(History_Module_Table.dtShort_Mag_Entry - 1).Coll_Proc = History_Module_Table.dtShort_Msg_Call_Proc
                 History_Module_Table.dtShort_Data(History_Module_Table.dtShort_Mag_Entry - 1).Msg = History_Module_Table.dtShort_Mag
-                ' A 100 ms interval lets the tick pick up the queued notice almost at once.
-                History_Short_Msg_Timer.Interval = 100
+                ' When nothing is on screen, a 100 ms interval lets the tick pick up the queued notice almost at once.
+                If History_Msg_Button.Text = " " Then
+                    History_Short_Msg_Timer.Interval = 100
+                End If
             End If
         End If
         History_Module_Table.dtShort_Msg_Call_Proc = ""
