@@ -8,9 +8,13 @@ Public Class History_Menu_Shortcut_Form                     'Public：すべて�
         Setup_Copyright_Label.Text = dcProgram_Copyright + Chr(32) + Chr(32) + dcProgram_Mail
 
 
+    End Sub
+
+    Private Sub Friend_Menu_Shortcut_Setup_Button_Click(sender As Object, e As EventArgs) Handles Friend_Menu_Shortcut_Setup_Button.Click
+
         ' レジストリキーを削除
         dcProgram_Reg_Shell = dcProgram_Reg_DesktopBackground + dcProgram_Reg_Key_Exe_Command        'レジストリキーを設定
-        ' Runs on every open, so an earlier entry is gone even if the user then cancels.
+        ' Runs only when the user confirms, so cancelling keeps an earlier entry.
         Dim register_key = My.Computer.Registry.CurrentUser.OpenSubKey(dcProgram_Reg_Shell, True)
         If Not register_key Is Nothing Then
             ' Removes the whole tree, including the command subkey that Setup writes.
@@ -18,17 +22,15 @@ Public Class History_Menu_Shortcut_Form                     'Public：すべて�
             register_key.Close()
         End If
 
-    End Sub
-
-    Private Sub Friend_Menu_Shortcut_Setup_Button_Click(sender As Object, e As EventArgs) Handles Friend_Menu_Shortcut_Setup_Button.Click
-
         ' デスクトップ背景　コンテキストメニューへの追加
         If Friend_Shortcut_DesktopBackground_CheckBox.Checked = True Then
-            ' Adds the command subkey below the key that Load deletes.
+            ' Adds the command subkey below the key that is deleted above.
             dcProgram_Reg_Shell = dcProgram_Reg_DesktopBackground + dcProgram_Reg_Key_Exe_Command + dcProgram_Reg_Key_Sub_Command        'レジストリキーを設定
-            Dim register_key = My.Computer.Registry.CurrentUser.OpenSubKey(dcProgram_Reg_Shell, True)
+            register_key = My.Computer.Registry.CurrentUser.OpenSubKey(dcProgram_Reg_Shell, True)
             If register_key Is Nothing Then
-                My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell)          '新規キーを作成
+                My.Computer.Registry.CurrentUser.CreateSubKey(dcProgram_Reg_Shell).Close()          '新規キーを作成
+            Else
+                register_key.Close()
             End If
 
             ' デスクトップの背景をクリックしてコンテキストメニューから起動する。

@@ -114,6 +114,17 @@ Public Class Setup_Tests
     Public Sub Shortcut_Left_Unchecked_Registers_No_Desktop_Entry()
         Using form As New History_Menu_Shortcut_Form()
             form.Show()
+            form.Friend_Shortcut_DesktopBackground_CheckBox.Checked = True
+            form.Friend_Menu_Shortcut_Setup_Button.PerformClick()
+        End Using
+        ' Cancel leaves the registered entry as it was.
+        Using form As New History_Menu_Shortcut_Form()
+            form.Show()
+            form.Friend_Menu_Shortcut_Cancel_Button.PerformClick()
+        End Using
+        Assert.NotNull(Registry.CurrentUser.OpenSubKey(dcShell))
+        Using form As New History_Menu_Shortcut_Form()
+            form.Show()
             form.Friend_Shortcut_DesktopBackground_CheckBox.Checked = False
             form.Friend_Menu_Shortcut_Setup_Button.PerformClick()
         End Using
