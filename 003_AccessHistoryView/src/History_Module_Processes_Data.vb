@@ -7,9 +7,6 @@ Module History_Module_Processes_Data
         Dim d_file_local_date As String
         Dim dtProcess_Data_Print As String
         Dim startTime As Date
-        ' The process list is captured before the limit check, so a call that only stops the run
-        ' still enumerates every process.
-        Dim oAfterProcesses As Process() = Process.GetProcesses
         Dim ts As TimeSpan
 
         ' With dtOption_Select_13 = 3, snapshots 1 to 3 are written and the fourth call resets
@@ -30,11 +27,12 @@ Module History_Module_Processes_Data
             dtShort_Mag = "*I 実行プロセス情報の取得" & vbCrLf &
                             "実行ロセス情報の取得を終了しました。 " & dtProcess_Data_Entry
             My.Forms.History_Short_Msg_Form.History_Short_Msg_Control()
-            For Each oStopProcess As Process In oAfterProcesses
-                oStopProcess.Dispose()
-            Next
             Exit Sub
         End If
+
+        ' The process list is captured after the limit check, so a call that only stops the run
+        ' enumerates no process.
+        Dim oAfterProcesses As Process() = Process.GetProcesses
 
         ' The path is built only when empty, so the date of the first snapshot names the file for
         ' the whole run, even if later snapshots fall on the next day.
