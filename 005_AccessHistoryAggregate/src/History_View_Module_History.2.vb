@@ -35,10 +35,12 @@ Partial Module History_View_Module_History
         For dtHistory_Folder_Entry = 1 To wsfolder_use_entry
             Call History_Aggregate_Module_History_Data_Initilaize()
             ' The folder's Path names the log file that is read here and deleted at the end of
-            ' this pass.
+            ' this pass. A log that could not be read to its end is left for the next run,
+            ' untotalled.
             dcProgram_History_Master_Path = dtHistory_Folder(dtHistory_Folder_Entry - 1).Path
 
             Call History_View_Module_dtHistory_Data_Csv_Read()
+            If dcProgram_File_Error_Return <> "Normal" Then Continue For
             If dtHistory_Data_Use_Entry > 0 Then
                 Call History_Aggregate_Module_History_Data_Sort()
                 dtHistory_Aggregate_Data_Use_Entry = 0
@@ -80,6 +82,8 @@ Partial Module History_View_Module_History
                 Select Case dtHistory_Folder_Master_Status
                     Case "F"c
                         Call History_Aggregate_Module_Aggregate_Master_Move()
+                        ' A summary that could not be renamed is left as it is, and so is the log.
+                        If dcProgram_File_Error_Return <> "Normal" Then Continue For
                         Call History_Aggregate_Module_Aggregate_Master_Merge()
                     Case Else
                         ' Use_Entry must fit in the master array, because this path has no chunked
@@ -105,11 +109,12 @@ Partial Module History_View_Module_History
 
     Private Sub History_View_Module_dtHistory_Data_Csv_Read()
 
-        dtHistory_Data_Use_Entry = 0
         Do
             ' The error form sets the return value. Resetting it first means that a successful
-            ' pass, or any choice other than retry, ends the loop.
+            ' pass, or any choice other than retry, ends the loop. A retry reads the log again
+            ' from its first row.
             dcProgram_File_Error_Return = "Normal"
+            dtHistory_Data_Use_Entry = 0
             Try
                 Dim line() As String
                 ' Encoding.Default is the system ANSI code page. The summary is read and written
@@ -120,6 +125,9 @@ Partial Module History_View_Module_History
                         ' Lines that start with the end marker carry no event and are skipped. The
                         ' marker is 18 characters, including the trailing ": ".
                         If Left(line(0).Trim(""""), 18) <> "dtHistory_Ended : " Then
+                            ' Each row starts from the template, so a folder row keeps no ID or
+                            ' extension from the file row before it.
+                            dtHistory_Data_Read = dtHistory_Data_Init
                             ' A row with fewer than five fields, or a date CDate cannot parse,
                             ' throws. That ends the read and opens the error dialog.
                             dtHistory_Data_Read.Access_Date = CDate(line(0).Trim(""""))
@@ -336,7 +344,7 @@ Partial Module History_View_Module_History
             dtHistory_Aggregate_Data_Entry = 1
             Using reader As New System.IO.StreamReader(dcProgram_Aggregate_Master_Old_Path, System.Text.Encoding.Default)
                 Do While reader.Peek() <> -1
-                    lineo = Split(reader.ReadLine(), ",")
+                    lineo = SplitQuotedFields(reader.ReadLine())
 
                     lineo(0).Trim("""")
                     dtHistory_Aggregate_Data_Read.Entry = CType(lineo(0).Trim(""""), Integer)
@@ -548,11 +556,23 @@ Partial Module History_View_Module_History
     End Sub
 
     ''' <summary>
-    ''' Returns the field unchanged. The readers trim quotes anyway, so quoted and unquoted rows
-    ''' both parse.
+    ''' Returns the field in double quotes, with any quote inside it doubled, so a path that holds a
+    ''' comma stays one field.
     ''' </summary>
     Private Function EncloseDoubleQuotes(ByVal wsfield As String) As String
-        Return wsfield & ""
+        Return """" & Replace(wsfield & "", """", """""") & """"
+    End Function
+
+    ''' <summary>
+    ''' Splits one line of the summary into its fields. A quoted field keeps its commas; an unquoted
+    ''' line splits at every comma.
+    ''' </summary>
+    Private Function SplitQuotedFields(ByVal wsline As String) As String()
+        Using wsparser As New FileIO.TextFieldParser(New IO.StringReader(wsline))
+            wsparser.SetDelimiters(",")
+            wsparser.TrimWhiteSpace = False
+            Return wsparser.ReadFields()
+        End Using
     End Function
 
 End Module

@@ -656,8 +656,8 @@ Retry:
     End Sub
 
     ''' <summary>
-    ''' This returns the field unchanged, or an empty string when it is Nothing, so an empty cell
-    ''' still produces a field between the commas.
+    ''' This returns the field in double quotes, with any quote inside it doubled, so a path that
+    ''' holds a comma stays one field. An empty cell still produces a field between the commas.
     ''' </summary>
     Private Function EncloseDoubleQuotes(ByVal wsfield As String) As String
 
@@ -668,7 +668,7 @@ Retry:
             wstemp = ""
         End If
 
-        Return wstemp
+        Return """" & Replace(wstemp, """", """""") & """"
 
     End Function
 

@@ -54,7 +54,7 @@ Module History_Module_Aggregate_Data
                         Dim wsText As String = reader.ReadLine()
                         wsLine = wsLine + 1
                         If wsLine <= wsSent Then Continue Do
-                        Dim allWords As String() = Split(wsText, ",")
+                        Dim allWords As String() = SplitQuotedFields(wsText)
 
                         allWords(0).Trim(CType("""", Char))
                         ' Trim removes quotes only at the ends: "C:\x" becomes C:\x, and a quote
@@ -162,7 +162,7 @@ Module History_Module_Aggregate_Data
                 Using reader As New System.IO.StreamReader(History_Module_Table.dtHistory_Aggregate_Master_Temp_Path, System.Text.Encoding.Default)
                     Do While reader.Peek() <> -1
                         'アクセス履歴ファイルは　分割([1]=0)  or 一括([1]>0) 処理の[1]を上限として繰り返し処理：Start []中は変数
-                        Dim allWords As String() = Split(reader.ReadLine(), ",")
+                        Dim allWords As String() = SplitQuotedFields(reader.ReadLine())
 
                         allWords(0).Trim(CType("""", Char))
                         History_Module_Table.dtHistory_Aggregate_Data_Read.Entry = allWords(0).Trim(CType("""", Char))
@@ -377,7 +377,21 @@ Module History_Module_Aggregate_Data
     End Sub
     Private Function EncloseDoubleQuotes(wsfield As String) As String
 
-        EncloseDoubleQuotes = wsfield & ""
+        ' The field goes in double quotes, with any quote inside it doubled, so a path that holds
+        ' a comma stays one field.
+        EncloseDoubleQuotes = """" & Replace(wsfield & "", """", """""") & """"
         Return EncloseDoubleQuotes
+    End Function
+    ''' <summary>
+    ''' Splits one line into its fields. A quoted field keeps its commas; an unquoted line splits at
+    ''' every comma.
+    ''' </summary>
+    Private Function SplitQuotedFields(wsline As String) As String()
+
+        Using wsparser As New FileIO.TextFieldParser(New StringReader(wsline))
+            wsparser.SetDelimiters(",")
+            wsparser.TrimWhiteSpace = False
+            Return wsparser.ReadFields()
+        End Using
     End Function
 End Module

@@ -85,7 +85,7 @@ Public Class Merge_Tests
         While (Not File.Exists(wkMaster) OrElse Directory.GetFiles(dcHistory, "*.History_Aggregate").Length > 0) AndAlso Now < wkEnd
             Threading.Thread.Sleep(200)
         End While
-        Assert.Contains(File.ReadAllLines(wkMaster), Function(l) l.Contains("," & dcKept & ","))
+        Assert.Contains(File.ReadAllLines(wkMaster), Function(l) l.Contains(",""" & dcKept & ""","))
         Assert.Empty(Directory.GetFiles(dcHistory, "*.History_Aggregate"))
     End Sub
 

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Access_History_Aggregate.History_Module_Table
 
 ''' <summary>
@@ -34,9 +33,20 @@ Public Class Aggregate_Tests
         End Using
     End Sub
 
+    ''' <summary>The master's row for a path, read as a CSV file is read.</summary>
+    Private Shared Function Row(wkPath As String) As String()
+        Dim wkRows As New List(Of String())
+        Using wkParser As New FileIO.TextFieldParser(dcMaster) With {.Delimiters = {","}, .TrimWhiteSpace = False}
+            Do Until wkParser.EndOfData
+                wkRows.Add(wkParser.ReadFields())
+            Loop
+        End Using
+        Return wkRows.Single(Function(f) f(13) = wkPath)
+    End Function
+
     ''' <summary>The master's row for a path: total, changed, created, deleted, renamed and status.</summary>
     Private Shared Function Totals(wkPath As String) As String
-        Dim wkRow = File.ReadAllLines(dcMaster).Select(Function(l) l.Split(","c)).Single(Function(f) f(13) = wkPath)
+        Dim wkRow = Row(wkPath)
         Return String.Join(",", wkRow(3), wkRow(4), wkRow(5), wkRow(6), wkRow(7), wkRow(10))
     End Function
 
@@ -46,35 +56,65 @@ Public Class Aggregate_Tests
                         "12/01/2026 10:00:00,F,A,<Created>," & dcKept,
                         "12/01/2026 10:05:00,F,A,<Changed>," & dcKept,
                         "12/01/2026 10:06:00,F,A,<Renamed>," & dcKept,
-                        "12/01/2026 10:07:00,F,A,<Deleted>," & dcGone)
+                        "12/01/2026 10:07:00,F,A,<Deleted>," & dcGone,
+                        "12/01/2026 10:09:00,F,A,<Changed>," & Path.Combine(dcHome, "tool.exe"),
+                        "12/01/2026 10:10:00,P,A,<Changed>," & dcHistory)
         Run_Aggregate()
         Assert.Equal("3,1,1,0,1,A", Totals(dcKept))
         Assert.Equal("1,0,0,1,0,H", Totals(dcGone))
+        ' The folder row takes no ID or extension from the .exe row before it.
+        Assert.Equal({"N", ""}, {Row(dcHistory)(9), Row(dcHistory)(15)})
         Assert.Empty(Directory.GetFiles(dcHistory, "*.History_Aggregate"))
     End Sub
 
     <Fact>
     Public Sub A_Second_Run_Adds_To_The_Months_Master()
-        Write_Aggregate("History_Aggregate_20261201_100000_01_001", "12/01/2026 10:00:00,F,A,<Created>," & dcKept)
+        Dim wkComma = Path.Combine(dcHome, "kept,2.txt")
+        File.WriteAllText(wkComma, "")
+        Write_Aggregate("History_Aggregate_20261201_100000_01_001", "12/01/2026 10:00:00,F,A,<Created>," & dcKept, "12/01/2026 10:00:00,F,A,<Created>," & wkComma)
         Run_Aggregate()
-        Write_Aggregate("History_Aggregate_20261202_100000_01_001", "12/02/2026 10:00:00,F,A,<Changed>," & dcKept)
+        Write_Aggregate("History_Aggregate_20261202_100000_01_001", "12/02/2026 10:00:00,F,A,<Changed>," & dcKept, "12/02/2026 10:00:00,F,A,<Changed>," & wkComma)
         Run_Aggregate()
         Assert.Equal("2,1,1,0,0,A", Totals(dcKept))
+        Assert.Equal("2,1,1,0,0,A", Totals(wkComma))
+    End Sub
+
+    ''' <summary>The aggregate's own steps, run here so that the test answers its error form.</summary>
+    Private Shared Sub Aggregate_Here(wkAnswer As Action(Of Access_History_Aggregate.History_Aggregate_Error_Form))
+        History_Module_Table_Sub_First_Initilaize()
+        dcProgram_History_File_Dir = dcHistory
+        Using answers As New Dialog_Answers()
+            answers.Answer(wkAnswer)
+            Access_History_Aggregate.History_Aggregate_Module_Folder.History_Aggregate_Module_Folder_List_History_Aggregate()
+            Access_History_Aggregate.History_View_Module_History.History_Aggregate_Module_History_Data_Make()
+            Assert.Equal(0, answers.Pending)
+        End Using
     End Sub
 
     <Fact>
-    Public Sub A_File_It_Cannot_Read_Shows_The_Error_Form()
-        Write_Aggregate("broken", "not a date,F,A,<Created>," & dcKept)
-        dcProgram_History_Master_Path = Path.Combine(dcHistory, "broken.History_Aggregate")
+    Public Sub A_Retry_Counts_Once_And_A_Log_It_Cannot_Read_Or_Total_Is_Kept()
+        Write_Aggregate("History_Aggregate_20261201_100000_01_001", "12/01/2026 10:00:00,F,A,<Created>," & dcKept, "not a date,F,A,<Changed>," & dcKept)
+        Aggregate_Here(Sub(f)
+                           Write_Aggregate("History_Aggregate_20261201_100000_01_001", "12/01/2026 10:00:00,F,A,<Created>," & dcKept, "12/01/2026 10:01:00,F,A,<Changed>," & dcKept)
+                           f.History_File_Retry_Button.PerformClick()
+                       End Sub)
+        Assert.Equal("2,1,1,0,0,A", Totals(dcKept))
+
+        Dim wkSecond = Path.Combine(dcHistory, "History_Aggregate_20261202_100000_01_001.History_Aggregate")
+        Write_Aggregate("History_Aggregate_20261202_100000_01_001", "not a date,F,A,<Changed>," & dcKept)
         Dim wkShown As String = Nothing
-        Using answers As New Dialog_Answers()
-            answers.Answer(Of Access_History_Aggregate.History_Aggregate_Error_Form)(Sub(f)
-                                                                                        wkShown = f.History_File_File_Label.Text
-                                                                                        f.History_File_Skip_Button.PerformClick()
-                                                                                    End Sub)
-            GetType(Access_History_Aggregate.History_Aggregate_Form).Assembly.GetType("Access_History_Aggregate.History_View_Module_History") _
-                .GetMethod("History_View_Module_dtHistory_Data_Csv_Read", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, Nothing)
-        End Using
-        Assert.Contains("broken.History_Aggregate", wkShown)
+        Aggregate_Here(Sub(f)
+                           wkShown = f.History_File_File_Label.Text
+                           f.History_File_Skip_Button.PerformClick()
+                       End Sub)
+        Assert.Contains(Path.GetFileName(wkSecond), wkShown)
+        Assert.True(File.Exists(wkSecond), "the log it could not read is kept")
+
+        ' A folder in the way of the month's master's "_Old" name stops the rename.
+        Write_Aggregate("History_Aggregate_20261202_100000_01_001", "12/02/2026 10:00:00,F,A,<Changed>," & dcKept)
+        Directory.CreateDirectory(dcMaster & "_Old")
+        Aggregate_Here(Sub(f) f.History_File_Skip_Button.PerformClick())
+        Assert.True(File.Exists(wkSecond), "the log it could not total is kept")
+        Assert.Equal("2,1,1,0,0,A", Totals(dcKept))
     End Sub
 End Class

@@ -33,7 +33,7 @@ Public Class Aggregate_View_Started
         Master = Path.Combine(Home, "History", "History_Aggregate_Master_" & Format(Now, "yyyyMM") & ".Master_Aggregate")
         File.WriteAllText(Master,
             "0,0,12/01/2026 10:00:00,3,2,1,0,0,F,D,A, ,<Created>," & Path.Combine(Home, "History", "kept.txt") & ",,.txt" & vbCrLf &
-            "0,0,12/01/2026 10:07:00,1,0,0,1,0,F,D,H, ,<Deleted>," & Path.Combine(Home, "gone.txt") & ",,.txt" & vbCrLf &
+            "0,0,12/01/2026 10:07:00,1,0,0,1,0,F,D,H, ,<Deleted>,""" & Path.Combine(Home, "gone, old.txt") & """,,.txt" & vbCrLf &
             "0,0,12/01/2026 10:08:00,1,1,0,0,0,F,D,H, ,<Changed>," & Path.Combine(Home, "notes.log") & ",,.log" & vbCrLf)
         wkPrepare?.Invoke(Master)
         ' The Param is written by Access_History's own aggregate menu code, for the master its list finds.
@@ -112,6 +112,14 @@ Public Class Aggregate_View_Tests
         End Using
         Dim wkSaved = Directory.GetFiles(Path.Combine(wkView.Home, "History"), "History_Aggregate_Save_*.Save_Aggregate").Single()
         Assert.Equal(2, File.ReadAllLines(wkSaved).Count(Function(l) l.Contains(".txt")))
+        ' The path that holds a comma comes back whole.
+        Using wkParser As New FileIO.TextFieldParser(wkSaved) With {.Delimiters = {","}, .TrimWhiteSpace = False}
+            Dim wkPaths As New List(Of String)
+            Do Until wkParser.EndOfData
+                wkPaths.Add(wkParser.ReadFields()(13))
+            Loop
+            Assert.Contains(Path.Combine(wkView.Home, "gone, old.txt"), wkPaths)
+        End Using
     End Sub
 End Class
 
@@ -133,15 +141,15 @@ Public Class Aggregate_View_Edit_Tests
     <Fact>
     Public Sub Held_Rows_Are_Marked_Restored_Erased_And_Read_Back_And_The_Log_Written()
         wkView.Key(Keys.Shift Or Keys.H)
-        Assert.Equal("D", Status_Of("gone.txt"))
+        Assert.Equal("D", Status_Of("gone, old.txt"))
         wkView.Key(Keys.Shift Or Keys.J)
-        Assert.Equal("H", Status_Of("gone.txt"))
+        Assert.Equal("H", Status_Of("gone, old.txt"))
         wkView.Key(Keys.Shift Or Keys.H)
         wkView.Key(Keys.Shift Or Keys.E)
-        Assert.Null(Status_Of("gone.txt"))
+        Assert.Null(Status_Of("gone, old.txt"))
         wkView.Key(Keys.Shift Or Keys.N)
-        Access_History_Started.Pump(Function() Status_Of("gone.txt") IsNot Nothing)
-        Assert.Equal("H", Status_Of("gone.txt"))
+        Access_History_Started.Pump(Function() Status_Of("gone, old.txt") IsNot Nothing)
+        Assert.Equal("H", Status_Of("gone, old.txt"))
         wkView.Key(Keys.Shift Or Keys.V)
         Assert.True(File.Exists(dcProgram_Temp_Log_Path))
     End Sub
