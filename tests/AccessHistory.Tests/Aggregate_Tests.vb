@@ -33,15 +33,9 @@ Public Class Aggregate_Tests
         End Using
     End Sub
 
-    ''' <summary>The master's row for a path, read as a CSV file is read.</summary>
+    ''' <summary>The master's row for a path.</summary>
     Private Shared Function Row(wkPath As String) As String()
-        Dim wkRows As New List(Of String())
-        Using wkParser As New FileIO.TextFieldParser(dcMaster) With {.Delimiters = {","}, .TrimWhiteSpace = False}
-            Do Until wkParser.EndOfData
-                wkRows.Add(wkParser.ReadFields())
-            Loop
-        End Using
-        Return wkRows.Single(Function(f) f(13) = wkPath)
+        Return Csv_Rows(dcMaster).Single(Function(f) f(13) = wkPath)
     End Function
 
     ''' <summary>The master's row for a path: total, changed, created, deleted, renamed and status.</summary>
@@ -63,7 +57,8 @@ Public Class Aggregate_Tests
         Assert.Equal("3,1,1,0,1,A", Totals(dcKept))
         Assert.Equal("1,0,0,1,0,H", Totals(dcGone))
         ' The folder row takes no ID or extension from the .exe row before it.
-        Assert.Equal({"N", ""}, {Row(dcHistory)(9), Row(dcHistory)(15)})
+        Dim wkFolder = Row(dcHistory)
+        Assert.Equal({"N", ""}, {wkFolder(9), wkFolder(15)})
         Assert.Empty(Directory.GetFiles(dcHistory, "*.History_Aggregate"))
     End Sub
 

@@ -113,13 +113,7 @@ Public Class Aggregate_View_Tests
         Dim wkSaved = Directory.GetFiles(Path.Combine(wkView.Home, "History"), "History_Aggregate_Save_*.Save_Aggregate").Single()
         Assert.Equal(2, File.ReadAllLines(wkSaved).Count(Function(l) l.Contains(".txt")))
         ' The path that holds a comma comes back whole.
-        Using wkParser As New FileIO.TextFieldParser(wkSaved) With {.Delimiters = {","}, .TrimWhiteSpace = False}
-            Dim wkPaths As New List(Of String)
-            Do Until wkParser.EndOfData
-                wkPaths.Add(wkParser.ReadFields()(13))
-            Loop
-            Assert.Contains(Path.Combine(wkView.Home, "gone, old.txt"), wkPaths)
-        End Using
+        Assert.Contains(Path.Combine(wkView.Home, "gone, old.txt"), Csv_Rows(wkSaved).Select(Function(f) f(13)))
     End Sub
 End Class
 

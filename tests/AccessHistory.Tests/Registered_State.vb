@@ -71,4 +71,15 @@ Friend Module Registered_State
         Next
         Return wkFiles
     End Function
+
+    ''' <summary>The fields of each line of an aggregate file, read as a CSV file is read (quoted fields keep their commas).</summary>
+    Function Csv_Rows(wkPath As String) As List(Of String())
+        Dim wkRows As New List(Of String())
+        Using wkParser As New FileIO.TextFieldParser(wkPath) With {.Delimiters = {","}, .TrimWhiteSpace = False}
+            Do Until wkParser.EndOfData
+                wkRows.Add(wkParser.ReadFields())
+            Loop
+        End Using
+        Return wkRows
+    End Function
 End Module
